@@ -1,0 +1,5 @@
+Partial Class FormReportesAsis
+    Inherits System.Windows.Forms.Form
+
+
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' The designer binds crResHoInfAgr as report source; this file adds no behaviour.
+''' </summary>
+Public Class FormRptResHoInfAgr
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class formConceptos
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class formHorarios
+    Inherits System.Windows.Forms.Form
+
+End Class

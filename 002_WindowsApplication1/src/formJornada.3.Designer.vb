@@ -1,0 +1,4 @@
+Partial Class formJornada
+    Inherits System.Windows.Forms.Form
+
+End Class

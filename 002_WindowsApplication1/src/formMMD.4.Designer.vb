@@ -1,0 +1,4 @@
+Partial Class formMMD
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,5 @@
+Partial Public Class formMMD
+
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class formPersonas
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents panelBusquedaPesona As System.Windows.Forms.Panel
+    Friend WithEvents panelListaPersonas As System.Windows.Forms.Panel
+    Friend WithEvents panelEdicion As System.Windows.Forms.Panel
+    Friend WithEvents lvPersonas As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents MenuSeleccionar As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MarcarTodasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarcarNingunaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuAcciones As System.Windows.Forms.MenuStrip
+    Friend WithEvents AccionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmNueva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmBorrar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsmEditar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cbBuscarPor As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents txtBuscar As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents btnBuscar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtIDEnroll As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtNombreCorto As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtNombre As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtApellido As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtLegajo As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtIDPersona As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtTarjeta As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents pbCamara As System.Windows.Forms.PictureBox
+    Friend WithEvents NuevaPersonaToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmNueva As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmBorrar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmEditar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblAgrupacion1 As System.Windows.Forms.Label
+    Friend WithEvents lblAgrupacion3 As System.Windows.Forms.Label
+    Friend WithEvents lblAgrupacion2 As System.Windows.Forms.Label
+    Friend WithEvents cbAgrupacion3 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cbAgrupacion2 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cbAgrupacion1 As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblHorario As System.Windows.Forms.Label
+    Friend WithEvents cbHorario As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtFechaAlta As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+End Class

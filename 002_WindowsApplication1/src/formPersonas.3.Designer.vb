@@ -1,0 +1,57 @@
+Partial Class formPersonas
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tsmCancelar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnGrabar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBorrar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnCancelar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cbCategoria As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblCategoria As System.Windows.Forms.Label
+    Friend WithEvents dtiInicioRotacion As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents lblRotacion As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsLblPanelDatos As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkExtras As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents tsmGrabar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SalirToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SalirToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmGrabar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmCancelar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkSabadoIngles As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkPrimeraUltima As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btnImportar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents dtiFechaAlta As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents dtiFechaBaja As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents panelRelojes As System.Windows.Forms.Panel
+    Friend WithEvents lvRegistradores As DevComponents.DotNetBar.Controls.ListViewEx
+    Friend WithEvents clmID As System.Windows.Forms.ColumnHeader
+    Friend WithEvents clmDES As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnHuellas As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSubirHuellas As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip4 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents chkInfoUsuario As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkHuella As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkTarjetas As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents lblInfo As DevComponents.DotNetBar.LabelX
+    Friend WithEvents pgProgreso As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents lblLog As DevComponents.DotNetBar.LabelX
+End Class

@@ -1,0 +1,52 @@
+Partial Class formPersonas
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblNinguno As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblTodos As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnBorrarHuellas As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblHuellas As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblEnrolar As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblLimpiarHuellas As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblPerfilAcceso As System.Windows.Forms.Label
+    Friend WithEvents cbPerfilesAccesos As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents lblTipoPersona As System.Windows.Forms.Label
+    Friend WithEvents cbTipoPersona As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cbTipoEnroll As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents dtiVencimiento2 As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents dtiVencimiento1 As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents lblVencimiento2 As System.Windows.Forms.Label
+    Friend WithEvents lblVencimiento1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnActualizarVencimientos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnListado As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents panelAdicionales As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip5 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel7 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblAdicionales As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtiFechaNacimiento As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtTelefono As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtDireccion As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtHorasFijas As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents lblHorasFijas As System.Windows.Forms.Label
+    Friend WithEvents btnWebCamCapturar As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnWebCamDesactivar As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnWebCamActivar As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblInfoFoto As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnListadoCSV As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents txtClave As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtMail As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents lblMail As System.Windows.Forms.Label
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents panelRelojesAsistencia As System.Windows.Forms.Panel
+End Class

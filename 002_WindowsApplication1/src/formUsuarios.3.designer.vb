@@ -1,0 +1,4 @@
+Partial Class formUsuarios
+    Inherits System.Windows.Forms.Form
+
+End Class

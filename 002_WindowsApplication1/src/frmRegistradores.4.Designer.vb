@@ -1,0 +1,4 @@
+Partial Class frmRegistradores
+    Inherits System.Windows.Forms.Form
+
+End Class
