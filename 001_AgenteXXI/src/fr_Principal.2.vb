@@ -478,4 +478,37 @@ FinCiclo:
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Puts the controls in the started state (the reverse of FinCiclo) and runs Ciclo, which
+    ''' returns only when the agent stops.
+    ''' </summary>
+    Public Sub IniciarCiclo()
+        Iniciado = True
+        txt_InfoEstado.Text = "Iniciado"
+        lnk_IniDet.Text = "Detener"
+        img_Estado.Image = iml_Estado.Images(2)
+
+        lnk_Config.Links(0).Enabled = False
+        lnk_Salir.Links(0).Enabled = False
+
+        mnu_Agente.Items("mnu_Iniciar").Enabled = False
+        mnu_Agente.Items("mnu_Salir").Enabled = False
+        lnk_Config.LinkBehavior = Windows.Forms.LinkBehavior.NeverUnderline
+        lnk_Salir.LinkBehavior = Windows.Forms.LinkBehavior.NeverUnderline
+        nfy_Agente.Icon = icn_AgIniciado.Icon
+        Ciclo()
+    End Sub
+
+    ''' <summary>
+    ''' Only asks Ciclo to stop. It stops after the clock in progress, and FinCiclo restores the
+    ''' controls.
+    ''' </summary>
+    Public Sub DetenerCiclo()
+        Iniciado = False
+        txt_InfoEstado.Text = "Deteniendo..."
+        img_Estado.Image = iml_Estado.Images(1)
+        lnk_IniDet.Links(0).Enabled = False
+        lnk_IniDet.LinkBehavior = Windows.Forms.LinkBehavior.NeverUnderline
+    End Sub
 End Class

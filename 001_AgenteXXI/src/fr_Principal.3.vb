@@ -253,6 +253,76 @@ Partial Public Class fr_Principal
         End If
     End Function
 
+    ''' <summary>
+    ''' Downloads CantRegs records into Fichadas(1 To CantRegs): column 0 the record, 1 its status
+    ''' (0 valid, 1 duplicate, 2 faulty), 2 the idPersona of the card (-1 when none), 3 the person
+    ''' visited and 4 the person type (2 is a visit). LEER asks for the first record and each ACK
+    ''' for the next one.
+    ''' </summary>
+    Public Function LeerFichadas() As Boolean
+        Dim LongTar As Byte
+        Dim LongFic As Int16
+
+        LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Leyendo Fichadas", "...", 0)
+        If RelAct.Modelo = "6" Then
+            LongTar = 10
+        Else
+            LongTar = 5
+        End If
+        ' ACK, STX, "0", the record (card plus 23 characters), ETX and XOR.
+        LongFic = LongTar + 28
+
+        ReDim Fichadas(CantRegs, 4)
+        CantErr = 0
+        CantDup = 0
+        For i As Short = 1 To CantRegs
+            Respuesta = ""
+            If Not Enviar(IIf(i = 1, "LEER", "ACK"), LongFic, Respuesta) Then
+                EdtMon(Respuesta, 2)
+                LogArc("Leyendo Fichadas: Error - " & Respuesta)
+                Return False
+            End If
+            FicAct = BuscarEtxStx(Rsp_ASCII)
+            Fichadas(i, 0) = Mid(FicAct, 3, Len(FicAct) - 4)
+            Fichadas(i, 2) = -1
+            Fichadas(i, 3) = 0
+            Fichadas(i, 4) = ""
+
+            If Not ValidarFichada(Fichadas(i, 0)) Then
+                Fichadas(i, 1) = 2
+            ElseIf ControlaDuplicadas Then
+                Fichadas(i, 1) = ValidarDuplicada(Fichadas(i, 0), i)
+            Else
+                Fichadas(i, 1) = 0
+            End If
+
+            If Fichadas(i, 1) = 2 Then
+                CantErr += 1
+            Else
+                If Fichadas(i, 1) = 1 Then CantDup += 1
+                Try
+                    datPer = New OleDb.OleDbDataAdapter("SELECT idPersona, per_destino, per_tipo_persona FROM Personas WHERE per_numero = ?", cnnGral)
+                    datPer.SelectCommand.Parameters.AddWithValue("@per_numero", CDbl(Mid(Fichadas(i, 0), 1, LongTar)))
+                    dstPer = New DataTable
+                    datPer.Fill(dstPer)
+                Catch ex As Exception
+                    EdtMon("Error al buscar la tarjeta " & Mid(Fichadas(i, 0), 1, LongTar) & ": " & ex.Message, 2)
+                    LogArc("Leyendo Fichadas: Error al buscar la tarjeta " & Mid(Fichadas(i, 0), 1, LongTar) & " - Error: " & ex.Message)
+                    Return False
+                End Try
+                If dstPer.Rows.Count > 0 Then
+                    Fichadas(i, 2) = dstPer.Rows(0).Item("idPersona")
+                    If Not IsDBNull(dstPer.Rows(0).Item("per_destino")) Then Fichadas(i, 3) = dstPer.Rows(0).Item("per_destino")
+                    Fichadas(i, 4) = dstPer.Rows(0).Item("per_tipo_persona").ToString
+                End If
+            End If
+
+            ProgresoLectura = "Total: " & Format(CantRegs, "00000") & " | Leídas: " & Format(i, "00000") & " | Erróneas: " & Format(CantErr, "00000") & " | Duplicadas: " & Format(CantDup, "00000")
+            EdtMon(ProgresoLectura, 0)
+        Next
+        Return True
+    End Function
+
     Public Function GrabarArchivo()
         Dim strmWriter As StreamWriter = Nothing
         Dim strmWriterErrores As StreamWriter = Nothing

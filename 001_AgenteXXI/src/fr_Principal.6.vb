@@ -395,4 +395,82 @@ Partial Public Class fr_Principal
     Private Sub cbChekines_ComboBoxTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbChekines.ComboBoxTextChanged
 
     End Sub
+
+    Private Sub fr_Principal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        AgTitulo = Me.Text
+        For Each Columna As String In New String() {"Fecha y Hora", "Reloj", "Descripción", "Comunicación", "Comando", "Respuesta"}
+            Consola.Columns.Add(Columna, Columna)
+        Next
+        ' Códigos de evento del reloj como se graban en fichada_evento, y códigos de las alertas
+        ' técnicas 0 a 4 (AT-Sin Comunicacion ... AT-Fichada Invalida).
+        For i As Short = 0 To 22
+            Eventos(i) = Format(i, "00")
+        Next
+        TipoError = New String() {"30", "31", "32", "33", "34"}
+        TipoErrMon = New String() {"Sin Comunicación", "Fuera de Hora", "Fichadas Erróneas", "Error insertando fichada", "Error validando fichada"}
+
+        LeerIni()
+        If Not ConectarBD(AgEstacion, errBD) Then
+            MsgBox("Se ha producido el siguiente error al conectarse con la base de datos:" & vbLf & vbLf & errBD, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Error de inicio")
+        Else
+            LeerCfg()
+            AgEstacion.Descripcion = ObtenerEstacionDescripcion(AgEstacion.Id)
+            If CompruebaUsuario() = 2 Then
+                MessageBox.Show("Usuario y/o clave invalido.", "Notificacion.", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End
+            End If
+            'Centrales chekin de esta estación para la consola Opcom
+            datRel = New OleDb.OleDbDataAdapter("SELECT rel_descripcion FROM Registradores WHERE rel_estacion = ? AND rel_modelo IN('3', '4', '5', '6') ORDER BY idReloj ASC", cnnGral)
+            datRel.SelectCommand.Parameters.AddWithValue("@rel_estacion", AgEstacion.Id)
+            dstRel = New DataTable
+            datRel.Fill(dstRel)
+            For i As Short = 0 To dstRel.Rows.Count - 1
+                cbChekines.Items.Add(Trim(dstRel.Rows(i).Item("rel_descripcion")))
+            Next
+        End If
+        Me.Text = AgTitulo & " - Estación: " & AgEstacion.Descripcion
+        LogMon("", "", "", "Inicio", txt_InfoBD.Text, 0)
+    End Sub
+
+    Private Sub fr_Principal_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        txt_InfoEstado.Text = "Detenido"
+        img_Estado.Image = iml_Estado.Images(0)
+        nfy_Agente.Icon = icn_AgDetenido.Icon
+        nfy_Agente.Visible = True
+    End Sub
+
+    Private Sub mnu_Iniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Iniciar.Click
+        IniciarCiclo()
+    End Sub
+
+    Private Sub mnu_Detener_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Detener.Click
+        DetenerCiclo()
+    End Sub
+
+    Private Sub lnk_IniDet_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnk_IniDet.LinkClicked
+        If lnk_IniDet.Text = "Iniciar" Then
+            IniciarCiclo()
+        Else
+            DetenerCiclo()
+        End If
+    End Sub
+
+    Private Sub mnu_Mostrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Mostrar.Click
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        Me.Activate()
+    End Sub
+
+    Private Sub lnk_Ocultar_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnk_Ocultar.LinkClicked
+        Me.Hide()
+    End Sub
+
+    Private Sub lnk_Config_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnk_Config.LinkClicked
+        fr_Config.ShowDialog()
+    End Sub
+
+    Private Sub mnu_Salir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Salir.Click, lnk_Salir.LinkClicked
+        nfy_Agente.Visible = False
+        Me.Close()
+    End Sub
 End Class

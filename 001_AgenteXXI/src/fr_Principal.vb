@@ -67,6 +67,16 @@ Partial Public Class fr_Principal
     Public sCmdSeteoAcceso As String
     Public ilong As Integer
 
+    'Delimitadores de las tramas del reloj
+    Public Const STX As Char = Chr(2)
+    Public Const ETX As Char = Chr(3)
+
+    'Niveles de error de la consola (EdtMon)
+    Public Enum ErrCod As Byte
+        Normal = 0
+        Alerta = 2
+    End Enum
+
     ''' <summary>
     ''' InitializeComponent must run first so the WithEvents controls exist before any handler uses
     ''' them.
