@@ -1,0 +1,104 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Windows.Forms
+Imports AgenteXXI
+
+' One polling cycle of AgenteXXI against the clock simulator (stubs/RelojSimulador), on a
+' database of its own loaded from schema.sql: the main window loads as the program loads it,
+' then Iniciar from the tray menu and Detener during the first clock (run under xvfb-run).
+Public Class CicloTests
+
+    <Fact>
+    Public Sub UnCicloDescargaLasFichadasSincronizaElRelojYEnviaLosComandos()
+        Dim base = NuevaBase("agente_ciclo")
+        Dim dir = Path.Combine(Path.GetTempPath(), "agente_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim registraciones = Path.Combine(dir, "reloj.txt")
+        Dim archivo = Path.Combine(dir, "fichadas.txt")
+        ' A valid punch of a known card, a visit leaving and a punch with a wrong date.
+        File.WriteAllLines(registraciones, {"00042 15/03/2025 08:30 01 11", "00077 15/03/2025 17:45 01 21", "00042 32/13/2025 08:31 01 11"})
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+
+        Ejecutar(base, "insert into cfgaccesos (acc_timeout, acc_reintentos, acc_duplicadas, acc_lotecomandos, acc_sincroauto, acc_difmax, acc_debug, acc_et_sincom, acc_et_fuehor, acc_et_ficerr, acc_mail_act, acc_mail_at_sincom, acc_mail_at_fuehor, acc_mail_at_ficerr, acc_smtp_url, acc_smtp_pto, acc_smtp_usu, acc_smtp_psw, acc_smtp_des, acc_smtp_rte) values (3, 1, true, 10, true, 5, false, 3, 3, 3, false, false, false, false, '', 25, '', '', '', '');" &
+            "insert into cfgcomunicacion (com_formato_salida) values ('C');" &
+            "insert into cfggeneral (diasdepuracion) values (30);" &
+            "insert into estaciones (idestacion, est_descripcion) values (1, 'Puesto 1');" &
+            "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_archivo, rel_activo, rel_estacion) values (1, '1', 'Entrada', '3', '127.0.0.1', " & puerto & ", 1, '', '9600', '" & archivo & "', true, 1);" &
+            "insert into personas (idpersona, per_apellido, per_numero, per_tipo_persona, per_destino, per_idperfil) values (7, 'Perez', 42, 0, 0, 0), (8, 'Visita', 77, 2, 7, 3);" &
+            "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj) values (3, 1);" &
+            "insert into comandos (cmd_idreloj, cmd_comando, cmd_descripcion) values (1, '1512345A0', 'Alta tarjeta')")
+
+        Dim salida As New Text.StringBuilder
+        Dim sim = Process.Start(New ProcessStartInfo("mono", "RelojSimulador.exe " & puerto & " """ & registraciones & """ -90") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory})
+        AddHandler sim.OutputDataReceived, Sub(s, e)
+                                               SyncLock salida
+                                                   salida.AppendLine(e.Data)
+                                               End SyncLock
+                                           End Sub
+        sim.BeginOutputReadLine()
+        Try
+            Dim espera = Now.AddSeconds(20)
+            While Not salida.ToString.Contains("escuchando") AndAlso Now < espera
+                Threading.Thread.Sleep(100)
+            End While
+            File.WriteAllLines(Path.Combine(Application.StartupPath, "info.cfg"), {"BaseDatos=", "Estacion=1", "tipoBD=postreSQL", "servidorBD=127.0.0.1",
+                               "nombreBD=" & base, "usuarioBD=asistencia", "claveBD=asistencia", "AnularINID=N"})
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-AR")
+
+            Dim f = Global.AgenteXXI.My.MyProject.Forms.fr_Principal
+            f.Show()
+            Assert.Equal("Agente de Comunicaciones de Chekin XXI - Estación: Puesto 1", f.Text)
+            Dim detener As New Timer With {.Interval = 1}
+            AddHandler detener.Tick, Sub()
+                                         detener.Stop()
+                                         f.mnu_Detener.PerformClick()
+                                     End Sub
+            detener.Start()
+            f.mnu_Iniciar.PerformClick()
+            Assert.Equal("Detenido", f.txt_InfoEstado.Text)
+            f.Close()
+        Finally
+            sim.Kill()
+        End Try
+
+        Assert.Equal("20250315 510 00042 1 11 7 1, 20250315 1065 00077 1 21 8 1",
+                     Ejecutar(base, "select string_agg(fichada_fecha || ' ' || fichada_hora || ' ' || fichada_numero || ' ' || fichada_registrador || ' ' || fichada_evento || ' ' || fichada_idpersona || ' ' || fichada_idreloj, ', ' order by fichada_hora) from fichadas"))
+        Assert.Equal({"00042 15/03/2025 08:30 01 11", "00077 15/03/2025 17:45 01 21"}, File.ReadAllLines(archivo))
+        Assert.Equal("00042 32/13/2025 08:31 01 11 *** FECHA ERRONEA ***", File.ReadAllLines(archivo & ".err")(2))
+        Assert.Empty(File.ReadAllLines(registraciones))
+        ' The visit left: its card is taken from the person and from the clock.
+        Assert.Equal(0L, Ejecutar(base, "select count(*) from comandos"))
+        Assert.Equal(1L, Ejecutar(base, "select count(*) from personas where per_numero is null"))
+        Dim log = salida.ToString
+        Assert.Contains("Hora del reloj: " & Format(Now, "dd/MM/yyyy"), log)
+        Assert.Contains("Alta tarjeta 12345", log)
+        Assert.Contains("Baja tarjeta 00077", log)
+    End Sub
+
+    Private Function NuevaBase(nombre As String) As String
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
+            c.Open()
+            For Each orden As String In {"drop database if exists " & nombre & " with (force)", "create database " & nombre}
+                Using cmd As New Npgsql.NpgsqlCommand(orden, c)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Ejecutar(nombre, File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "..", "002_WindowsApplication1", "db", "schema.sql")))
+        Return nombre
+    End Function
+
+    Private Function Ejecutar(base As String, sql As String) As Object
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Username=asistencia;Password=asistencia;Database=" & base)
+            c.Open()
+            Using cmd As New Npgsql.NpgsqlCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+End Class
