@@ -108,11 +108,6 @@ Namespace Global.System.Data.OleDb
                 Throw OleDbException.Desde(ex)
             End Try
         End Function
-
-        Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then Close()
-            MyBase.Dispose(disposing)
-        End Sub
     End Class
 
     Public Class OleDbTransaction
