@@ -11,8 +11,7 @@ Public Class AxSBXPC
     Inherits Control
     Implements ISupportInitialize
 
-    Private reloj As Reloj
-    Private ultimoError As Integer
+    Private ReadOnly reloj As New Reloj
 
     Public Property OcxState As AxHost.State
 
@@ -27,133 +26,73 @@ Public Class AxSBXPC
     End Sub
 
     Public Function ConnectTcpip(dwMachineNumber As Integer, lpszIPAddress As String, dwPortNumber As Integer, dwPassWord As Integer) As Boolean
-        Return Conectar(lpszIPAddress)
+        Return reloj.Conectar(lpszIPAddress)
     End Function
 
     Public Function ConnectSerial(dwMachineNumber As Integer, dwCommPort As Integer, dwBaudRate As Integer) As Boolean
-        Return Conectar("COM" & dwCommPort & "-" & dwMachineNumber)
-    End Function
-
-    Private Function Conectar(direccion As String) As Boolean
-        reloj = Reloj.Abrir(direccion)
-        ultimoError = If(reloj Is Nothing, -307, 0)
-        Return reloj IsNot Nothing
+        Return reloj.Conectar("COM" & dwCommPort & "-" & dwMachineNumber)
     End Function
 
     Public Sub Disconnect()
-        reloj = Nothing
+        reloj.Desconectar()
     End Sub
 
     Public Function GetLastError(ByRef dwErrorCode As Integer) As Boolean
-        dwErrorCode = ultimoError
+        dwErrorCode = reloj.UltimoError
         Return True
-    End Function
-
-    Private Function Conectado() As Boolean
-        If reloj Is Nothing Then ultimoError = -1
-        Return reloj IsNot Nothing
-    End Function
-
-    Private Function Resultado(ok As Boolean) As Boolean
-        If Not ok Then ultimoError = 0
-        Return ok
     End Function
 
     Public Function EnableDevice(dwMachineNumber As Integer, bFlag As Integer) As Boolean
-        Return Conectado()
+        Return reloj.Conectado()
     End Function
 
     Public Function SetDeviceTime(dwMachineNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        reloj.PonerHora()
-        Return True
+        Return reloj.PonerHora()
     End Function
 
-    ''' <summary>1 administrators, 2 users, 3 fingerprints, 4 passwords, 6 records, 7 cards.</summary>
+    ''' <summary>As the other clocks, but 7 counts the cards.</summary>
     Public Function GetDeviceStatus(dwMachineNumber As Integer, dwStatus As Integer, ByRef dwValue As Integer) As Boolean
-        If Not Conectado() Then Return False
-        dwValue = If(dwStatus = 7, reloj.Usuarios.FindAll(Function(u) Val(u.Tarjeta) <> 0).Count, reloj.Estado(dwStatus))
+        If dwStatus <> 7 OrElse Not reloj.Conectado() Then Return reloj.Estado(dwStatus, dwValue)
+        dwValue = reloj.Usuarios.FindAll(Function(u) Val(u.Tarjeta) <> 0).Count
         Return True
     End Function
 
     Public Function GetDeviceInfo(dwMachineNumber As Integer, dwInfo As Integer, ByRef dwValue As Integer) As Boolean
-        Dim valor As String = Nothing
-        If Not Opcion("info" & dwInfo, valor) Then Return False
-        dwValue = Val(valor)
-        Return True
+        Return reloj.Info(dwInfo, dwValue)
     End Function
 
     Public Function GetSerialNumber(dwMachineNumber As Integer, ByRef lpszSerialNumber As String) As Boolean
-        Return Opcion("serie", lpszSerialNumber)
+        Return reloj.Opcion("serie", lpszSerialNumber)
     End Function
 
     Public Function GetProductCode(dwMachineNumber As Integer, ByRef lpszProductCode As String) As Boolean
-        Return Opcion("producto", lpszProductCode)
-    End Function
-
-    Private Function Opcion(nombre As String, ByRef valor As String) As Boolean
-        If Not Conectado() Then Return False
-        Dim v As String = reloj.Opcion(nombre)
-        If v IsNot Nothing Then valor = v
-        Return Resultado(v IsNot Nothing)
+        Return reloj.Opcion("producto", lpszProductCode)
     End Function
 
     ' ---- Users
 
     Public Function ReadAllUserID(dwMachineNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        reloj.LeerUsuarios(True)
-        Return True
+        Return reloj.LeerUsuarios(True)
     End Function
 
     Public Function GetAllUserID(dwMachineNumber As Integer, ByRef dwEnrollNumber As Integer, ByRef dwEMachineNumber As Integer, ByRef dwBackupNumber As Integer, ByRef dwMachinePrivilege As Integer, ByRef dwEnable As Integer) As Boolean
-        If Not Conectado() Then Return False
-        Dim u As Reloj.Usuario = reloj.SiguienteUsuario(dwBackupNumber)
-        If u Is Nothing Then Return Resultado(False)
-        dwEnrollNumber = CInt(u.Id)
-        dwEMachineNumber = dwMachineNumber
-        dwMachinePrivilege = u.Privilegio
-        dwEnable = If(u.Habilitado, 1, 0)
-        Return True
+        Return reloj.SiguienteRespaldo(dwMachineNumber, dwEnrollNumber, dwEMachineNumber, dwBackupNumber, dwMachinePrivilege, dwEnable)
     End Function
 
     Public Function GetEnrollData1(dwMachineNumber As Integer, dwEnrollNumber As Integer, dwBackupNumber As Integer, ByRef dwMachinePrivilege As Integer, dwEnrollData As IntPtr, ByRef dwPassWord As Integer) As Boolean
-        If Not Conectado() Then Return False
-        Dim u As Reloj.Usuario = reloj.BuscarUsuario(CStr(dwEnrollNumber))
-        If u Is Nothing Then Return Resultado(False)
-        Select Case dwBackupNumber
-            Case 10
-                If u.Clave = "" Then Return Resultado(False)
-                dwPassWord = Val(u.Clave)
-            Case 11
-                If Val(u.Tarjeta) = 0 Then Return Resultado(False)
-                dwPassWord = Val(u.Tarjeta)
-            Case Else
-                Dim p As Reloj.Plantilla = reloj.BuscarPlantilla(u.Id, dwBackupNumber)
-                If p Is Nothing Then Return Resultado(False)
-                Dim valores() As Integer = Array.ConvertAll(p.Datos.Split(New Char() {"+"c}, StringSplitOptions.RemoveEmptyEntries), Function(v) CInt(v))
-                Marshal.Copy(valores, 0, dwEnrollData, Math.Min(valores.Length, Largo(dwBackupNumber)))
-        End Select
-        dwMachinePrivilege = u.Privilegio
+        Dim datos As String = Nothing
+        If Not reloj.LeerRespaldo(dwEnrollNumber, dwBackupNumber, dwMachinePrivilege, dwPassWord, datos) Then Return False
+        If datos IsNot Nothing Then
+            Dim valores() As Integer = Array.ConvertAll(datos.Split(New Char() {"+"c}, StringSplitOptions.RemoveEmptyEntries), Function(v) CInt(v))
+            Marshal.Copy(valores, 0, dwEnrollData, Math.Min(valores.Length, Largo(dwBackupNumber)))
+        End If
         Return True
     End Function
 
     Public Function SetEnrollData1(dwMachineNumber As Integer, dwEnrollNumber As Integer, dwBackupNumber As Integer, dwMachinePrivilege As Integer, dwEnrollData As IntPtr, dwPassWord As Integer) As Boolean
-        If Not Conectado() Then Return False
-        Dim u As Reloj.Usuario = reloj.UsuarioEnrolado(CStr(dwEnrollNumber))
-        u.Privilegio = dwMachinePrivilege
-        Select Case dwBackupNumber
-            Case 10
-                u.Clave = CStr(dwPassWord)
-            Case 11
-                u.Tarjeta = CStr(dwPassWord)
-            Case Else
-                Dim valores(Largo(dwBackupNumber) - 1) As Integer
-                Marshal.Copy(dwEnrollData, valores, 0, valores.Length)
-                reloj.GuardarPlantilla(u.Id, dwBackupNumber, 1, String.Join("+", valores))
-        End Select
-        reloj.Guardar()
-        Return True
+        Dim valores(Largo(dwBackupNumber) - 1) As Integer
+        If dwBackupNumber < 10 Or dwBackupNumber = 17 Then Marshal.Copy(dwEnrollData, valores, 0, valores.Length)
+        Return reloj.GuardarRespaldo(dwEnrollNumber, dwBackupNumber, dwMachinePrivilege, dwPassWord, String.Join("+", valores))
     End Function
 
     Private Shared Function Largo(respaldo As Integer) As Integer
@@ -161,57 +100,39 @@ Public Class AxSBXPC
     End Function
 
     Public Function GetUserName1(dwMachineNumber As Integer, dwEnrollNumber As Integer, ByRef strName As String) As Boolean
-        If Not Conectado() Then Return False
-        Dim u As Reloj.Usuario = reloj.BuscarUsuario(CStr(dwEnrollNumber))
-        If u Is Nothing Then Return Resultado(False)
-        strName = u.Nombre
-        Return True
+        Return reloj.Nombre(dwEnrollNumber, strName)
     End Function
 
-    ''' <summary>The name comes wrapped in a VariantWrapper, as the program passes it.</summary>
     Public Function SetUserName(DeviceKind As Integer, dwMachineNumber As Integer, dwEnrollNumber As Integer, dwEMachineNumber As Integer, ByRef ObjUserName As Object) As Boolean
-        If Not Conectado() Then Return False
-        Dim nombre As Object = ObjUserName
-        If TypeOf nombre Is VariantWrapper Then nombre = CType(nombre, VariantWrapper).WrappedObject
-        reloj.UsuarioEnrolado(CStr(dwEnrollNumber)).Nombre = CStr(nombre)
-        reloj.Guardar()
-        Return True
+        Return reloj.PonerNombre(dwEnrollNumber, ObjUserName)
     End Function
 
     Public Function DeleteEnrollData(dwMachineNumber As Integer, dwEnrollNumber As Integer, dwEMachineNumber As Integer, dwBackupNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        Return Resultado(reloj.Borrar(CStr(dwEnrollNumber), dwBackupNumber))
+        Return reloj.Borrar(CStr(dwEnrollNumber), dwBackupNumber)
     End Function
 
     Public Function EmptyEnrollData(dwMachineNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        reloj.BorrarUsuarios()
-        Return True
+        Return reloj.BorrarUsuarios()
     End Function
 
     ' ---- Attendance records
 
     Public Function ReadAllGLogData(dwMachineNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        Return Resultado(reloj.LeerFichadas())
+        Return reloj.LeerFichadas()
     End Function
 
     Public Function GetAllGLogData(dwMachineNumber As Integer, ByRef dwTMachineNumber As Integer, ByRef dwEnrollNumber As Integer, ByRef dwEMachineNumber As Integer, ByRef dwVerifyMode As Integer, ByRef dwYear As Integer, ByRef dwMonth As Integer, ByRef dwDay As Integer, ByRef dwHour As Integer, ByRef dwMinute As Integer, ByRef dwSecond As Integer) As Boolean
-        If Not Conectado() Then Return False
         Dim f As Reloj.Fichada = reloj.SiguienteFichada()
-        If f Is Nothing Then Return Resultado(False)
+        If f Is Nothing Then Return False
         dwTMachineNumber = dwMachineNumber
         dwEnrollNumber = CInt(f.Id)
         dwEMachineNumber = dwMachineNumber
         dwVerifyMode = f.Verificacion
-        dwYear = f.Fecha.Year : dwMonth = f.Fecha.Month : dwDay = f.Fecha.Day
-        dwHour = f.Fecha.Hour : dwMinute = f.Fecha.Minute : dwSecond = f.Fecha.Second
+        f.Partir(dwYear, dwMonth, dwDay, dwHour, dwMinute, dwSecond)
         Return True
     End Function
 
     Public Function EmptyGeneralLogData(dwMachineNumber As Integer) As Boolean
-        If Not Conectado() Then Return False
-        reloj.BorrarFichadas()
-        Return True
+        Return reloj.BorrarFichadas()
     End Function
 End Class
