@@ -1,4 +1,3 @@
-Imports Interop.JRO
 Imports r4nd_class
 Imports System.Data.OleDb
 Imports CrystalDecisions.ReportSource
