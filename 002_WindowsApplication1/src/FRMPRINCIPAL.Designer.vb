@@ -4,7 +4,7 @@ Partial Class frmPrincipal
 
     Private FUENTES As AForge.Video.DirectShow.FilterInfoCollection
     Private IMAGEN As System.Drawing.Bitmap
-    Public regFPClock As FP_CLOCKLib.FP_CLOCK
+    Public regFPClock As New FP_CLOCKLib.FP_CLOCK
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

@@ -76,6 +76,6 @@ Partial Public Class formPersonas
     ''' This is the raw COM interop type, not an AxHost wrapper like upSBXPC, so it does not have to
     ''' be sited on the form. Without WithEvents, none of its events can be bound with Handles.
     ''' </summary>
-    Dim upFPClock As FP_CLOCKLib.FP_CLOCK
+    Dim upFPClock As New FP_CLOCKLib.FP_CLOCK
 
 End Class
