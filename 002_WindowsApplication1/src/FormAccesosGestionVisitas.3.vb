@@ -469,7 +469,7 @@ Partial Public Class FormAccesosGestionVisitas
             strSQL = strSQL & " per_tipo_persona = " & 2
 
         Else
-            strSQL = strSQL & "( per_tipo_persona = " & enumTipoPersona.Empleado & " OR per_tipo_persona = " & enumTipoPersona.Permanente & ")"
+            strSQL = strSQL & "( per_tipo_persona = " & ePersonaTipo.Empleado & " OR per_tipo_persona = " & ePersonaTipo.Permanente & ")"
         End If
 
         If e.Column = 0 Then

@@ -125,12 +125,12 @@ Partial Public Class FormAccesosGestionVisitas
         oAuditoria.Funcion = "Visitas"
 
         'EDICION DE OBJETO CASO CONTRARIO
-        If General.oPersona.Operacion = General.eOperacion.Modificacion Then
+        If General.oPersona.Operacion = tEDIT Then
             ' Keeps the previous profile and Enroll so the panel section can remove the old card
             ' when either one changes. On a new record both stay 0, so no removal is queued.
             i = General.oPersona.idPerfil
             j = General.oPersona.IDEnroll
-        ElseIf General.oPersona.Operacion = General.eOperacion.Alta Then
+        ElseIf General.oPersona.Operacion = tNEW Then
             j = 0
             i = 0
         End If
@@ -142,7 +142,7 @@ Partial Public Class FormAccesosGestionVisitas
         oPersona.Nombre = Funciones.fSacarApostrofe(Trim(txtNombre.Text))
         oPersona.Legajo = txtLegajo.Text
         oPersona.IDEnroll = CLng(txtIDEnroll.Text)
-        If General.oPersona.Operacion = General.eOperacion.Alta Then
+        If General.oPersona.Operacion = tNEW Then
             oPersona.FechaAlta = sFecha
         Else
             oPersona.FechaAlta = General.oPersona.FechaAlta
@@ -180,7 +180,7 @@ Partial Public Class FormAccesosGestionVisitas
         End If
 
         'SI ES UN ALTA GRABRAR PERSONA
-        If General.oPersona.Operacion = General.eOperacion.Alta Then
+        If General.oPersona.Operacion = tNEW Then
             oAuditoria.Operacion = "Alta"
             'defino "control" para luego cargar la auditoria
             oAuditoria.Antes = ""

@@ -71,7 +71,7 @@ Public Class FormAccesosNotificaciones
     ''' until another row is selected.
     ''' </summary>
     Public Sub pCancelarNotificacion()
-        oNotificacion.Operacion = CStr(Funciones.TipoOperacion.Normal)
+        oNotificacion.Operacion = CStr(tVIEW)
         pInhabilitarControles()
         pHabilitarControles()
         oNotificacion.Cambio = False
@@ -157,7 +157,7 @@ Public Class FormAccesosNotificaciones
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         btnNuevo.Enabled = False
-        oNotificacion.Operacion = TipoOperacion.Altas
+        oNotificacion.Operacion = tNEW
         ' -1 marks an unsaved record until the insert reads back the real id.
         oNotificacion.idNotificacion = -1
         pLimpiarControles()
@@ -178,7 +178,7 @@ Public Class FormAccesosNotificaciones
     Private Sub pEditarNotificacion()
         pInhabilitarControles()
         pHabilitarControlesEdicion()
-        oNotificacion.Operacion = TipoOperacion.Edicion
+        oNotificacion.Operacion = tEDIT
         oNotificacion.Cambio = False
     End Sub
 
@@ -191,7 +191,7 @@ Public Class FormAccesosNotificaciones
     End Sub
 
     Private Sub lvNotificaciones_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvNotificaciones.SelectedIndexChanged
-        oNotificacion.Operacion = TipoOperacion.Normal
+        oNotificacion.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarNotificacion(True)
@@ -245,7 +245,7 @@ Public Class FormAccesosNotificaciones
 
     Private Sub cmBorrar_Click(sender As Object, e As EventArgs) Handles cmBorrar.Click
         pBorrarNotificacion()
-        oNotificacion.Operacion = TipoOperacion.Normal
+        oNotificacion.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarNotificacion(True)
@@ -270,7 +270,7 @@ Public Class FormAccesosNotificaciones
 
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
         pBorrarNotificacion()
-        oNotificacion.Operacion = TipoOperacion.Normal
+        oNotificacion.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarNotificacion(True)
@@ -495,7 +495,7 @@ Public Class FormAccesosNotificaciones
 
 
         ' Any operation other than Edicion is saved as a new record.
-        If oNotificacion.Operacion = TipoOperacion.Edicion Then   ' esta  en edicion de notificacion
+        If oNotificacion.Operacion = tEDIT Then   ' esta  en edicion de notificacion
             logAuditoria.Operacion = "Edicion"
             cmd.CommandText = "update accesosnotificaciones set not_activa = " & sActivo & ", not_descripcion = '" & fSqlTexto(oNotificacion.Descripcion) & "', not_codigo = '" & fSqlTexto(oNotificacion.Codigo) & "', not_mail = " & sMail & ", not_pantalla = " & sPantalla & ", not_evento = " & oNotificacion.Evento & ", not_persona = " & oNotificacion.Persona & ", not_registrador = " & oNotificacion.Registrador & ", not_rtte = '" & fSqlTexto(oNotificacion.Rtte) & "', not_dtno = '" & fSqlTexto(oNotificacion.Dtno) & "' where idnotificacion = " & oNotificacion.idNotificacion
             Try
@@ -561,7 +561,7 @@ Public Class FormAccesosNotificaciones
         ' The form returns to browse mode whether or not the statement succeeded.
         pInhabilitarControles()
         pHabilitarControles()
-        oNotificacion.Operacion = TipoOperacion.Normal
+        oNotificacion.Operacion = tVIEW
 
     End Sub
 
@@ -579,7 +579,7 @@ Public Class FormAccesosNotificaciones
 
     Private Sub tsmBorrar_Click(sender As Object, e As EventArgs) Handles tsmBorrar.Click
         pBorrarNotificacion()
-        oNotificacion.Operacion = TipoOperacion.Normal
+        oNotificacion.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarNotificacion(True)

@@ -290,9 +290,9 @@ Public Class FormDownload
                 Exit Sub
             End If
 
-            If General.oRegistrador.TipoComunicacion = ConnType.kSerial Then
+            If General.oRegistrador.TipoComunicacion = tSERIE Then
                 bRegistradorConectado = Me.oRegZK.Connect_Com(iCodigoReg, CInt(lNumero), iSpeed)
-            ElseIf General.oRegistrador.TipoComunicacion = ConnType.kNetType Then
+            ElseIf General.oRegistrador.TipoComunicacion = tETH Then
                 bRegistradorConectado = Me.oRegZK.Connect_Net(Trim(General.oRegistrador.IP), iTCP)
             Else
                 bRegistradorConectado = Me.oRegZK.Connect_USB(lNumero)

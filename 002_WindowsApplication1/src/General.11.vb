@@ -360,7 +360,7 @@ salir:
     ''' </summary>
     Public Function fValidarFecha(sFecha As String) As Boolean
         Try
-            CDate(sFecha)
+            Dim dFecha As Date = CDate(sFecha)
             Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message & " " & ex.HResult)

@@ -39,14 +39,6 @@ Partial Module General
     End Function
 
     ''' <summary>
-    ''' OleDb binds "?" placeholders by position, so the name is ignored. A Nothing string is sent
-    ''' as an empty string.
-    ''' </summary>
-    Private Sub pAgregarParametro(ByVal pCmd As OleDbCommand, ByVal pValor As String)
-        pCmd.Parameters.AddWithValue("?", If(pValor, ""))
-    End Sub
-
-    ''' <summary>
     ''' Adds the 19 template text values in the exact order their "?" placeholders appear in both
     ''' the INSERT and the UPDATE. Reordering, adding or dropping one here or in the SQL shifts
     ''' every later value into the wrong column.

@@ -133,6 +133,12 @@ Partial Module General
     Public Const pABM As Integer = 0
     Public Const tEMPRESA As String = "E"
     Public Const tPERSONA As String = "P"
+    ''' <summary>per_tipo_persona: 0 employee, 1 permanent, 2 visitor.</summary>
+    Public Enum ePersonaTipo
+        Empleado = 0
+        Permanente = 1
+        Visita = 2
+    End Enum
     Public Const msgCambioHorario As String = "Cambio de horario"
     Public Const msgJustificacion As String = "Justificacion"
     Public Const msgAutorizacion As String = "Autorizacion"

@@ -36,7 +36,7 @@ Public Class cFiltroReporte
     Public FichaInfNoc As Boolean
     Public FichaInfPausas As Boolean
     Public ResHoInfReducido As Boolean
-    Public ResHoInfDalriren As Boolean
+    Public ResHoInfHelio As Boolean
 
     Public listaJustificaciones As List(Of cJustificacion)
     Public Justificacion As Long

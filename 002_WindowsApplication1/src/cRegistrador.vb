@@ -4,7 +4,7 @@
 ''' </summary>
 Public Class cRegistrador
     Public IDRegistrador As Long
-    Public Modelo As String
+    Public Property Modelo As String
     Public Descripcion As String
     Public serie As String
     Public Velocidad As String

@@ -177,7 +177,7 @@ Partial Public Class formHorarios
     End Sub
 
     Private Sub CancelarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelarToolStripMenuItem.Click
-        oHorario.Operacion = General.Operaciones.Nada
+        oHorario.Operacion = tVIEW
         pInhabilitarControles()
     End Sub
 
@@ -204,7 +204,7 @@ Partial Public Class formHorarios
     Private Sub btnCancelar_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
         ' Unlike the menu Cancel, this disables the controls and then enables them again, so the
         ' screen comes back editable.
-        oHorario.Operacion = General.Operaciones.Nada
+        oHorario.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
     End Sub

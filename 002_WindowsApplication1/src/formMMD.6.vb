@@ -44,12 +44,12 @@ Partial Public Class formMMD
 #Region " Funciones"
     ''' <summary>
     ''' Applies the four permission groups of the logged-in user: clock-ins, schedule,
-    ''' justifications and other flags. Only PermisoControl.Habilitado enables a group, and any
+    ''' justifications and other flags. Only pABM enables a group, and any
     ''' other value disables it. Each control is set explicitly in both branches, so calling this
     ''' again after a permission change fully resets the state.
     ''' </summary>
     Private Sub pInhabilitarHabilitarControles()
-        If oUsuarioLogueado.PermisoMMDFichadas <> PermisoControl.Habilitado Then
+        If oUsuarioLogueado.PermisoMMDFichadas <> pABM Then
             panelFichadas.Enabled = False
             btnAgregar.Enabled = False
             btnBorrar.Enabled = False
@@ -67,7 +67,7 @@ Partial Public Class formMMD
 
         ' The tolerance inputs belong to the schedule permission group. Their change handlers set
         ' CambioOtros, not CambioHorario.
-        If oUsuarioLogueado.PermisoMMDHorario <> PermisoControl.Habilitado Then
+        If oUsuarioLogueado.PermisoMMDHorario <> pABM Then
             panelFlexible.Enabled = False
             panelPartidoCorrido.Enabled = False
             cbCalculo.Enabled = False
@@ -87,14 +87,14 @@ Partial Public Class formMMD
             intTolS2.Enabled = True
         End If
 
-        If oUsuarioLogueado.PermisoMMDJustificaciones <> PermisoControl.Habilitado Then
+        If oUsuarioLogueado.PermisoMMDJustificaciones <> pABM Then
             panelJustificaciones.Enabled = False
         Else
             panelJustificaciones.Enabled = True
         End If
 
         ' Holiday and overtime checkboxes are governed only by PermisoMMDotros.
-        If oUsuarioLogueado.PermisoMMDotros <> PermisoControl.Habilitado Then
+        If oUsuarioLogueado.PermisoMMDotros <> pABM Then
             chkFeriado.Enabled = False
             chkFeriadoNormales.Enabled = False
             chkFeriadoExtras.Enabled = False

@@ -273,7 +273,7 @@ Partial Public Class formPersonas
     Private Sub lvPersonas_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lvPersonas.ItemSelectionChanged
         pSeleccionarPersona(True)
         pMostrarPersona()
-        oPersona.Operacion = General.operaciones.ninguno
+        oPersona.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
     End Sub
@@ -480,7 +480,7 @@ Partial Public Class formPersonas
         End If
 
         oPersona.Inicializar()
-        oPersona.Operacion = General.operaciones.nuevo
+        oPersona.Operacion = tNEW
 
 
         oPersona.CambioFoto = False

@@ -55,11 +55,11 @@ Partial Public Class formPersonas
             Return
         End If
         If Val(fechaHoy) - Val(fechaAlta) > 90 And oPersona.Operacion = 1 Then
-            If MessageBox.Show("El campo 'Fecha de alta' tiene una antiguedad mayor a 3 meses. Esto quiere decir que el sistema va a procesar mas de 3 meses y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show("El campo 'Fecha de alta' tiene una antiguedad mayor a 3 meses. Esto quiere decir que el sistema va a procesar mas de 3 meses y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         ElseIf (Val(oPersona.FechaAlta) - Val(fechaAlta) > 0) And Val(fechaHoy) - Val(fechaAlta) > 301 And oPersona.Operacion = 2 Then
-            If MessageBox.Show("El campo 'Fecha de alta' es mas antigua que la fecha de alta original y es mas de 3 meses antigua que la fecha actual. Esto quiere decir que el sistema va a procesar mas de 3 meses de informacion y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show("El campo 'Fecha de alta' es mas antigua que la fecha de alta original y es mas de 3 meses antigua que la fecha actual. Esto quiere decir que el sistema va a procesar mas de 3 meses de informacion y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
         End If

@@ -104,9 +104,9 @@ Partial Public Class formPersonas
                 End If
 
                 conexion = False
-                If oRegistrador.TipoComunicacion = TipoComuicacion.serie Then
+                If oRegistrador.TipoComunicacion = tSERIE Then
                     conexion = objZK.Connect_Com(puerto, mNum, babel)    'conecto por puerto serie
-                ElseIf oRegistrador.TipoComunicacion = TipoComuicacion.TCP Then
+                ElseIf oRegistrador.TipoComunicacion = tETH Then
                     conexion = objZK.Connect_Net(oRegistrador.IP, TCP)   'conecto por red
                 Else
                     conexion = objZK.Connect_USB(mNum)   'conecto usb

@@ -328,7 +328,7 @@ Partial Public Class frmPrincipal
             oCNX.Open()
         Catch ex As Exception
             MessageBox.Show("Se ha producido un error al conectarse a la base de datos. Error: " & ex.Message & ". Por favor verifique los datos de conexion y vuelva a intentar.", "Error de conexion", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Call pInhabilitarPaneles()
+            Call pOcultarPaneles()
             panelSistemaCFG.Visible = True
             ' After a failed connection, config, formats, stations and cameras are all skipped.
             ' Agent mode is still evaluated, with only the settings read before the connection.

@@ -126,7 +126,7 @@ Partial Public Class frmPrincipal
             lblComProximaEjecucion.Text = "Proxima Ejecucion: " & oComunicacionCFG.HoraEjecucion
 
             If sPRODUCTO = "Opcom XXI" Then
-                pInhabilitarPaneles()
+                pOcultarPaneles()
                 lblInicio.Text = "Inicio: " & oComunicacionCFG.Inicio
                 lblFin.Text = "Fin: " & oComunicacionCFG.Fin
                 lblFrecuencia.Text = "Frecuencia: " & CStr(oComunicacionCFG.FrecuenciaCantidad)

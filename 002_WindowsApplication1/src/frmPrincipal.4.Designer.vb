@@ -964,8 +964,8 @@ Partial Class frmPrincipal
         Me.gbSMTP.PerformLayout
         Me.grupoEmpresa.ResumeLayout(false)
         Me.grupoEmpresa.PerformLayout
-        Me.grupoBDSoldaRex.ResumeLayout(false)
-        Me.grupoBDSoldaRex.PerformLayout
+        Me.grupoBDCronosXXI.ResumeLayout(false)
+        Me.grupoBDCronosXXI.PerformLayout
         Me.Panel5.ResumeLayout(false)
         Me.Panel5.PerformLayout
         CType(Me.pbProcesando,System.ComponentModel.ISupportInitialize).EndInit

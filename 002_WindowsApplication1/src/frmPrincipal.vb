@@ -25,4 +25,340 @@ Partial Public Class frmPrincipal
     End Sub
 
 
+    ''' <summary>
+    ''' Adds a row to the communication monitor (date, clock, operation, detail). Tipo 1 is an
+    ''' error and shows in red, 2 a notice in blue, 0 a normal step.
+    ''' </summary>
+    Public Sub pAgregarItmMonitoreo(ByVal dFecha As Date, ByVal sReloj As String, ByVal sOperacion As String, ByVal sDetalle As String, ByVal iTipo As Integer)
+        Dim oItem As New ListViewItem(Format(dFecha, "dd/MM/yyyy HH:mm:ss"))
+        oItem.SubItems.Add(sReloj)
+        oItem.SubItems.Add(sOperacion)
+        oItem.SubItems.Add(sDetalle)
+        If iTipo = 1 Then oItem.ForeColor = Color.Red
+        If iTipo = 2 Then oItem.ForeColor = Color.Blue
+        lvComunicacion.Items.Add(oItem)
+        oItem.EnsureVisible()
+        lvComunicacion.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' Reads the settings tables into the settings objects: cfgGeneral (bSistema), cfgComunicacion
+    ''' (bComunicacion), cfgAsistencia (bAsistencia), cfgAccesos (bAccesos) and cfgSincroPersonas
+    ''' (bSincro); with bMostrar the panels' fields show them. Each table's first row is used, and
+    ''' the change flags end False, since filling the fields raises them.
+    ''' </summary>
+    Public Sub pLeerCFG(ByVal cnx As OleDb.OleDbConnection, ByVal bSistema As Boolean, ByVal bComunicacion As Boolean, ByVal bAsistencia As Boolean,
+                        ByVal bAccesos As Boolean, ByVal bSincro As Boolean, ByVal bMostrar As Boolean)
+        Dim dr As OleDb.OleDbDataReader
+        Try
+            If cnx.State = ConnectionState.Closed Then cnx.Open()
+            If bSistema Then
+                dr = fLeerFilaCFG("cfgGeneral", cnx)
+                If dr.Read Then
+                    oSistemaCFG.Empresa = fCampoCFG(dr, "empresa", "")
+                    oSistemaCFG.CUIT = fCampoCFG(dr, "cuit", "")
+                    oSistemaCFG.Agrupacion1 = fCampoCFG(dr, "agrupacion1", "")
+                    oSistemaCFG.Agrupacion2 = fCampoCFG(dr, "agrupacion2", "")
+                    oSistemaCFG.Agrupacion3 = fCampoCFG(dr, "agrupacion3", "")
+                    oSistemaCFG.depurarDias = fCampoCFG(dr, "diasDepuracion", 30)
+                    oSistemaCFG.depurarLogs = fCampoCFG(dr, "depurarLogs", False)
+                    oSistemaCFG.SincronizarAtt = fCampoCFG(dr, "SincronizarAtt", False)
+                    oSistemaCFG.DirbaseDatosAtt = fCampoCFG(dr, "DirBDAtt", "")
+                End If
+                dr.Close()
+            End If
+            If bComunicacion Then
+                dr = fLeerFilaCFG("cfgComunicacion", cnx)
+                If dr.Read Then
+                    oComunicacionCFG.Inicio = fCampoCFG(dr, "com_inicio", "00:00")
+                    oComunicacionCFG.Fin = fCampoCFG(dr, "com_fin", "23:59")
+                    oComunicacionCFG.FrecuenciaTipo = fCampoCFG(dr, "com_frecuencia_tipo", tMIN)
+                    oComunicacionCFG.FrecuenciaCantidad = fCampoCFG(dr, "com_frecuencia_cantidad", 0)
+                    oComunicacionCFG.Automatico = fCampoCFG(dr, "com_automatico", tNO) = tSI
+                    oComunicacionCFG.Borrar = fCampoCFG(dr, "com_borrar", tNO) = tSI
+                    oComunicacionCFG.ActualizarFechaHora = fCampoCFG(dr, "com_actualizar_fecha_hora", tNO) = tSI
+                    oComunicacionCFG.ArchivoLectura = fCampoCFG(dr, "com_archivo_lectura", "")
+                    oComunicacionCFG.FormatoArchivoLectura = fCampoCFG(dr, "com_formato_archivo_lectura", frmCRONOS)
+                    oComunicacionCFG.MinutosDuplicado = fCampoCFG(dr, "com_minutos_duplicado", 0)
+                    oComunicacionCFG.Estacion = fCampoCFG(dr, "com_estacion", 0)
+                    oComunicacionCFG.ComunicacionEnEjecucion = fCampoCFG(dr, "com_comunicacion_en_ejecucion", False)
+                    oComunicacionCFG.EnvioFTP = fCampoCFG(dr, "com_ftp", tNO)
+                    oComunicacionCFG.ServerFTP = fCampoCFG(dr, "com_ftp_server", "")
+                    oComunicacionCFG.PuertoFTP = fCampoCFG(dr, "com_ftp_puerto", 21)
+                    oComunicacionCFG.UsuarioFTP = fCampoCFG(dr, "com_ftp_usuario", "")
+                    oComunicacionCFG.ClaveFTP = fCampoCFG(dr, "com_ftp_clave", "")
+                    oComunicacionCFG.FormatoSalida = fCampoCFG(dr, "com_formato_salida", frmCRONOS)
+                End If
+                dr.Close()
+            End If
+            If bAsistencia Then
+                dr = fLeerFilaCFG("cfgAsistencia", cnx)
+                If dr.Read Then
+                    oAsistenciaCFG.ExtensionBusqueda = fCampoCFG(dr, "asis_extension_busqueda", 0)
+                    oAsistenciaCFG.DigitosLegajo = fCampoCFG(dr, "asis_digitos_legajo", 0)
+                    oAsistenciaCFG.Nocturnas = fCampoCFG(dr, "asis_nocturnas", tNO) = tSI
+                    oAsistenciaCFG.NocturnasDiscriminar = fCampoCFG(dr, "asis_nocturnas_discriminar", tNO) = tSI
+                    oAsistenciaCFG.NocturnasDesde = fCampoCFG(dr, "asis_nocturnas_desde", -9999)
+                    oAsistenciaCFG.NocturnasHasta = fCampoCFG(dr, "asis_nocturnas_hasta", -9999)
+                    oAsistenciaCFG.SabadoInglesConcepto = fCampoCFG(dr, "asis_sabado_ingles_concepto", -1)
+                    oAsistenciaCFG.SabadoInglesInicio = fCampoCFG(dr, "asis_sabado_ingles_inicio", -9999)
+                    oAsistenciaCFG.ProcesoAutomatico = fCampoCFG(dr, "asis_proceso_automatico", tNO) = tSI
+                    oAsistenciaCFG.ProcesoAutomaticoDesde = fCampoCFG(dr, "asis_proceso_automatico_desde", -9999)
+                    oAsistenciaCFG.ProcesoAutomaticoHasta = fCampoCFG(dr, "asis_proceso_automatico_hasta", -9999)
+                    oAsistenciaCFG.ProcesoAutomaticoFrecuenciaTipo = fCampoCFG(dr, "asis_proceso_automatico_frecuencia_tipo", fMsgFrecuenciaTipo(tMIN))
+                    oAsistenciaCFG.ProcesoAutomaticoFrecuenciaCantidad = fCampoCFG(dr, "asis_proceso_automatico_frecuencia_cantidad", 0)
+                    oAsistenciaCFG.ProcesoEnEjecucion = fCampoCFG(dr, "asis_proceso_en_ejecucion", tNO) = tSI
+                    oAsistenciaCFG.ExtrasMaximo = fCampoCFG(dr, "asis_extras_maximo", -9999)
+                    oAsistenciaCFG.ExtrasMinimo = fCampoCFG(dr, "asis_extras_minimo", -9999)
+                    oAsistenciaCFG.ArchivoSSJJ = fCampoCFG(dr, "asis_archivo_ssjj", "")
+                    oAsistenciaCFG.LeerRelojAlProcesar = fCampoCFG(dr, "asis_leer_reloj_al_procesar", tNO)
+                    oAsistenciaCFG.CualquierEventoZK = fCampoCFG(dr, "asis_cualquierEventoZK", False)
+                    oAsistenciaCFG.HorasFijas = fCampoCFG(dr, "asis_horasFijas", -9999)
+                End If
+                dr.Close()
+            End If
+            If bAccesos Then
+                oAccesosCFG.Inicializar()
+                dr = fLeerFilaCFG("cfgAccesos", cnx)
+                If dr.Read Then
+                    oAccesosCFG.TimeOut = fCampoCFG(dr, "acc_timeout", oAccesosCFG.TimeOut)
+                    oAccesosCFG.Reintentos = fCampoCFG(dr, "acc_reintentos", oAccesosCFG.Reintentos)
+                    oAccesosCFG.Duplicadas = fCampoCFG(dr, "acc_duplicadas", False)
+                    oAccesosCFG.ActualizarFechaHora = fCampoCFG(dr, "acc_sincroauto", False)
+                    oAccesosCFG.DiferenciaMinutos = fCampoCFG(dr, "acc_difmax", oAccesosCFG.DiferenciaMinutos)
+                    oAccesosCFG.ComandosLote = fCampoCFG(dr, "acc_lotecomandos", oAccesosCFG.ComandosLote)
+                    oAccesosCFG.EnvioMail = fCampoCFG(dr, "acc_mail_act", False)
+                    oAccesosCFG.EnvioATSC = fCampoCFG(dr, "acc_mail_AT_sincom", False)
+                    oAccesosCFG.EnvioATFH = fCampoCFG(dr, "acc_mail_AT_fuehor", False)
+                    oAccesosCFG.EnvioATRE = fCampoCFG(dr, "acc_mail_AT_ficerr", False)
+                    oAccesosCFG.CantidadETSC = fCampoCFG(dr, "acc_ET_sincom", oAccesosCFG.CantidadETSC)
+                    oAccesosCFG.CantidadETFH = fCampoCFG(dr, "acc_ET_fuehor", oAccesosCFG.CantidadETFH)
+                    oAccesosCFG.CantidadETRE = fCampoCFG(dr, "acc_ET_ficerr", oAccesosCFG.CantidadETRE)
+                    oAccesosCFG.SMTPServer = fCampoCFG(dr, "acc_SMTP_url", "")
+                    oAccesosCFG.SMTPPuerto = CStr(fCampoCFG(dr, "acc_SMTP_pto", oAccesosCFG.SMTPPuerto))
+                    oAccesosCFG.SMTPUsuario = fCampoCFG(dr, "acc_SMTP_usu", "")
+                    oAccesosCFG.SMTPClave = fCampoCFG(dr, "acc_SMTP_psw", "")
+                    oAccesosCFG.SMTPssl = fCampoCFG(dr, "acc_SMTP_ssl", True)
+                    oAccesosCFG.Remitente = fCampoCFG(dr, "acc_SMTP_rte", "")
+                    oAccesosCFG.Destinatario = fCampoCFG(dr, "acc_SMTP_des", "")
+                    oAccesosCFG.EnviarMailVisitado = fCampoCFG(dr, "acc_mail_visitado", False)
+                    oAccesosCFG.ImprimirCredencialVisita = fCampoCFG(dr, "acc_imprimir_credencial_visita", False)
+                    oAccesosCFG.perfilVisitas = fCampoCFG(dr, "acc_perfilVisitas", -1)
+                End If
+                dr.Close()
+            End If
+            If bSincro Then
+                oCfgSincro.inicializar()
+                dr = fLeerFilaCFG("cfgSincroPersonas", cnx)
+                If dr.Read Then
+                    oCfgSincro.sAutomaticoActivo = fCampoCFG(dr, "sincro_automatica", tNO)
+                    oCfgSincro.iDesde = fCampoCFG(dr, "Desde", oCfgSincro.iDesde)
+                    oCfgSincro.iHasta = fCampoCFG(dr, "Hasta", oCfgSincro.iHasta)
+                    oCfgSincro.sArchivo = fCampoCFG(dr, "Archivo", "")
+                    oCfgSincro.sUltimaSincroFecha = fCampoCFG(dr, "UltimaSincroFecha", oCfgSincro.sUltimaSincroFecha)
+                    oCfgSincro.iUltimaSincroHora = fCampoCFG(dr, "UltimaSincroHora", 0)
+                    oCfgSincro.sUltimaSincroTipo = fCampoCFG(dr, "UltimaSincroTipo", oCfgSincro.sUltimaSincroTipo)
+                    oCfgSincro.idEstacion = fCampoCFG(dr, "idEstacion", oCfgSincro.idEstacion)
+                    oCfgSincro.frecuenciaTipo = fCampoCFG(dr, "frecuenciaTipo", oCfgSincro.frecuenciaTipo)
+                    oCfgSincro.frecuenciaCantidad = fCampoCFG(dr, "frecuenciaCantidad", oCfgSincro.frecuenciaCantidad)
+                    oCfgSincro.defaultAsistencia = fCampoCFG(dr, "defaultAsistencia", tNO)
+                    oCfgSincro.defaultAccesos = fCampoCFG(dr, "defaultAccesos", tNO)
+                End If
+                dr.Close()
+            End If
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Rutina pLeerCFG", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+
+        If bMostrar Then pMostrarCFG()
+        oSistemaCFG.CambioCFG = False
+        oComunicacionCFG.Cambio = False
+        oAsistenciaCFG.Cambio = False
+        oAsistenciaCFG.CambioLegajos = False
+        oAccesosCFG.Cambio = False
+        oCfgSincro.cambio = False
+    End Sub
+
+    ''' <summary>Copies the settings objects into the fields of the settings panels.</summary>
+    Private Sub pMostrarCFG()
+        txtEmpresa.Text = oSistemaCFG.Empresa
+        txtCUIT.Text = oSistemaCFG.CUIT
+        chkSincronizarAtt.Checked = oSistemaCFG.SincronizarAtt
+        txtBDAtt.Text = oSistemaCFG.DirbaseDatosAtt
+        txtFotos.Text = oSistemaCFG.dirFotos
+        txtMySQLServidor.Text = oSistemaCFG.serverCC
+        txtMySQLBase.Text = oSistemaCFG.bdCC
+        txtMySQLUsuario.Text = oSistemaCFG.userCC
+        txtMySQLClave.Text = oSistemaCFG.passCC
+        txtSMTPServidor.Text = oAccesosCFG.SMTPServer
+        txtSMTPPuerto.Text = oAccesosCFG.SMTPPuerto
+        txtSMTPUsuario.Text = oAccesosCFG.SMTPUsuario
+        txtSMTPClave.Text = oAccesosCFG.SMTPClave
+        chkSMTPssl.Checked = oAccesosCFG.SMTPssl
+
+        txtInicio.Text = oComunicacionCFG.Inicio
+        txtFin.Text = oComunicacionCFG.Fin
+        cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(oComunicacionCFG.FrecuenciaTipo)
+        txtFrecuenciaCantidad.Text = oComunicacionCFG.FrecuenciaCantidad
+        optIniciarAutomatico.Checked = oComunicacionCFG.Automatico
+        optBorrarRegistracionees.Checked = oComunicacionCFG.Borrar
+        optActualizarFechaHora.Checked = oComunicacionCFG.ActualizarFechaHora
+        txtArchivo.Text = oComunicacionCFG.ArchivoLectura
+        cbFormato.Text = fTipoMsgFormato(oComunicacionCFG.FormatoArchivoLectura)
+        cbFormatoSalida.Text = fTipoMsgFormato(oComunicacionCFG.FormatoSalida)
+        iiMinutosDuplicado.Value = oComunicacionCFG.MinutosDuplicado
+        chkFTP.Checked = oComunicacionCFG.EnvioFTP = tSI
+        txtServerFTP.Text = oComunicacionCFG.ServerFTP
+        txtPuertoFTP.Text = oComunicacionCFG.PuertoFTP
+        txtUsuarioFTP.Text = oComunicacionCFG.UsuarioFTP
+        txtClaveFTP.Text = oComunicacionCFG.ClaveFTP
+
+        txtBusqueda.Text = oAsistenciaCFG.ExtensionBusqueda
+        txtDigitosLegajo.Text = oAsistenciaCFG.DigitosLegajo
+        chkNocturnas.Checked = oAsistenciaCFG.Nocturnas
+        chkNocturnasDiscriminar.Checked = oAsistenciaCFG.NocturnasDiscriminar
+        txtNocturnasDesde.Text = fHoraIntStr(oAsistenciaCFG.NocturnasDesde)
+        txtNocturnasHasta.Text = fHoraIntStr(oAsistenciaCFG.NocturnasHasta)
+        pCargarCombo("select con_etiqueta as descripcion from conceptos where con_seleccionable = 'S' order by con_etiqueta", cbSabadoInglesConcepto, oCNX)
+        cbSabadoInglesConcepto.Text = "" & fValorCFG("select con_etiqueta from conceptos where idconcepto = ?", oAsistenciaCFG.SabadoInglesConcepto)
+        txtSabadoInglesInicio.Text = fHoraIntStr(oAsistenciaCFG.SabadoInglesInicio)
+        txtExtrasMaximo.Text = fHoraIntStr(oAsistenciaCFG.ExtrasMaximo)
+        txtExtrasMinimo.Text = fHoraIntStr(oAsistenciaCFG.ExtrasMinimo)
+        txtArchivoSSJJ.Text = oAsistenciaCFG.ArchivoSSJJ
+        txtHorasFijas.Text = fHoraIntStr(oAsistenciaCFG.HorasFijas)
+        chkProcesoAutomatico.Checked = oAsistenciaCFG.ProcesoAutomatico
+        txtAutomaticoDesde.Text = fHoraIntStr(oAsistenciaCFG.ProcesoAutomaticoDesde)
+        txtAutomaticoHasta.Text = fHoraIntStr(oAsistenciaCFG.ProcesoAutomaticoHasta)
+        cbAutomaticoFrecuenciaTipo.Text = oAsistenciaCFG.ProcesoAutomaticoFrecuenciaTipo
+        txtAutomaticoFrecuenciaCantidad.Text = oAsistenciaCFG.ProcesoAutomaticoFrecuenciaCantidad
+        chkLeerReloj.Checked = oAsistenciaCFG.LeerRelojAlProcesar = tSI
+        chkEventosZK.Checked = oAsistenciaCFG.CualquierEventoZK
+
+        txtTimeOut.Text = oAccesosCFG.TimeOut
+        txtReintentos.Text = oAccesosCFG.Reintentos
+        chkDuplicadas.Checked = oAccesosCFG.Duplicadas
+        chkFechaHora.Checked = oAccesosCFG.ActualizarFechaHora
+        txtDiferenciaHora.Text = oAccesosCFG.DiferenciaMinutos
+        chkEnvioMail.Checked = oAccesosCFG.EnvioMail
+        chkEnvioSC.Checked = oAccesosCFG.EnvioATSC
+        chkEnvioFH.Checked = oAccesosCFG.EnvioATFH
+        chkEnvioRE.Checked = oAccesosCFG.EnvioATRE
+        txtCantidadETSC.Text = oAccesosCFG.CantidadETSC
+        txtCantidadETFH.Text = oAccesosCFG.CantidadETFH
+        txtCantidadETRE.Text = oAccesosCFG.CantidadETRE
+        txtRemitente.Text = oAccesosCFG.Remitente
+        txtDestinatario.Text = oAccesosCFG.Destinatario
+        chkMailVisitado.Checked = oAccesosCFG.EnviarMailVisitado
+        chkImprimirCredencialVisita.Checked = oAccesosCFG.ImprimirCredencialVisita
+        txtAccDigitosLegajo.Text = oAsistenciaCFG.DigitosLegajo
+    End Sub
+
+    ''' <summary>
+    ''' Saves the attendance and processing panels into cfgAsistencia. bMostrarResultado shows
+    ''' the outcome; bAuditar writes the before and after values to the audit.
+    ''' </summary>
+    Public Sub pGrabarAsistenciaCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
+        Dim oCmd As New OleDb.OleDbCommand
+        Dim oAuditoria As New cAuditoria
+
+        oAuditoria.Usuario = oUsuarioLogueado.id
+        oAuditoria.Fecha = Now
+        oAuditoria.Funcion = "CFG Asistencia"
+        oAuditoria.Antes = fTextoAsistenciaCFG()
+
+        oAsistenciaCFG.ExtensionBusqueda = Val(txtBusqueda.Text)
+        oAsistenciaCFG.DigitosLegajo = Val(txtDigitosLegajo.Text)
+        oAsistenciaCFG.Nocturnas = chkNocturnas.Checked
+        oAsistenciaCFG.NocturnasDiscriminar = chkNocturnasDiscriminar.Checked
+        oAsistenciaCFG.NocturnasDesde = fHoraStrInt(txtNocturnasDesde.Text)
+        oAsistenciaCFG.NocturnasHasta = fHoraStrInt(txtNocturnasHasta.Text)
+        oAsistenciaCFG.SabadoInglesConcepto = If(fValorCFG("select idconcepto from conceptos where con_etiqueta = ?", cbSabadoInglesConcepto.Text), -1)
+        oAsistenciaCFG.SabadoInglesInicio = fHoraStrInt(txtSabadoInglesInicio.Text)
+        oAsistenciaCFG.ExtrasMaximo = fHoraStrInt(txtExtrasMaximo.Text)
+        oAsistenciaCFG.ExtrasMinimo = fHoraStrInt(txtExtrasMinimo.Text)
+        oAsistenciaCFG.ArchivoSSJJ = txtArchivoSSJJ.Text
+        oAsistenciaCFG.HorasFijas = fHoraStrInt(txtHorasFijas.Text)
+        oAsistenciaCFG.ProcesoAutomatico = chkProcesoAutomatico.Checked
+        oAsistenciaCFG.ProcesoAutomaticoDesde = fHoraStrInt(txtAutomaticoDesde.Text)
+        oAsistenciaCFG.ProcesoAutomaticoHasta = fHoraStrInt(txtAutomaticoHasta.Text)
+        oAsistenciaCFG.ProcesoAutomaticoFrecuenciaTipo = cbAutomaticoFrecuenciaTipo.Text
+        oAsistenciaCFG.ProcesoAutomaticoFrecuenciaCantidad = Val(txtAutomaticoFrecuenciaCantidad.Text)
+        oAsistenciaCFG.LeerRelojAlProcesar = If(chkLeerReloj.Checked, tSI, tNO)
+        oAsistenciaCFG.CualquierEventoZK = chkEventosZK.Checked
+        oAuditoria.Despues = fTextoAsistenciaCFG()
+
+        Try
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+            oCmd.Connection = oCNX
+            oCmd.CommandText = "update cfgAsistencia set asis_extension_busqueda = ?, asis_digitos_legajo = ?, asis_nocturnas = ?, asis_nocturnas_discriminar = ?, " &
+                "asis_nocturnas_desde = ?, asis_nocturnas_hasta = ?, asis_sabado_ingles_concepto = ?, asis_sabado_ingles_inicio = ?, asis_extras_maximo = ?, " &
+                "asis_extras_minimo = ?, asis_archivo_ssjj = ?, asis_horasFijas = ?, asis_proceso_automatico = ?, asis_proceso_automatico_desde = ?, " &
+                "asis_proceso_automatico_hasta = ?, asis_proceso_automatico_frecuencia_tipo = ?, asis_proceso_automatico_frecuencia_cantidad = ?, " &
+                "asis_leer_reloj_al_procesar = ?, asis_cualquierEventoZK = ?"
+            With oAsistenciaCFG
+                For Each valor As Object In New Object() {.ExtensionBusqueda, .DigitosLegajo, If(.Nocturnas, tSI, tNO), If(.NocturnasDiscriminar, tSI, tNO),
+                        .NocturnasDesde, .NocturnasHasta, .SabadoInglesConcepto, .SabadoInglesInicio, .ExtrasMaximo, .ExtrasMinimo, If(.ArchivoSSJJ, ""),
+                        .HorasFijas, If(.ProcesoAutomatico, tSI, tNO), .ProcesoAutomaticoDesde, .ProcesoAutomaticoHasta, .ProcesoAutomaticoFrecuenciaTipo,
+                        .ProcesoAutomaticoFrecuenciaCantidad, .LeerRelojAlProcesar, .CualquierEventoZK}
+                    oCmd.Parameters.AddWithValue("?", valor)
+                Next
+            End With
+            oCmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de asistencia", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
+
+        If bAuditar Then fGrabarAuditoria(oAuditoria, oCNX, "pGrabarAsistenciaCFG")
+        oAsistenciaCFG.Cambio = False
+        oAsistenciaCFG.CambioLegajos = False
+        If bMostrarResultado Then MessageBox.Show("Grabacion de parametros de asistencia exitosa.", "Grabacion parametros de asistencia", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Function fTextoAsistenciaCFG() As String
+        With oAsistenciaCFG
+            Return "Busq: " & .ExtensionBusqueda & "; DigLeg: " & .DigitosLegajo & "; Noc: " & .Nocturnas & "; NocDis: " & .NocturnasDiscriminar &
+                "; NocD: " & .NocturnasDesde & "; NocH: " & .NocturnasHasta & "; SICpto: " & .SabadoInglesConcepto & "; SIIni: " & .SabadoInglesInicio &
+                "; ExMax: " & .ExtrasMaximo & "; ExMin: " & .ExtrasMinimo & "; SSJJ: " & .ArchivoSSJJ & "; HsFij: " & .HorasFijas &
+                "; ProcAut: " & .ProcesoAutomatico & "; PAD: " & .ProcesoAutomaticoDesde & "; PAH: " & .ProcesoAutomaticoHasta &
+                "; PAFr: " & .ProcesoAutomaticoFrecuenciaCantidad & " " & .ProcesoAutomaticoFrecuenciaTipo & "; LeerRel: " & .LeerRelojAlProcesar & "; EvtZK: " & .CualquierEventoZK
+        End With
+    End Function
+
+    Private Function fLeerFilaCFG(ByVal sTabla As String, ByVal cnx As OleDb.OleDbConnection) As OleDb.OleDbDataReader
+        Dim oCmd As New OleDb.OleDbCommand("select * from " & sTabla, cnx)
+        Return oCmd.ExecuteReader
+    End Function
+
+    Private Function fCampoCFG(ByVal dr As OleDb.OleDbDataReader, ByVal sCampo As String, ByVal vDefecto As Object) As Object
+        If IsDBNull(dr(sCampo)) Then Return vDefecto
+        Return dr(sCampo)
+    End Function
+
+    ''' <summary>First column of the first row of sSql run with one value, or Nothing.</summary>
+    Private Function fValorCFG(ByVal sSql As String, ByVal valor As Object) As Object
+        Dim oCmd As New OleDb.OleDbCommand(sSql, oCNX)
+        oCmd.Parameters.AddWithValue("?", valor)
+        Dim vResultado As Object = oCmd.ExecuteScalar
+        If IsDBNull(vResultado) Then Return Nothing
+        Return vResultado
+    End Function
+
+    ''' <summary>
+    ''' Makes the file of a saved template for the automatic sending and returns its path, or ""
+    ''' when no file is made. The export to payroll (SSJJ) writes its file through
+    ''' FormReportesAsis.pExpoSSJJ over the results of the template's dates; the dates are the
+    ''' yyyyMMdd texts set by timerReportes_Tick and go into the select as digits only.
+    ''' </summary>
+    Private Function pGenerarReporte(ByVal oPlantilla As cFiltroReporte, ByVal cnx As OleDb.OleDbConnection) As String
+        If oPlantilla.TipoReporte <> tSSJJ OrElse Not oPlantilla.ExpoArchivo OrElse oPlantilla.ArchivoExpo = "" Then Return ""
+        If IO.File.Exists(oPlantilla.ArchivoExpo) Then IO.File.Delete(oPlantilla.ArchivoExpo)
+        FormReportesAsis.pExpoSSJJ("select * from ((((resultados r inner join personas p on r.res_idpersona = p.idpersona)" &
+            " left join categorias c on p.per_categoria = c.idcategoria) left join agrupacion1 a1 on p.per_agrupacion1 = a1.idagrupacion1)" &
+            " left join agrupacion2 a2 on p.per_agrupacion2 = a2.idagrupacion2) left join agrupacion3 a3 on p.per_agrupacion3 = a3.idagrupacion3" &
+            " where r.res_fecha >= '" & Format(CLng(oPlantilla.Desde), "00000000") & "' and r.res_fecha <= '" & Format(CLng(oPlantilla.Hasta), "00000000") & "'", oPlantilla, cnx)
+        If IO.File.Exists(oPlantilla.ArchivoExpo) Then Return oPlantilla.ArchivoExpo
+        Return ""
+    End Function
+
 End Class

@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports ADODB
 
-Module modProsesamiento
+Partial Module modProsesamiento
 
 
     ''' <summary>

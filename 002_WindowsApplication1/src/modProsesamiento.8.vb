@@ -1,6 +1,6 @@
 Imports System.Math
 Imports System.Data.OleDb
-Module modProsesamiento
+Partial Module modProsesamiento
 
     ''' <summary>
     ''' Rebuilds stored daily results for the range in pReproceso. The flags choose what is kept:

@@ -567,7 +567,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property jallania_logo() As System.Drawing.Bitmap
+        Friend ReadOnly Property f22net_logo() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("jallania-logo", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)

@@ -1,5 +1,0 @@
-Partial Class FormReportesAsis
-    Inherits System.Windows.Forms.Form
-
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class formConceptos
-    Inherits System.Windows.Forms.Form
-
-End Class

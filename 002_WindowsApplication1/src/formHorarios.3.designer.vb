@@ -1,4 +1,0 @@
-Partial Class formHorarios
-    Inherits System.Windows.Forms.Form
-
-End Class

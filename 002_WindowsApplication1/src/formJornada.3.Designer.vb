@@ -1,4 +1,0 @@
-Partial Class formJornada
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class formMMD
-    Inherits System.Windows.Forms.Form
-
-End Class

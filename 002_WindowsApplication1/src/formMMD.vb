@@ -1,5 +1,0 @@
-Partial Public Class formMMD
-
-    Inherits System.Windows.Forms.Form
-
-End Class

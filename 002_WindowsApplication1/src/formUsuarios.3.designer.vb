@@ -1,4 +1,0 @@
-Partial Class formUsuarios
-    Inherits System.Windows.Forms.Form
-
-End Class

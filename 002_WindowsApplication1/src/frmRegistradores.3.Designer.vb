@@ -1,4 +1,0 @@
-Partial Class frmRegistradores
-    Inherits System.Windows.Forms.Form
-
-End Class
