@@ -470,79 +470,79 @@ Partial Class frmPrincipal
         Me.Panel5.Size = New System.Drawing.Size(1087, 145)
         Me.Panel5.TabIndex = 2
         'lblSincroProxima
-        Me.lblSincroProxima.Location = New System.Drawing.Point(700, 60)
+        Me.lblSincroProxima.Location = New System.Drawing.Point(700, 52)
         Me.lblSincroProxima.Margin = New System.Windows.Forms.Padding(4)
         Me.lblSincroProxima.Name = "lblSincroProxima"
         Me.lblSincroProxima.Size = New System.Drawing.Size(370, 20)
         Me.lblSincroProxima.TabIndex = 14
         'lblSincroUltimaFecha
-        Me.lblSincroUltimaFecha.Location = New System.Drawing.Point(700, 36)
+        Me.lblSincroUltimaFecha.Location = New System.Drawing.Point(700, 30)
         Me.lblSincroUltimaFecha.Margin = New System.Windows.Forms.Padding(4)
         Me.lblSincroUltimaFecha.Name = "lblSincroUltimaFecha"
         Me.lblSincroUltimaFecha.Size = New System.Drawing.Size(370, 20)
         Me.lblSincroUltimaFecha.TabIndex = 13
         'lblVencimiento
-        Me.lblVencimiento.Location = New System.Drawing.Point(10, 84)
+        Me.lblVencimiento.Location = New System.Drawing.Point(10, 74)
         Me.lblVencimiento.Margin = New System.Windows.Forms.Padding(4)
         Me.lblVencimiento.Name = "lblVencimiento"
         Me.lblVencimiento.Size = New System.Drawing.Size(1060, 20)
         Me.lblVencimiento.TabIndex = 12
         'lblComFin
-        Me.lblComFin.Location = New System.Drawing.Point(460, 60)
+        Me.lblComFin.Location = New System.Drawing.Point(460, 52)
         Me.lblComFin.Margin = New System.Windows.Forms.Padding(4)
         Me.lblComFin.Name = "lblComFin"
         Me.lblComFin.Size = New System.Drawing.Size(230, 20)
         Me.lblComFin.TabIndex = 11
         'lblComComienzo
-        Me.lblComComienzo.Location = New System.Drawing.Point(460, 36)
+        Me.lblComComienzo.Location = New System.Drawing.Point(460, 30)
         Me.lblComComienzo.Margin = New System.Windows.Forms.Padding(4)
         Me.lblComComienzo.Name = "lblComComienzo"
         Me.lblComComienzo.Size = New System.Drawing.Size(230, 20)
         Me.lblComComienzo.TabIndex = 10
         'lblComInfo
-        Me.lblComInfo.Location = New System.Drawing.Point(10, 60)
+        Me.lblComInfo.Location = New System.Drawing.Point(10, 52)
         Me.lblComInfo.Margin = New System.Windows.Forms.Padding(4)
         Me.lblComInfo.Name = "lblComInfo"
         Me.lblComInfo.Size = New System.Drawing.Size(440, 20)
         Me.lblComInfo.TabIndex = 9
         'lblComEstado
-        Me.lblComEstado.Location = New System.Drawing.Point(10, 36)
+        Me.lblComEstado.Location = New System.Drawing.Point(10, 30)
         Me.lblComEstado.Margin = New System.Windows.Forms.Padding(4)
         Me.lblComEstado.Name = "lblComEstado"
         Me.lblComEstado.Size = New System.Drawing.Size(440, 20)
         Me.lblComEstado.TabIndex = 8
         'lblInfo
-        Me.lblInfo.Location = New System.Drawing.Point(460, 12)
+        Me.lblInfo.Location = New System.Drawing.Point(460, 8)
         Me.lblInfo.Margin = New System.Windows.Forms.Padding(4)
         Me.lblInfo.Name = "lblInfo"
         Me.lblInfo.Size = New System.Drawing.Size(610, 20)
         Me.lblInfo.TabIndex = 7
         'lblIncrozk
-        Me.lblIncrozk.Location = New System.Drawing.Point(700, 84)
+        Me.lblIncrozk.Location = New System.Drawing.Point(700, 74)
         Me.lblIncrozk.Margin = New System.Windows.Forms.Padding(4)
         Me.lblIncrozk.Name = "lblIncrozk"
         Me.lblIncrozk.Size = New System.Drawing.Size(370, 20)
         Me.lblIncrozk.TabIndex = 6
         'lblStart
-        Me.lblStart.Location = New System.Drawing.Point(200, 12)
+        Me.lblStart.Location = New System.Drawing.Point(200, 8)
         Me.lblStart.Margin = New System.Windows.Forms.Padding(4)
         Me.lblStart.Name = "lblStart"
         Me.lblStart.Size = New System.Drawing.Size(120, 20)
         Me.lblStart.TabIndex = 5
         'lblEnd
-        Me.lblEnd.Location = New System.Drawing.Point(330, 12)
+        Me.lblEnd.Location = New System.Drawing.Point(330, 8)
         Me.lblEnd.Margin = New System.Windows.Forms.Padding(4)
         Me.lblEnd.Name = "lblEnd"
         Me.lblEnd.Size = New System.Drawing.Size(120, 20)
         Me.lblEnd.TabIndex = 4
         'lblProcesando
-        Me.lblProcesando.Location = New System.Drawing.Point(40, 12)
+        Me.lblProcesando.Location = New System.Drawing.Point(40, 8)
         Me.lblProcesando.Margin = New System.Windows.Forms.Padding(4)
         Me.lblProcesando.Name = "lblProcesando"
         Me.lblProcesando.Size = New System.Drawing.Size(150, 20)
         Me.lblProcesando.TabIndex = 3
         'pbProcesando
-        Me.pbProcesando.Location = New System.Drawing.Point(10, 10)
+        Me.pbProcesando.Location = New System.Drawing.Point(10, 6)
         Me.pbProcesando.Margin = New System.Windows.Forms.Padding(4)
         Me.pbProcesando.Name = "pbProcesando"
         Me.pbProcesando.Size = New System.Drawing.Size(24, 24)
@@ -550,7 +550,7 @@ Partial Class frmPrincipal
         Me.pbProcesando.TabStop = False
         Me.pbProcesando.Visible = False
         'lblUsuario
-        Me.lblUsuario.Location = New System.Drawing.Point(10, 108)
+        Me.lblUsuario.Location = New System.Drawing.Point(10, 96)
         Me.lblUsuario.Margin = New System.Windows.Forms.Padding(4)
         Me.lblUsuario.Name = "lblUsuario"
         Me.lblUsuario.Size = New System.Drawing.Size(440, 20)

@@ -49,122 +49,107 @@ Partial Public Class frmPrincipal
     ''' </summary>
     Public Sub pLeerCFG(ByVal cnx As OleDb.OleDbConnection, ByVal bSistema As Boolean, ByVal bComunicacion As Boolean, ByVal bAsistencia As Boolean,
                         ByVal bAccesos As Boolean, ByVal bSincro As Boolean, ByVal bMostrar As Boolean)
-        Dim dr As OleDb.OleDbDataReader
+        Dim fila As DataRow
         Try
             If cnx.State = ConnectionState.Closed Then cnx.Open()
             If bSistema Then
-                dr = fLeerFilaCFG("cfgGeneral", cnx)
-                If dr.Read Then
-                    oSistemaCFG.Empresa = fCampoCFG(dr, "empresa", "")
-                    oSistemaCFG.CUIT = fCampoCFG(dr, "cuit", "")
-                    oSistemaCFG.Agrupacion1 = fCampoCFG(dr, "agrupacion1", "")
-                    oSistemaCFG.Agrupacion2 = fCampoCFG(dr, "agrupacion2", "")
-                    oSistemaCFG.Agrupacion3 = fCampoCFG(dr, "agrupacion3", "")
-                    oSistemaCFG.depurarDias = fCampoCFG(dr, "diasDepuracion", 30)
-                    oSistemaCFG.depurarLogs = fCampoCFG(dr, "depurarLogs", False)
-                    oSistemaCFG.SincronizarAtt = fCampoCFG(dr, "SincronizarAtt", False)
-                    oSistemaCFG.DirbaseDatosAtt = fCampoCFG(dr, "DirBDAtt", "")
-                End If
-                dr.Close()
+                fila = fLeerFilaCFG("cfgGeneral", cnx)
+                oSistemaCFG.Empresa = fCampoCFG(fila, "empresa", "")
+                oSistemaCFG.CUIT = fCampoCFG(fila, "cuit", "")
+                oSistemaCFG.Agrupacion1 = fCampoCFG(fila, "agrupacion1", "")
+                oSistemaCFG.Agrupacion2 = fCampoCFG(fila, "agrupacion2", "")
+                oSistemaCFG.Agrupacion3 = fCampoCFG(fila, "agrupacion3", "")
+                oSistemaCFG.depurarDias = fCampoCFG(fila, "diasDepuracion", 30)
+                oSistemaCFG.depurarLogs = fCampoCFG(fila, "depurarLogs", False)
+                oSistemaCFG.SincronizarAtt = fCampoCFG(fila, "SincronizarAtt", False)
+                oSistemaCFG.DirbaseDatosAtt = fCampoCFG(fila, "DirBDAtt", "")
             End If
             If bComunicacion Then
-                dr = fLeerFilaCFG("cfgComunicacion", cnx)
-                If dr.Read Then
-                    oComunicacionCFG.Inicio = fCampoCFG(dr, "com_inicio", "00:00")
-                    oComunicacionCFG.Fin = fCampoCFG(dr, "com_fin", "23:59")
-                    oComunicacionCFG.FrecuenciaTipo = fCampoCFG(dr, "com_frecuencia_tipo", tMIN)
-                    oComunicacionCFG.FrecuenciaCantidad = fCampoCFG(dr, "com_frecuencia_cantidad", 0)
-                    oComunicacionCFG.Automatico = fCampoCFG(dr, "com_automatico", tNO) = tSI
-                    oComunicacionCFG.Borrar = fCampoCFG(dr, "com_borrar", tNO) = tSI
-                    oComunicacionCFG.ActualizarFechaHora = fCampoCFG(dr, "com_actualizar_fecha_hora", tNO) = tSI
-                    oComunicacionCFG.ArchivoLectura = fCampoCFG(dr, "com_archivo_lectura", "")
-                    oComunicacionCFG.FormatoArchivoLectura = fCampoCFG(dr, "com_formato_archivo_lectura", frmCRONOS)
-                    oComunicacionCFG.MinutosDuplicado = fCampoCFG(dr, "com_minutos_duplicado", 0)
-                    oComunicacionCFG.Estacion = fCampoCFG(dr, "com_estacion", 0)
-                    oComunicacionCFG.ComunicacionEnEjecucion = fCampoCFG(dr, "com_comunicacion_en_ejecucion", False)
-                    oComunicacionCFG.EnvioFTP = fCampoCFG(dr, "com_ftp", tNO)
-                    oComunicacionCFG.ServerFTP = fCampoCFG(dr, "com_ftp_server", "")
-                    oComunicacionCFG.PuertoFTP = fCampoCFG(dr, "com_ftp_puerto", 21)
-                    oComunicacionCFG.UsuarioFTP = fCampoCFG(dr, "com_ftp_usuario", "")
-                    oComunicacionCFG.ClaveFTP = fCampoCFG(dr, "com_ftp_clave", "")
-                    oComunicacionCFG.FormatoSalida = fCampoCFG(dr, "com_formato_salida", frmCRONOS)
-                End If
-                dr.Close()
+                fila = fLeerFilaCFG("cfgComunicacion", cnx)
+                oComunicacionCFG.Inicio = fCampoCFG(fila, "com_inicio", "00:00")
+                oComunicacionCFG.Fin = fCampoCFG(fila, "com_fin", "23:59")
+                oComunicacionCFG.FrecuenciaTipo = fCampoCFG(fila, "com_frecuencia_tipo", tMIN)
+                oComunicacionCFG.FrecuenciaCantidad = fCampoCFG(fila, "com_frecuencia_cantidad", 0)
+                oComunicacionCFG.Automatico = fCampoCFG(fila, "com_automatico", tNO) = tSI
+                oComunicacionCFG.Borrar = fCampoCFG(fila, "com_borrar", tNO) = tSI
+                oComunicacionCFG.ActualizarFechaHora = fCampoCFG(fila, "com_actualizar_fecha_hora", tNO) = tSI
+                oComunicacionCFG.ArchivoLectura = fCampoCFG(fila, "com_archivo_lectura", "")
+                oComunicacionCFG.FormatoArchivoLectura = fCampoCFG(fila, "com_formato_archivo_lectura", frmCRONOS)
+                oComunicacionCFG.MinutosDuplicado = fCampoCFG(fila, "com_minutos_duplicado", 0)
+                oComunicacionCFG.Estacion = fCampoCFG(fila, "com_estacion", 0)
+                oComunicacionCFG.ComunicacionEnEjecucion = fCampoCFG(fila, "com_comunicacion_en_ejecucion", False)
+                oComunicacionCFG.EnvioFTP = fCampoCFG(fila, "com_ftp", tNO)
+                oComunicacionCFG.ServerFTP = fCampoCFG(fila, "com_ftp_server", "")
+                oComunicacionCFG.PuertoFTP = fCampoCFG(fila, "com_ftp_puerto", 21)
+                oComunicacionCFG.UsuarioFTP = fCampoCFG(fila, "com_ftp_usuario", "")
+                oComunicacionCFG.ClaveFTP = fCampoCFG(fila, "com_ftp_clave", "")
+                oComunicacionCFG.FormatoSalida = fCampoCFG(fila, "com_formato_salida", frmCRONOS)
             End If
             If bAsistencia Then
-                dr = fLeerFilaCFG("cfgAsistencia", cnx)
-                If dr.Read Then
-                    oAsistenciaCFG.ExtensionBusqueda = fCampoCFG(dr, "asis_extension_busqueda", 0)
-                    oAsistenciaCFG.DigitosLegajo = fCampoCFG(dr, "asis_digitos_legajo", 0)
-                    oAsistenciaCFG.Nocturnas = fCampoCFG(dr, "asis_nocturnas", tNO) = tSI
-                    oAsistenciaCFG.NocturnasDiscriminar = fCampoCFG(dr, "asis_nocturnas_discriminar", tNO) = tSI
-                    oAsistenciaCFG.NocturnasDesde = fCampoCFG(dr, "asis_nocturnas_desde", -9999)
-                    oAsistenciaCFG.NocturnasHasta = fCampoCFG(dr, "asis_nocturnas_hasta", -9999)
-                    oAsistenciaCFG.SabadoInglesConcepto = fCampoCFG(dr, "asis_sabado_ingles_concepto", -1)
-                    oAsistenciaCFG.SabadoInglesInicio = fCampoCFG(dr, "asis_sabado_ingles_inicio", -9999)
-                    oAsistenciaCFG.ProcesoAutomatico = fCampoCFG(dr, "asis_proceso_automatico", tNO) = tSI
-                    oAsistenciaCFG.ProcesoAutomaticoDesde = fCampoCFG(dr, "asis_proceso_automatico_desde", -9999)
-                    oAsistenciaCFG.ProcesoAutomaticoHasta = fCampoCFG(dr, "asis_proceso_automatico_hasta", -9999)
-                    oAsistenciaCFG.ProcesoAutomaticoFrecuenciaTipo = fCampoCFG(dr, "asis_proceso_automatico_frecuencia_tipo", fMsgFrecuenciaTipo(tMIN))
-                    oAsistenciaCFG.ProcesoAutomaticoFrecuenciaCantidad = fCampoCFG(dr, "asis_proceso_automatico_frecuencia_cantidad", 0)
-                    oAsistenciaCFG.ProcesoEnEjecucion = fCampoCFG(dr, "asis_proceso_en_ejecucion", tNO) = tSI
-                    oAsistenciaCFG.ExtrasMaximo = fCampoCFG(dr, "asis_extras_maximo", -9999)
-                    oAsistenciaCFG.ExtrasMinimo = fCampoCFG(dr, "asis_extras_minimo", -9999)
-                    oAsistenciaCFG.ArchivoSSJJ = fCampoCFG(dr, "asis_archivo_ssjj", "")
-                    oAsistenciaCFG.LeerRelojAlProcesar = fCampoCFG(dr, "asis_leer_reloj_al_procesar", tNO)
-                    oAsistenciaCFG.CualquierEventoZK = fCampoCFG(dr, "asis_cualquierEventoZK", False)
-                    oAsistenciaCFG.HorasFijas = fCampoCFG(dr, "asis_horasFijas", -9999)
-                End If
-                dr.Close()
+                fila = fLeerFilaCFG("cfgAsistencia", cnx)
+                oAsistenciaCFG.ExtensionBusqueda = fCampoCFG(fila, "asis_extension_busqueda", 0)
+                oAsistenciaCFG.DigitosLegajo = fCampoCFG(fila, "asis_digitos_legajo", 0)
+                oAsistenciaCFG.Nocturnas = fCampoCFG(fila, "asis_nocturnas", tNO) = tSI
+                oAsistenciaCFG.NocturnasDiscriminar = fCampoCFG(fila, "asis_nocturnas_discriminar", tNO) = tSI
+                oAsistenciaCFG.NocturnasDesde = fCampoCFG(fila, "asis_nocturnas_desde", -9999)
+                oAsistenciaCFG.NocturnasHasta = fCampoCFG(fila, "asis_nocturnas_hasta", -9999)
+                oAsistenciaCFG.SabadoInglesConcepto = fCampoCFG(fila, "asis_sabado_ingles_concepto", -1)
+                oAsistenciaCFG.SabadoInglesInicio = fCampoCFG(fila, "asis_sabado_ingles_inicio", -9999)
+                oAsistenciaCFG.ProcesoAutomatico = fCampoCFG(fila, "asis_proceso_automatico", tNO) = tSI
+                oAsistenciaCFG.ProcesoAutomaticoDesde = fCampoCFG(fila, "asis_proceso_automatico_desde", -9999)
+                oAsistenciaCFG.ProcesoAutomaticoHasta = fCampoCFG(fila, "asis_proceso_automatico_hasta", -9999)
+                oAsistenciaCFG.ProcesoAutomaticoFrecuenciaTipo = fCampoCFG(fila, "asis_proceso_automatico_frecuencia_tipo", fMsgFrecuenciaTipo(tMIN))
+                oAsistenciaCFG.ProcesoAutomaticoFrecuenciaCantidad = fCampoCFG(fila, "asis_proceso_automatico_frecuencia_cantidad", 0)
+                oAsistenciaCFG.ProcesoEnEjecucion = fCampoCFG(fila, "asis_proceso_en_ejecucion", tNO) = tSI
+                oAsistenciaCFG.ExtrasMaximo = fCampoCFG(fila, "asis_extras_maximo", -9999)
+                oAsistenciaCFG.ExtrasMinimo = fCampoCFG(fila, "asis_extras_minimo", -9999)
+                oAsistenciaCFG.ArchivoSSJJ = fCampoCFG(fila, "asis_archivo_ssjj", "")
+                oAsistenciaCFG.LeerRelojAlProcesar = fCampoCFG(fila, "asis_leer_reloj_al_procesar", tNO)
+                oAsistenciaCFG.CualquierEventoZK = fCampoCFG(fila, "asis_cualquierEventoZK", False)
+                oAsistenciaCFG.HorasFijas = fCampoCFG(fila, "asis_horasFijas", -9999)
             End If
             If bAccesos Then
                 oAccesosCFG.Inicializar()
-                dr = fLeerFilaCFG("cfgAccesos", cnx)
-                If dr.Read Then
-                    oAccesosCFG.TimeOut = fCampoCFG(dr, "acc_timeout", oAccesosCFG.TimeOut)
-                    oAccesosCFG.Reintentos = fCampoCFG(dr, "acc_reintentos", oAccesosCFG.Reintentos)
-                    oAccesosCFG.Duplicadas = fCampoCFG(dr, "acc_duplicadas", False)
-                    oAccesosCFG.ActualizarFechaHora = fCampoCFG(dr, "acc_sincroauto", False)
-                    oAccesosCFG.DiferenciaMinutos = fCampoCFG(dr, "acc_difmax", oAccesosCFG.DiferenciaMinutos)
-                    oAccesosCFG.ComandosLote = fCampoCFG(dr, "acc_lotecomandos", oAccesosCFG.ComandosLote)
-                    oAccesosCFG.EnvioMail = fCampoCFG(dr, "acc_mail_act", False)
-                    oAccesosCFG.EnvioATSC = fCampoCFG(dr, "acc_mail_AT_sincom", False)
-                    oAccesosCFG.EnvioATFH = fCampoCFG(dr, "acc_mail_AT_fuehor", False)
-                    oAccesosCFG.EnvioATRE = fCampoCFG(dr, "acc_mail_AT_ficerr", False)
-                    oAccesosCFG.CantidadETSC = fCampoCFG(dr, "acc_ET_sincom", oAccesosCFG.CantidadETSC)
-                    oAccesosCFG.CantidadETFH = fCampoCFG(dr, "acc_ET_fuehor", oAccesosCFG.CantidadETFH)
-                    oAccesosCFG.CantidadETRE = fCampoCFG(dr, "acc_ET_ficerr", oAccesosCFG.CantidadETRE)
-                    oAccesosCFG.SMTPServer = fCampoCFG(dr, "acc_SMTP_url", "")
-                    oAccesosCFG.SMTPPuerto = CStr(fCampoCFG(dr, "acc_SMTP_pto", oAccesosCFG.SMTPPuerto))
-                    oAccesosCFG.SMTPUsuario = fCampoCFG(dr, "acc_SMTP_usu", "")
-                    oAccesosCFG.SMTPClave = fCampoCFG(dr, "acc_SMTP_psw", "")
-                    oAccesosCFG.SMTPssl = fCampoCFG(dr, "acc_SMTP_ssl", True)
-                    oAccesosCFG.Remitente = fCampoCFG(dr, "acc_SMTP_rte", "")
-                    oAccesosCFG.Destinatario = fCampoCFG(dr, "acc_SMTP_des", "")
-                    oAccesosCFG.EnviarMailVisitado = fCampoCFG(dr, "acc_mail_visitado", False)
-                    oAccesosCFG.ImprimirCredencialVisita = fCampoCFG(dr, "acc_imprimir_credencial_visita", False)
-                    oAccesosCFG.perfilVisitas = fCampoCFG(dr, "acc_perfilVisitas", -1)
-                End If
-                dr.Close()
+                fila = fLeerFilaCFG("cfgAccesos", cnx)
+                oAccesosCFG.TimeOut = fCampoCFG(fila, "acc_timeout", oAccesosCFG.TimeOut)
+                oAccesosCFG.Reintentos = fCampoCFG(fila, "acc_reintentos", oAccesosCFG.Reintentos)
+                oAccesosCFG.Duplicadas = fCampoCFG(fila, "acc_duplicadas", False)
+                oAccesosCFG.ActualizarFechaHora = fCampoCFG(fila, "acc_sincroauto", False)
+                oAccesosCFG.DiferenciaMinutos = fCampoCFG(fila, "acc_difmax", oAccesosCFG.DiferenciaMinutos)
+                oAccesosCFG.ComandosLote = fCampoCFG(fila, "acc_lotecomandos", oAccesosCFG.ComandosLote)
+                oAccesosCFG.EnvioMail = fCampoCFG(fila, "acc_mail_act", False)
+                oAccesosCFG.EnvioATSC = fCampoCFG(fila, "acc_mail_AT_sincom", False)
+                oAccesosCFG.EnvioATFH = fCampoCFG(fila, "acc_mail_AT_fuehor", False)
+                oAccesosCFG.EnvioATRE = fCampoCFG(fila, "acc_mail_AT_ficerr", False)
+                oAccesosCFG.CantidadETSC = fCampoCFG(fila, "acc_ET_sincom", oAccesosCFG.CantidadETSC)
+                oAccesosCFG.CantidadETFH = fCampoCFG(fila, "acc_ET_fuehor", oAccesosCFG.CantidadETFH)
+                oAccesosCFG.CantidadETRE = fCampoCFG(fila, "acc_ET_ficerr", oAccesosCFG.CantidadETRE)
+                oAccesosCFG.SMTPServer = fCampoCFG(fila, "acc_SMTP_url", "")
+                oAccesosCFG.SMTPPuerto = CStr(fCampoCFG(fila, "acc_SMTP_pto", oAccesosCFG.SMTPPuerto))
+                oAccesosCFG.SMTPUsuario = fCampoCFG(fila, "acc_SMTP_usu", "")
+                oAccesosCFG.SMTPClave = fCampoCFG(fila, "acc_SMTP_psw", "")
+                oAccesosCFG.SMTPssl = fCampoCFG(fila, "acc_SMTP_ssl", True)
+                oAccesosCFG.Remitente = fCampoCFG(fila, "acc_SMTP_rte", "")
+                oAccesosCFG.Destinatario = fCampoCFG(fila, "acc_SMTP_des", "")
+                oAccesosCFG.EnviarMailVisitado = fCampoCFG(fila, "acc_mail_visitado", False)
+                oAccesosCFG.ImprimirCredencialVisita = fCampoCFG(fila, "acc_imprimir_credencial_visita", False)
+                oAccesosCFG.perfilVisitas = fCampoCFG(fila, "acc_perfilVisitas", -1)
             End If
             If bSincro Then
                 oCfgSincro.inicializar()
-                dr = fLeerFilaCFG("cfgSincroPersonas", cnx)
-                If dr.Read Then
-                    oCfgSincro.sAutomaticoActivo = fCampoCFG(dr, "sincro_automatica", tNO)
-                    oCfgSincro.iDesde = fCampoCFG(dr, "Desde", oCfgSincro.iDesde)
-                    oCfgSincro.iHasta = fCampoCFG(dr, "Hasta", oCfgSincro.iHasta)
-                    oCfgSincro.sArchivo = fCampoCFG(dr, "Archivo", "")
-                    oCfgSincro.sUltimaSincroFecha = fCampoCFG(dr, "UltimaSincroFecha", oCfgSincro.sUltimaSincroFecha)
-                    oCfgSincro.iUltimaSincroHora = fCampoCFG(dr, "UltimaSincroHora", 0)
-                    oCfgSincro.sUltimaSincroTipo = fCampoCFG(dr, "UltimaSincroTipo", oCfgSincro.sUltimaSincroTipo)
-                    oCfgSincro.idEstacion = fCampoCFG(dr, "idEstacion", oCfgSincro.idEstacion)
-                    oCfgSincro.frecuenciaTipo = fCampoCFG(dr, "frecuenciaTipo", oCfgSincro.frecuenciaTipo)
-                    oCfgSincro.frecuenciaCantidad = fCampoCFG(dr, "frecuenciaCantidad", oCfgSincro.frecuenciaCantidad)
-                    oCfgSincro.defaultAsistencia = fCampoCFG(dr, "defaultAsistencia", tNO)
-                    oCfgSincro.defaultAccesos = fCampoCFG(dr, "defaultAccesos", tNO)
-                End If
-                dr.Close()
+                fila = fLeerFilaCFG("cfgSincroPersonas", cnx)
+                oCfgSincro.sAutomaticoActivo = fCampoCFG(fila, "sincro_automatica", tNO)
+                oCfgSincro.iDesde = fCampoCFG(fila, "Desde", oCfgSincro.iDesde)
+                oCfgSincro.iHasta = fCampoCFG(fila, "Hasta", oCfgSincro.iHasta)
+                oCfgSincro.sArchivo = fCampoCFG(fila, "Archivo", "")
+                oCfgSincro.sUltimaSincroFecha = fCampoCFG(fila, "UltimaSincroFecha", oCfgSincro.sUltimaSincroFecha)
+                oCfgSincro.iUltimaSincroHora = fCampoCFG(fila, "UltimaSincroHora", 0)
+                oCfgSincro.sUltimaSincroTipo = fCampoCFG(fila, "UltimaSincroTipo", oCfgSincro.sUltimaSincroTipo)
+                oCfgSincro.idEstacion = fCampoCFG(fila, "idEstacion", oCfgSincro.idEstacion)
+                oCfgSincro.frecuenciaTipo = fCampoCFG(fila, "frecuenciaTipo", oCfgSincro.frecuenciaTipo)
+                oCfgSincro.frecuenciaCantidad = fCampoCFG(fila, "frecuenciaCantidad", oCfgSincro.frecuenciaCantidad)
+                oCfgSincro.defaultAsistencia = fCampoCFG(fila, "defaultAsistencia", tNO)
+                oCfgSincro.defaultAccesos = fCampoCFG(fila, "defaultAccesos", tNO)
             End If
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Rutina pLeerCFG", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -325,14 +310,18 @@ Partial Public Class frmPrincipal
         End With
     End Function
 
-    Private Function fLeerFilaCFG(ByVal sTabla As String, ByVal cnx As OleDb.OleDbConnection) As OleDb.OleDbDataReader
-        Dim oCmd As New OleDb.OleDbCommand("select * from " & sTabla, cnx)
-        Return oCmd.ExecuteReader
+    ''' <summary>The first row of a settings table; Nothing when the table has no row.</summary>
+    Private Function fLeerFilaCFG(ByVal sTabla As String, ByVal cnx As OleDb.OleDbConnection) As DataRow
+        Dim tabla As New DataTable
+        Call New OleDb.OleDbDataAdapter("select * from " & sTabla, cnx).Fill(tabla)
+        If tabla.Rows.Count = 0 Then Return Nothing
+        Return tabla.Rows(0)
     End Function
 
-    Private Function fCampoCFG(ByVal dr As OleDb.OleDbDataReader, ByVal sCampo As String, ByVal vDefecto As Object) As Object
-        If IsDBNull(dr(sCampo)) Then Return vDefecto
-        Return dr(sCampo)
+    ''' <summary>A setting that the table does not hold, or holds as Null, takes its default.</summary>
+    Private Function fCampoCFG(ByVal fila As DataRow, ByVal sCampo As String, ByVal vDefecto As Object) As Object
+        If fila Is Nothing OrElse Not fila.Table.Columns.Contains(sCampo) OrElse IsDBNull(fila(sCampo)) Then Return vDefecto
+        Return fila(sCampo)
     End Function
 
     ''' <summary>First column of the first row of sSql run with one value, or Nothing.</summary>
