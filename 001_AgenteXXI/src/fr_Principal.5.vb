@@ -275,7 +275,7 @@ Partial Public Class fr_Principal
     End Function
 
     Public Function AscExt(ByVal vCHAR As Char) As Byte
-        Return (Text.Encoding.GetEncoding(850).GetBytes(vCHAR)(0))
+        Return (System.Text.Encoding.GetEncoding(850).GetBytes(vCHAR)(0))
     End Function
 
     ''' <summary>

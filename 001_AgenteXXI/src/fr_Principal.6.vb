@@ -258,6 +258,7 @@ Partial Public Class fr_Principal
         Dim hayConexion As Boolean = False
         'reset sin inicializar
         comando = Chr(2) & "R" & RelAct.Nro & "C" & Chr(3)
+        comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
             MessageBox.Show("Debe detener el agente", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -307,6 +308,7 @@ Partial Public Class fr_Principal
         ' Card enable is code "5" followed by the card text and "A0". The card text is sent
         ' exactly as typed.
         comando = Chr(2) & "R" & RelAct.Nro & "5" & Me.txtTarjeta.ControlText & "A0" & Chr(3)
+        comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
             MessageBox.Show("Debe detener el agente", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -352,6 +354,7 @@ Partial Public Class fr_Principal
         Dim hayConexion As Boolean = False
         ' Card disable is code "4" followed by the card text, with no suffix.
         comando = Chr(2) & "R" & RelAct.Nro & "4" & Me.txtTarjeta.ControlText & Chr(3)
+        comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
             MessageBox.Show("Debe detener el agente", "Informacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -440,7 +443,8 @@ Partial Public Class fr_Principal
     End Sub
 
     Private Sub mnu_Iniciar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Iniciar.Click
-        IniciarCiclo()
+        ' Ciclo runs until the agent stops, so it starts once the menu has closed.
+        Me.BeginInvoke(New MethodInvoker(AddressOf IniciarCiclo))
     End Sub
 
     Private Sub mnu_Detener_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Detener.Click

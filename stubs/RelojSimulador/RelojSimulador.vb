@@ -128,8 +128,9 @@ Module RelojSimulador
                 File.WriteAllLines(Archivo, Fichadas)
                 Console.WriteLine("   Reset: registraciones y tarjetas borradas")
             Case "5"    'Alta de tarjeta: número seguido de dos caracteres de acceso
-                Tarjetas.Add(datos.Substring(0, Math.Max(datos.Length - 2, 0)))
-                Console.WriteLine("   Alta tarjeta " & Tarjetas(Tarjetas.Count - 1) & " | Tarjetas: " & String.Join(",", Tarjetas))
+                Dim tarjeta As String = datos.Substring(0, Math.Max(datos.Length - 2, 0))
+                If Not Tarjetas.Contains(tarjeta) Then Tarjetas.Add(tarjeta)
+                Console.WriteLine("   Alta tarjeta " & tarjeta & " | Tarjetas: " & String.Join(",", Tarjetas))
             Case "4"    'Baja de tarjeta
                 Tarjetas.Remove(datos)
                 Console.WriteLine("   Baja tarjeta " & datos & " | Tarjetas: " & String.Join(",", Tarjetas))

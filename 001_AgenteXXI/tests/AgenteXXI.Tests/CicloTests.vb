@@ -22,11 +22,12 @@ Public Class CicloTests
         Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
         l.Stop()
 
-        Ejecutar(base, "insert into cfgaccesos (acc_timeout, acc_reintentos, acc_duplicadas, acc_lotecomandos, acc_sincroauto, acc_difmax, acc_debug, acc_et_sincom, acc_et_fuehor, acc_et_ficerr, acc_mail_act, acc_mail_at_sincom, acc_mail_at_fuehor, acc_mail_at_ficerr, acc_smtp_url, acc_smtp_pto, acc_smtp_usu, acc_smtp_psw, acc_smtp_des, acc_smtp_rte) values (3, 1, true, 10, true, 5, false, 3, 3, 3, false, false, false, false, '', 25, '', '', '', '');" &
-            "insert into cfgcomunicacion (com_formato_salida) values ('C');" &
-            "insert into cfggeneral (diasdepuracion) values (30);" &
+        ' The schema's first-start settings, with retries, duplicate control and automatic sync; no
+        ' users, so no login is asked.
+        Ejecutar(base, "update cfgaccesos set acc_timeout = 3, acc_reintentos = 1, acc_duplicadas = true, acc_sincroauto = true, acc_difmax = 5;" &
+            "delete from usuarios;" &
             "insert into estaciones (idestacion, est_descripcion) values (1, 'Puesto 1');" &
-            "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_archivo, rel_activo, rel_estacion) values (1, '1', 'Entrada', '3', '127.0.0.1', " & puerto & ", 1, '', '9600', '" & archivo & "', true, 1);" &
+            "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_archivo, rel_activo, rel_estacion) values (1, '1', 'Entrada', '3', '127.0.0.1', " & puerto & ", 1, '', 9600, '" & archivo & "', true, 1);" &
             "insert into personas (idpersona, per_apellido, per_numero, per_tipo_persona, per_destino, per_idperfil) values (7, 'Perez', 42, 0, 0, 0), (8, 'Visita', 77, 2, 7, 3);" &
             "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj) values (3, 1);" &
             "insert into comandos (cmd_idreloj, cmd_comando, cmd_descripcion) values (1, '1512345A0', 'Alta tarjeta')")
@@ -45,6 +46,8 @@ Public Class CicloTests
             While Not salida.ToString.Contains("escuchando") AndAlso Now < espera
                 Threading.Thread.Sleep(100)
             End While
+            ' The agent reads info.cfg and writes Tareas.log beside the running program (here the
+            ' test host).
             File.WriteAllLines(Path.Combine(Application.StartupPath, "info.cfg"), {"BaseDatos=", "Estacion=1", "tipoBD=postreSQL", "servidorBD=127.0.0.1",
                                "nombreBD=" & base, "usuarioBD=asistencia", "claveBD=asistencia", "AnularINID=N"})
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-AR")
@@ -52,21 +55,30 @@ Public Class CicloTests
             Dim f = Global.AgenteXXI.My.MyProject.Forms.fr_Principal
             f.Show()
             Assert.Equal("Agente de Comunicaciones de Chekin XXI - Estación: Puesto 1", f.Text)
-            Dim detener As New Timer With {.Interval = 1}
+            ' Detener as soon as the cycle runs: it stops after the first clock.
+            Dim detener As New Timer With {.Interval = 50}
             AddHandler detener.Tick, Sub()
-                                         detener.Stop()
-                                         f.mnu_Detener.PerformClick()
+                                         If f.Iniciado Then
+                                             detener.Stop()
+                                             f.mnu_Detener.PerformClick()
+                                         End If
                                      End Sub
             detener.Start()
             f.mnu_Iniciar.PerformClick()
+            Dim limite = Now.AddSeconds(60)
+            Do
+                Application.DoEvents()
+            Loop While detener.Enabled AndAlso Now < limite
             Assert.Equal("Detenido", f.txt_InfoEstado.Text)
             f.Close()
         Finally
             sim.Kill()
+            File.Delete(Path.Combine(Application.StartupPath, "info.cfg"))
+            File.Delete(Path.Combine(Application.StartupPath, "Tareas.log"))
         End Try
 
-        Assert.Equal("20250315 510 00042 1 11 7 1, 20250315 1065 00077 1 21 8 1",
-                     Ejecutar(base, "select string_agg(fichada_fecha || ' ' || fichada_hora || ' ' || fichada_numero || ' ' || fichada_registrador || ' ' || fichada_evento || ' ' || fichada_idpersona || ' ' || fichada_idreloj, ', ' order by fichada_hora) from fichadas"))
+        Assert.Equal("20250315 510 00042 1 11 7 0 1, 20250315 1065 00077 1 21 8 7 1",
+                     Ejecutar(base, "select string_agg(concat_ws(' ', fichada_fecha, fichada_hora, fichada_numero, fichada_registrador, fichada_evento, fichada_idpersona, fichada_visitado, fichada_idreloj), ', ' order by fichada_hora) from fichadas"))
         Assert.Equal({"00042 15/03/2025 08:30 01 11", "00077 15/03/2025 17:45 01 21"}, File.ReadAllLines(archivo))
         Assert.Equal("00042 32/13/2025 08:31 01 11 *** FECHA ERRONEA ***", File.ReadAllLines(archivo & ".err")(2))
         Assert.Empty(File.ReadAllLines(registraciones))
