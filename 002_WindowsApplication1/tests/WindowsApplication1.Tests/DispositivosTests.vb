@@ -1,0 +1,91 @@
+Imports System.IO
+Imports System.Reflection
+Imports WindowsApplication1
+
+' The devices through the program's own code: each clock answers from its text file in relojes\
+' beside the tests (stubs/zkemkeeper/Reloj.vb), and the USB licence key is never present. Run
+' under xvfb-run.
+Public Class DispositivosTests
+
+    Private Shared ReadOnly Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
+
+    Private Shared Function EscribirReloj(direccion As String, ParamArray lineas() As String) As String
+        Directory.CreateDirectory(Path.Combine(Carpeta, "relojes"))
+        Directory.CreateDirectory(Path.Combine(Carpeta, "LOGS"))
+        Dim archivo As String = Path.Combine(Carpeta, "relojes", direccion & ".txt")
+        File.WriteAllLines(archivo, lineas)
+        Return archivo
+    End Function
+
+    ' FormDownload's Navegar lists the people that a ZK (TFT) clock holds, with privilege and card.
+    <Fact>
+    Public Sub NavegarListaLasPersonasDelReloj()
+        EscribirReloj("127.0.0.2", "usuario|15|JUAN PEREZ|1234|0|1|998877", "usuario|16|ANA||2|1|")
+        General.oUsuarioLogueado = New cUsuario
+        General.oRegistrador = New cRegistrador With {.IDRegistrador = 1, .Modelo = "2", .Descripcion = "Entrada", .TipoComunicacion = 1,
+            .IP = "127.0.0.2", .TCP = 4370, .Numero = "1", .Clave = "0", .Velocidad = "115200", .serie = "COM1"}
+        Using f As New FormDownload
+            GetType(FormDownload).GetMethod("btnNavegar_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+            Dim filas = f.lvPersonasNuevas.Items
+            Assert.Equal(2, filas.Count)
+            Assert.Equal({"15", "JUAN PEREZ", "Fichador", "998877"}, {filas(0).Text, filas(0).SubItems(1).Text, filas(0).SubItems(2).Text, filas(0).SubItems(3).Text})
+            Assert.Equal({"16", "ANA", "Administrador", "0"}, {filas(1).Text, filas(1).SubItems(1).Text, filas(1).SubItems(2).Text, filas(1).SubItems(3).Text})
+        End Using
+    End Sub
+
+    ' Reading the station's ZK clocks saves the records written into the clock's file, then clears
+    ' them from the clock and sets its time, as the communication settings ask.
+    <Fact>
+    Public Sub LaLecturaGrabaLasFichadasDelRelojYLoVacia()
+        Dim base As String = NuevaBase("disp_lectura")
+        Dim archivo As String = EscribirReloj("127.0.0.3", "fichada|42|2025-03-15 08:30:00|1|0", "fichada|42|2025-03-15 17:45:10|1|1")
+        Dim salida As String = Path.Combine(Path.GetTempPath(), "fichadas_" & Guid.NewGuid().ToString("N") & ".txt")
+        Ejecutar(base, "insert into personas (idpersona, per_apellido, per_numero) values (7, 'Perez', 42);" &
+            "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
+            "values (1, '1', 'Entrada', '2', '127.0.0.3', 4370, 1, 'COM1', '115200', '0', '" & salida & "', true, false, true, 1)")
+        General.oSistemaCFG = New sistemaCFG With {.tipoBD = "PostgreSQL", .serverCC = ""}
+        General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .ActualizarFechaHora = True, .FormatoSalida = "C", .EnvioFTP = "N", .MinutosDuplicado = 1}
+        ' The program's own OleDbConnection, compiled into it beside System.Data's.
+        General.oCNX = Activator.CreateInstance(GetType(General).GetField("oCNX").FieldType, "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia")
+
+        modProsesamiento.pLeerRelojes(1)
+
+        Assert.Equal(2L, CLng(Ejecutar(base, "select count(*) from fichadas where fichada_idpersona = 7 and fichada_idreloj = 1")))
+        Assert.Equal(2, File.ReadAllLines(salida).Length)
+        Dim reloj As String() = File.ReadAllLines(archivo)
+        Assert.DoesNotContain(reloj, Function(l) l.StartsWith("fichada|"))
+        Assert.Contains(reloj, Function(l) l.StartsWith("hora|" & Now.ToString("yyyy-MM-dd")))
+    End Sub
+
+    ' Without the USB key no module is enabled: the program stays the communication edition.
+    <Fact>
+    Public Sub SinLlaveNingunModuloQuedaHabilitado()
+        General.oRockey = New cLlaveProteccion
+        Assert.True(General.fControlLlave(Nothing))
+        Assert.False(General.oRockey.AsisXXI Or General.oRockey.F22net Or General.oRockey.ChekinXXI)
+        Assert.Equal(General.pOpcom, General.sPRODUCTO)
+    End Sub
+
+    ''' <summary>A database of its own, loaded from the program's schema.sql.</summary>
+    Private Shared Function NuevaBase(nombre As String) As String
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
+            c.Open()
+            For Each orden As String In {"drop database if exists " & nombre & " with (force)", "create database " & nombre}
+                Using cmd As New Npgsql.NpgsqlCommand(orden, c)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Ejecutar(nombre, File.ReadAllText(Path.Combine(Carpeta, "..", "..", "..", "..", "..", "db", "schema.sql")))
+        Return nombre
+    End Function
+
+    Private Shared Function Ejecutar(base As String, sql As String) As Object
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Username=asistencia;Password=asistencia;Database=" & base)
+            c.Open()
+            Using cmd As New Npgsql.NpgsqlCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+End Class
