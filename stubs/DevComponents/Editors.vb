@@ -1,0 +1,98 @@
+' Stands in for DevComponents DotNetBar (a commercial Windows Forms control library): the input
+' editors of DevComponents.Editors and DevComponents.Editors.DateTimeAdv. IntegerInput is a
+' NumericUpDown over the whole Integer range and DateTimeInput a DateTimePicker; their button and
+' calendar settings are kept and not drawn.
+Imports System.ComponentModel
+Imports System.Windows.Forms
+Imports DevComponents.DotNetBar
+
+Namespace DevComponents.Editors
+
+    Public Class InputButtonSettings
+        Public Property Shortcut As eShortcut
+        Public Property Visible As Boolean
+    End Class
+
+    Public Class IntegerInput
+        Inherits NumericUpDown
+
+        Public Sub New()
+            Minimum = Integer.MinValue
+            Maximum = Integer.MaxValue
+        End Sub
+
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public ReadOnly Property ButtonFreeText As New InputButtonSettings
+        Public Property ShowUpDown As Boolean
+
+        Public Shadows Property Value As Integer
+            Get
+                Return CInt(MyBase.Value)
+            End Get
+            Set(value As Integer)
+                MyBase.Value = value
+            End Set
+        End Property
+
+        Public Property MinValue As Integer
+            Get
+                Return CInt(Minimum)
+            End Get
+            Set(value As Integer)
+                Minimum = value
+            End Set
+        End Property
+
+        Public Property MaxValue As Integer
+            Get
+                Return CInt(Maximum)
+            End Get
+            Set(value As Integer)
+                Maximum = value
+            End Set
+        End Property
+
+        Public Property IsInputReadOnly As Boolean
+            Get
+                Return [ReadOnly]
+            End Get
+            Set(value As Boolean)
+                [ReadOnly] = value
+            End Set
+        End Property
+    End Class
+
+End Namespace
+
+Namespace DevComponents.Editors.DateTimeAdv
+
+    Public Class MonthCalendarItem
+        Public Property AnnuallyMarkedDates As Date()
+        Public Property MarkedDates As Date()
+        Public Property MonthlyMarkedDates As Date()
+        Public Property WeeklyMarkedDays As DayOfWeek()
+        Public Property DisplayMonth As Date
+        Public Property FirstDayOfWeek As DayOfWeek
+        Public Property ClearButtonVisible As Boolean
+        Public Property TodayButtonVisible As Boolean
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public ReadOnly Property CommandsBackgroundStyle As New ElementStyle
+        Public ReadOnly Property NavigationBackgroundStyle As New ElementStyle
+    End Class
+
+    Public Class DateTimeInput
+        Inherits DateTimePicker
+        Implements ISupportInitialize
+
+        Public ReadOnly Property BackgroundStyle As New ElementStyle
+        Public ReadOnly Property ButtonDropDown As New InputButtonSettings
+        Public ReadOnly Property MonthCalendar As New MonthCalendarItem
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+End Namespace
