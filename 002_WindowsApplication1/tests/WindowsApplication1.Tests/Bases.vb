@@ -1,0 +1,54 @@
+Imports System.IO
+Imports WindowsApplication1
+
+''' <summary>
+''' Databases of the tests' own, loaded from the program's db/schema.sql, and the program's
+''' connection (General.oCNX, the OLE DB replacement compiled into the program) pointed at one.
+''' </summary>
+Public Module Bases
+
+    Public ReadOnly Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
+
+    ''' <summary>Drops and creates the database, then loads schema.sql into it.</summary>
+    Public Function NuevaBase(nombre As String) As String
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
+            c.Open()
+            For Each orden As String In {"drop database if exists " & nombre & " with (force)", "create database " & nombre}
+                Using cmd As New Npgsql.NpgsqlCommand(orden, c)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+        Ejecutar(nombre, File.ReadAllText(Path.Combine(Carpeta, "..", "..", "..", "..", "..", "db", "schema.sql")))
+        Return nombre
+    End Function
+
+    ''' <summary>Runs SQL on the database and gives back the first value of its first row.</summary>
+    Public Function Ejecutar(base As String, sql As String) As Object
+        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Username=asistencia;Password=asistencia;Database=" & base)
+            c.Open()
+            Using cmd As New Npgsql.NpgsqlCommand(sql, c)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Sets the program's database settings to the base and opens General.oCNX with the
+    ''' connection string that frmPrincipal builds for PostgreSQL.
+    ''' </summary>
+    Public Sub Conectar(base As String)
+        If General.oSistemaCFG Is Nothing Then General.oSistemaCFG = New sistemaCFG
+        With General.oSistemaCFG
+            .tipoBD = "PostgreSQL"
+            .servidorBD = "127.0.0.1"
+            .nombreBD = base
+            .usuarioBD = "asistencia"
+            .claveBD = "asistencia"
+        End With
+        General.oCNX = Activator.CreateInstance(GetType(General).GetField("oCNX").FieldType,
+            "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia;")
+        General.oCNX.Open()
+    End Sub
+
+End Module
