@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
 Imports WindowsApplication1
 
 ''' <summary>
@@ -50,5 +52,35 @@ Public Module Bases
             "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia;")
         General.oCNX.Open()
     End Sub
+    ''' <summary>
+    ''' Runs the action (a click, a call) and answers each message box that it shows with the
+    ''' given button. Gives back "caption: text" of each box, in order.
+    ''' </summary>
+    Public Function Dialogos(accion As Action, Optional respuesta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim vistos As New List(Of String)
+        Dim abiertos As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                For Each otro As Form In Application.OpenForms
+                    Dim texto = otro.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                    If texto IsNot Nothing AndAlso Not abiertos.Contains(otro) Then
+                        vistos.Add(otro.Text & ": " & CStr(texto.GetValue(otro)))
+                        abiertos.Add(otro)
+                        otro.DialogResult = respuesta
+                        otro.Close()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        reloj.Start()
+        Try
+            accion()
+        Finally
+            reloj.Stop()
+            reloj.Dispose()
+        End Try
+        Return vistos
+    End Function
 
 End Module
