@@ -31,7 +31,18 @@ CREATE TABLE cfgasistencia (
     asis_leer_reloj_al_procesar varchar(1),
     asis_cualquiereventozk boolean,
     asis_horasfijas integer,
-    asis_digitos_legajo integer
+    asis_digitos_legajo integer,
+    asis_extension_busqueda integer,
+    asis_nocturnas varchar(1),
+    asis_nocturnas_desde integer,
+    asis_nocturnas_hasta integer,
+    asis_sabado_ingles_concepto integer,
+    asis_sabado_ingles_inicio integer,
+    asis_proceso_automatico varchar(1),
+    asis_proceso_automatico_desde integer,
+    asis_proceso_automatico_hasta integer,
+    asis_proceso_automatico_frecuencia_tipo varchar,
+    asis_proceso_automatico_frecuencia_cantidad integer
 );
 
 CREATE TABLE cfgcomunicacion (
@@ -41,7 +52,18 @@ CREATE TABLE cfgcomunicacion (
     com_ftp_usuario varchar(50),
     com_ftp_clave varchar(50),
     com_comunicacion_en_ejecucion boolean,
-    com_formato_salida varchar(1)
+    com_formato_salida varchar(1),
+    com_inicio varchar,
+    com_fin varchar,
+    com_frecuencia_tipo integer,
+    com_frecuencia_cantidad integer,
+    com_automatico varchar(1),
+    com_borrar varchar(1),
+    com_actualizar_fecha_hora varchar(1),
+    com_archivo_lectura varchar,
+    com_formato_archivo_lectura varchar,
+    com_minutos_duplicado integer,
+    com_estacion integer
 );
 
 CREATE TABLE cfgaccesos (

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Collections.Generic
 Imports System.Linq
-Imports System.Data.OleDb
 Imports WindowsApplication1
 
 ' The database that setup.sh loads from db/schema.sql, and the reportes.mdb that the build puts
@@ -15,9 +14,14 @@ Public Class SchemaTests
             " sincronizaratt",
         "cfgasistencia asis_extras_maximo asis_extras_minimo asis_proceso_en_ejecucion asis_archivo_ssjj" &
             " asis_nocturnas_discriminar asis_leer_reloj_al_procesar asis_cualquiereventozk asis_horasfijas" &
-            " asis_digitos_legajo",
+            " asis_digitos_legajo asis_extension_busqueda asis_nocturnas asis_nocturnas_desde asis_nocturnas_hasta" &
+            " asis_sabado_ingles_concepto asis_sabado_ingles_inicio asis_proceso_automatico" &
+            " asis_proceso_automatico_desde asis_proceso_automatico_hasta asis_proceso_automatico_frecuencia_tipo" &
+            " asis_proceso_automatico_frecuencia_cantidad",
         "cfgcomunicacion com_ftp com_ftp_server com_ftp_puerto com_ftp_usuario com_ftp_clave" &
-            " com_comunicacion_en_ejecucion com_formato_salida",
+            " com_comunicacion_en_ejecucion com_formato_salida com_inicio com_fin com_frecuencia_tipo" &
+            " com_frecuencia_cantidad com_automatico com_borrar com_actualizar_fecha_hora com_archivo_lectura" &
+            " com_formato_archivo_lectura com_minutos_duplicado com_estacion",
         "cfgaccesos acc_timeout acc_reintentos acc_duplicadas acc_lotecomandos acc_sincroauto acc_difmax" &
             " acc_mail_act acc_mail_at_sincom acc_mail_at_fuehor acc_mail_at_ficerr acc_smtp_url acc_smtp_pto" &
             " acc_smtp_usu acc_smtp_psw acc_smtp_rte acc_smtp_des acc_et_sincom acc_et_fuehor acc_et_ficerr acc_debug" &
@@ -134,14 +138,15 @@ Public Class SchemaTests
 
     Private Shared Function Faltantes(cadena As String, tablas As String()) As List(Of String)
         Dim faltan As New List(Of String)
-        Using cnx As New OleDbConnection(cadena)
-            For Each t As String In tablas
-                Dim nombres As String() = t.Split(" "c)
-                For i As Integer = 1 To nombres.Length - 1
-                    If Not General.fControlCampo(nombres(i), nombres(0), cnx) Then faltan.Add(nombres(0) & "." & nombres(i))
-                Next
+        ' The program's own OleDbConnection (the type of General.oCNX), compiled into it beside System.Data's.
+        Dim cnx As Object = Activator.CreateInstance(GetType(General).GetField("oCNX").FieldType, cadena)
+        For Each t As String In tablas
+            Dim nombres As String() = t.Split(" "c)
+            For i As Integer = 1 To nombres.Length - 1
+                If Not General.fControlCampo(nombres(i), nombres(0), cnx) Then faltan.Add(nombres(0) & "." & nombres(i))
             Next
-        End Using
+        Next
+        cnx.Close()
         Return faltan
     End Function
 End Class
