@@ -3,9 +3,9 @@ Imports System.Collections.Generic
 Imports System.Linq
 Imports WindowsApplication1
 
-' The database that setup.sh loads from db/schema.sql, and the reportes.mdb that the build puts
-' beside the program, hold every table that the code of the three programs names, with the
-' columns that it reads and writes. Checked with the program's own check (General.fControlCampo).
+' A database loaded from db/schema.sql, and the reportes.mdb that the build puts beside the
+' program, hold every table that the code of the three programs names, with the columns that it
+' reads and writes. Checked with the program's own check (General.fControlCampo).
 Public Class SchemaTests
 
     ' "table column column ...", gathered from the SQL and the readers of the three programs.
@@ -127,7 +127,7 @@ Public Class SchemaTests
 
     <Fact>
     Public Sub LaBaseTieneLasTablasYColumnasQueElCodigoNombra()
-        Assert.Empty(Faltantes("Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=asistencia;User ID=asistencia;password=asistencia;", Principal))
+        Assert.Empty(Faltantes("Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & NuevaBase("prueba_esquema") & ";User ID=asistencia;password=asistencia;", Principal))
     End Sub
 
     <Fact>
