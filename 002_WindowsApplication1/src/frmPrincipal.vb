@@ -235,6 +235,7 @@ Partial Public Class frmPrincipal
         txtDestinatario.Text = oAccesosCFG.Destinatario
         chkMailVisitado.Checked = oAccesosCFG.EnviarMailVisitado
         chkImprimirCredencialVisita.Checked = oAccesosCFG.ImprimirCredencialVisita
+        cbPerfilVisitas.Text = "" & fValorCFG("select per_descripcion from accesosperfiles where idperfil = ?", oAccesosCFG.perfilVisitas)
         txtAccDigitosLegajo.Text = oAsistenciaCFG.DigitosLegajo
     End Sub
 
@@ -299,6 +300,77 @@ Partial Public Class frmPrincipal
         oAsistenciaCFG.CambioLegajos = False
         If bMostrarResultado Then MessageBox.Show("Grabacion de parametros de asistencia exitosa.", "Grabacion parametros de asistencia", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
+
+    ''' <summary>
+    ''' Saves the access settings panel into cfgAccesos, and the legajo digits that it shows into
+    ''' cfgAsistencia. bMostrarResultado shows the outcome; bAuditar writes the before and after
+    ''' values to the audit.
+    ''' </summary>
+    Public Sub pGrabarAccesosCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
+        Dim oCmd As New OleDb.OleDbCommand
+        Dim oAuditoria As New cAuditoria
+
+        oAuditoria.Usuario = oUsuarioLogueado.id
+        oAuditoria.Fecha = Now
+        oAuditoria.Funcion = "CFG Accesos"
+        oAuditoria.Antes = fTextoAccesosCFG()
+
+        oAccesosCFG.TimeOut = Val(txtTimeOut.Text)
+        oAccesosCFG.Reintentos = Val(txtReintentos.Text)
+        oAccesosCFG.Duplicadas = chkDuplicadas.Checked
+        oAccesosCFG.ActualizarFechaHora = chkFechaHora.Checked
+        oAccesosCFG.DiferenciaMinutos = Val(txtDiferenciaHora.Text)
+        oAccesosCFG.EnvioMail = chkEnvioMail.Checked
+        oAccesosCFG.EnvioATSC = chkEnvioSC.Checked
+        oAccesosCFG.EnvioATFH = chkEnvioFH.Checked
+        oAccesosCFG.EnvioATRE = chkEnvioRE.Checked
+        oAccesosCFG.CantidadETSC = Val(txtCantidadETSC.Text)
+        oAccesosCFG.CantidadETFH = Val(txtCantidadETFH.Text)
+        oAccesosCFG.CantidadETRE = Val(txtCantidadETRE.Text)
+        oAccesosCFG.Remitente = txtRemitente.Text
+        oAccesosCFG.Destinatario = txtDestinatario.Text
+        oAccesosCFG.EnviarMailVisitado = chkMailVisitado.Checked
+        oAccesosCFG.ImprimirCredencialVisita = chkImprimirCredencialVisita.Checked
+        oAccesosCFG.perfilVisitas = If(fValorCFG("select idperfil from accesosperfiles where per_descripcion = ?", cbPerfilVisitas.Text), -1)
+        oAsistenciaCFG.DigitosLegajo = Val(txtAccDigitosLegajo.Text)
+        oAuditoria.Despues = fTextoAccesosCFG()
+
+        Try
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+            oCmd.Connection = oCNX
+            oCmd.CommandText = "update cfgAccesos set acc_timeout = ?, acc_reintentos = ?, acc_duplicadas = ?, acc_sincroauto = ?, acc_difmax = ?, acc_mail_act = ?, " &
+                "acc_mail_AT_sincom = ?, acc_mail_AT_fuehor = ?, acc_mail_AT_ficerr = ?, acc_ET_sincom = ?, acc_ET_fuehor = ?, acc_ET_ficerr = ?, acc_SMTP_rte = ?, " &
+                "acc_SMTP_des = ?, acc_mail_visitado = ?, acc_imprimir_credencial_visita = ?, acc_perfilVisitas = ?"
+            With oAccesosCFG
+                For Each valor As Object In New Object() {.TimeOut, .Reintentos, .Duplicadas, .ActualizarFechaHora, .DiferenciaMinutos, .EnvioMail, .EnvioATSC,
+                        .EnvioATFH, .EnvioATRE, .CantidadETSC, .CantidadETFH, .CantidadETRE, .Remitente, .Destinatario, .EnviarMailVisitado,
+                        .ImprimirCredencialVisita, .perfilVisitas}
+                    oCmd.Parameters.AddWithValue("?", valor)
+                Next
+            End With
+            oCmd.ExecuteNonQuery()
+            oCmd.Parameters.Clear()
+            oCmd.CommandText = "update cfgAsistencia set asis_digitos_legajo = ?"
+            oCmd.Parameters.AddWithValue("?", oAsistenciaCFG.DigitosLegajo)
+            oCmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de accesos", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
+
+        If bAuditar Then fGrabarAuditoria(oAuditoria, oCNX, "pGrabarAccesosCFG")
+        oAccesosCFG.Cambio = False
+        If bMostrarResultado Then MessageBox.Show("Grabacion de parametros de accesos exitosa.", "Grabacion parametros de accesos", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Function fTextoAccesosCFG() As String
+        With oAccesosCFG
+            Return "TO: " & .TimeOut & "; Reint: " & .Reintentos & "; Dup: " & .Duplicadas & "; SincAut: " & .ActualizarFechaHora & "; DifMin: " & .DiferenciaMinutos &
+                "; Mail: " & .EnvioMail & "; SC: " & .EnvioATSC & " " & .CantidadETSC & "; FH: " & .EnvioATFH & " " & .CantidadETFH & "; RE: " & .EnvioATRE & " " & .CantidadETRE &
+                "; Rte: " & .Remitente & "; Dtno: " & .Destinatario & "; MailVis: " & .EnviarMailVisitado & "; CredVis: " & .ImprimirCredencialVisita &
+                "; PerfVis: " & .perfilVisitas & "; DigLeg: " & oAsistenciaCFG.DigitosLegajo
+        End With
+    End Function
 
     Private Function fTextoAsistenciaCFG() As String
         With oAsistenciaCFG
