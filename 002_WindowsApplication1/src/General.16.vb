@@ -119,7 +119,7 @@ Partial Module General
                     iCantCampos = lineaRegistroArray.Length
 
                     ''cant de campos minimo requerido
-                    If iCantCampos >= cptoReales Or iCantCampos <= cptoVTarde Then
+                    If iCantCampos >= cptoReales And iCantCampos <= cptoVTarde Then
 
                         ''determina tipo de operacion
                         sTipoOperacion = lineaRegistroArray(0)
@@ -159,8 +159,12 @@ Partial Module General
 
                         Paso = "idEnroll"
                         ' idEnroll is not checked here. Duplicates come back from the add or
-                        ' update as -4.
-                        oPersonaNUEVA.IDEnroll = lineaRegistroArray(2)
+                        ' update as -4. An empty one is stored as -1, no Id Fichada.
+                        If lineaRegistroArray(2) <> "" Then
+                            oPersonaNUEVA.IDEnroll = lineaRegistroArray(2)
+                        Else
+                            oPersonaNUEVA.IDEnroll = -1
+                        End If
 
                         ' apellido - obligatorio
 

@@ -52,6 +52,17 @@ Public Class formPersonasSincronizacion
         Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(0))
         Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(1))
 
+        'parametros grabados, en los campos que btnGrabar y btnSincronizar leen
+        chkAutomatico.Checked = oCfgSincro.sAutomaticoActivo = "S"
+        cbEstacion.Text = fBuscarDescripcion("select est_descripcion as descripcion from estaciones where idEstacion = " & oCfgSincro.idEstacion, oCNX)
+        txtArchivo.Text = oCfgSincro.sArchivo
+        txtDesde.Text = fHoraIntStr(oCfgSincro.iDesde)
+        txtHasta.Text = fHoraIntStr(oCfgSincro.iHasta)
+        txtFrecuenciaCantidad.Text = oCfgSincro.frecuenciaCantidad
+        cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(oCfgSincro.frecuenciaTipo)
+        chkAsistencia.Checked = oCfgSincro.defaultAsistencia = "S"
+        chkAccesos.Checked = oCfgSincro.defaultAccesos = "S"
+
         'digitos de legajo
         txtSincroDigitosLegajo.Text = oAsistenciaCFG.DigitosLegajo
 

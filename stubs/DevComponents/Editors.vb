@@ -88,6 +88,52 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public ReadOnly Property ButtonDropDown As New InputButtonSettings
         Public ReadOnly Property MonthCalendar As New MonthCalendarItem
 
+        ' As the real input: a short date, and no date at all after an empty text (it then shows
+        ' blank, its text reads empty and its value is Date.MinValue) until a date is set or picked.
+        Private Property vacio As Boolean
+            Get
+                Return Format = DateTimePickerFormat.Custom
+            End Get
+            Set(value As Boolean)
+                CustomFormat = " "
+                Format = If(value, DateTimePickerFormat.Custom, DateTimePickerFormat.Short)
+            End Set
+        End Property
+
+        Public Sub New()
+            vacio = False
+        End Sub
+
+        Public Overrides Property Text As String
+            Get
+                Return If(vacio, "", MyBase.Text)
+            End Get
+            Set(value As String)
+                If String.IsNullOrEmpty(value) Then
+                    vacio = True
+                    OnTextChanged(EventArgs.Empty)
+                Else
+                    Me.Value = CDate(value)
+                End If
+            End Set
+        End Property
+
+        Public Shadows Property Value As Date
+            Get
+                Return If(vacio, Date.MinValue, MyBase.Value)
+            End Get
+            Set(value As Date)
+                vacio = False
+                MyBase.Value = value
+                OnTextChanged(EventArgs.Empty)
+            End Set
+        End Property
+
+        Protected Overrides Sub OnValueChanged(e As EventArgs)
+            vacio = False
+            MyBase.OnValueChanged(e)
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
