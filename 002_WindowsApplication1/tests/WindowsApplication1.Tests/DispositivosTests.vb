@@ -7,8 +7,6 @@ Imports WindowsApplication1
 ' under xvfb-run.
 Public Class DispositivosTests
 
-    Private Shared ReadOnly Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
-
     Private Shared Function EscribirReloj(direccion As String, ParamArray lineas() As String) As String
         Directory.CreateDirectory(Path.Combine(Carpeta, "relojes"))
         Directory.CreateDirectory(Path.Combine(Carpeta, "LOGS"))
@@ -43,10 +41,9 @@ Public Class DispositivosTests
         Ejecutar(base, "insert into personas (idpersona, per_apellido, per_numero) values (7, 'Perez', 42);" &
             "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
             "values (1, '1', 'Entrada', '2', '127.0.0.3', 4370, 1, 'COM1', '115200', '0', '" & salida & "', true, false, true, 1)")
-        General.oSistemaCFG = New sistemaCFG With {.tipoBD = "PostgreSQL", .serverCC = ""}
         General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .ActualizarFechaHora = True, .FormatoSalida = "C", .EnvioFTP = "N", .MinutosDuplicado = 1}
-        ' The program's own OleDbConnection, compiled into it beside System.Data's.
-        General.oCNX = Activator.CreateInstance(GetType(General).GetField("oCNX").FieldType, "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia")
+        Conectar(base)
+        General.oSistemaCFG.serverCC = ""
 
         modProsesamiento.pLeerRelojes(1)
 
@@ -65,27 +62,4 @@ Public Class DispositivosTests
         Assert.False(General.oRockey.AsisXXI Or General.oRockey.F22net Or General.oRockey.ChekinXXI)
         Assert.Equal(General.pOpcom, General.sPRODUCTO)
     End Sub
-
-    ''' <summary>A database of its own, loaded from the program's schema.sql.</summary>
-    Private Shared Function NuevaBase(nombre As String) As String
-        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
-            c.Open()
-            For Each orden As String In {"drop database if exists " & nombre & " with (force)", "create database " & nombre}
-                Using cmd As New Npgsql.NpgsqlCommand(orden, c)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
-        Ejecutar(nombre, File.ReadAllText(Path.Combine(Carpeta, "..", "..", "..", "..", "..", "db", "schema.sql")))
-        Return nombre
-    End Function
-
-    Private Shared Function Ejecutar(base As String, sql As String) As Object
-        Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Username=asistencia;Password=asistencia;Database=" & base)
-            c.Open()
-            Using cmd As New Npgsql.NpgsqlCommand(sql, c)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
-    End Function
 End Class
