@@ -48,6 +48,8 @@ Partial Public Class FormAccesosGestionVisitas
                         oPersona.Legajo = lvPersonas.Items(i).SubItems(1).Text
                         oPersona.Apellido = lvPersonas.Items(i).SubItems(2).Text
                         oPersona.Nombre = lvPersonas.Items(i).SubItems(3).Text
+                        ' The card and profile of the checked visitor, for the panels' card removal.
+                        oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
 
                         Try
                             ' The id is concatenated into the SQL as is, so column 0 must hold the
@@ -81,7 +83,6 @@ Partial Public Class FormAccesosGestionVisitas
                                     ' The card text is built separately for each reader because
                                     ' its format depends on that reader's model.
                                     sComandoBD = oRegistrador.Numero & "4" & fFormatearTarjetaChekin(oPersona.IDEnroll.ToString, oRegistrador.Modelo)
-                                    sComandoBD = fStrAscii(sComandoBD)
                                     ' OleDb binds "?" by position, so the "@comando" name is
                                     ' ignored and only the order of parameters counts.
                                     oComandoBD2.CommandText = "INSERT INTO comandos (cmd_idreloj,cmd_comando, cmd_descripcion) values (" & oRegistrador.IDRegistrador & ",?,'Baja tarjeta')"
@@ -138,7 +139,6 @@ Partial Public Class FormAccesosGestionVisitas
                         While oResultadoBD.Read
                             oRegistrador = fBuscarRegistrador(oResultadoBD("idreloj"), oCNX)
                             sComandoBD = oRegistrador.Numero & "4" & fFormatearTarjetaChekin(oPersona.IDEnroll.ToString, oRegistrador.Modelo)
-                            sComandoBD = fStrAscii(sComandoBD)
                             oComandoBD2.CommandText = "INSERT INTO comandos (cmd_idreloj,cmd_comando, cmd_descripcion) values (" & oRegistrador.IDRegistrador & ",?,'Baja tarjeta')"
                             oComandoBD2.Parameters.Clear()
                             oComandoBD2.Parameters.AddWithValue("@comando", sComandoBD)

@@ -25,6 +25,7 @@ Module RelojSimulador
     Dim UltimoBorrado As DateTime = Now
     Dim Leidas As Integer                   'Registraciones enviadas desde el último LEER
     Dim Leyendo As Boolean                  'Un ACK pide la registración siguiente
+    Dim Perfiles As Integer                 'Tramas de perfil que siguen a un "P"
 
     Sub Main(ByVal args() As String)
         If args.Length < 2 Then
@@ -95,6 +96,11 @@ Module RelojSimulador
             Return NAK
         End If
 
+        If Perfiles > 0 Then    'Tras "P" cada trama es un perfil: código, días, desde y hasta
+            Perfiles -= 1
+            Console.WriteLine("   Perfil " & Visible(cuerpo.Substring(2)))
+            Return ACK
+        End If
         Dim nro As Char = cuerpo(1)
         Dim datos As String = cuerpo.Substring(3)
         Dim hora As DateTime = Now + Desfase
@@ -131,6 +137,8 @@ Module RelojSimulador
                 Dim tarjeta As String = datos.Substring(0, Math.Max(datos.Length - 2, 0))
                 If Not Tarjetas.Contains(tarjeta) Then Tarjetas.Add(tarjeta)
                 Console.WriteLine("   Alta tarjeta " & tarjeta & " | Tarjetas: " & String.Join(",", Tarjetas))
+            Case "P"    'Alta de perfiles: la cantidad; siguen tantas tramas de perfil
+                Perfiles = CInt(Val(datos))
             Case "4"    'Baja de tarjeta
                 Tarjetas.Remove(datos)
                 Console.WriteLine("   Baja tarjeta " & datos & " | Tarjetas: " & String.Join(",", Tarjetas))
