@@ -451,7 +451,7 @@ Partial Public Class FormAccesosGestionVisitas
             ElseIf Me.cbBuscarPor.Text = oSistemaCFG.Agrupacion3 Then
                 strSQL = strSQL & " where per_agrupacion3 in (select idagrupacion3 from agrupacion3 where agrup3_descripcion like '%" & textoBuscar & "%')"
             ElseIf Me.cbBuscarPor.Text = "Horario" Then
-                strSQL = strSQL & " where per_horario in (select idhorario from horarios where horario_descripcion like '%" & textoBuscar & "%')"
+                strSQL = strSQL & " where per_horario in (select idhorario from horarios where hor_descripcion like '%" & textoBuscar & "%')"
             End If
         End If
 

@@ -549,6 +549,7 @@ Partial Class FormAccesosGestionVisitas
         '
         'dtiFechaAlta
         '
+        Me.dtiFechaAlta.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
         Me.dtiFechaAlta.Location = New System.Drawing.Point(149, 411)
         Me.dtiFechaAlta.Name = "dtiFechaAlta"
         Me.dtiFechaAlta.Size = New System.Drawing.Size(102, 22)
