@@ -55,7 +55,7 @@ Partial Class FormReportesAsis
         Me.lblProcesando = New DevComponents.DotNetBar.LabelX()
         Me.panelAvanzados = New System.Windows.Forms.Panel()
         Me.chkConFichadas = New DevComponents.DotNetBar.Controls.CheckBoxX()
-        Me.chkDalriren = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.chkHelio = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.chkFichaInfPausas = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.chkAgruparExpo = New DevComponents.DotNetBar.Controls.CheckBoxX()
         Me.lvJustificaciones = New System.Windows.Forms.ListView()
@@ -477,7 +477,7 @@ Partial Class FormReportesAsis
         'panelAvanzados
         Me.panelAvanzados.BackColor = System.Drawing.SystemColors.Control
         Me.panelAvanzados.Controls.Add(Me.chkConFichadas)
-        Me.panelAvanzados.Controls.Add(Me.chkDalriren)
+        Me.panelAvanzados.Controls.Add(Me.chkHelio)
         Me.panelAvanzados.Controls.Add(Me.chkFichaInfPausas)
         Me.panelAvanzados.Controls.Add(Me.chkAgruparExpo)
         Me.panelAvanzados.Controls.Add(Me.lvJustificaciones)
@@ -516,15 +516,15 @@ Partial Class FormReportesAsis
         Me.chkConFichadas.TabIndex = 41
         Me.chkConFichadas.Text = "Solo personas con fichadas"
         Me.chkConFichadas.Visible = False
-        'chkDalriren
-        Me.chkDalriren.AutoSize = True
-        Me.chkDalriren.Location = New System.Drawing.Point(25, 48)
-        Me.chkDalriren.Margin = New System.Windows.Forms.Padding(4)
-        Me.chkDalriren.Name = "chkDalriren"
-        Me.chkDalriren.Size = New System.Drawing.Size(156, 17)
-        Me.chkDalriren.TabIndex = 40
-        Me.chkDalriren.Text = "Version Velmelio Pharma"
-        Me.chkDalriren.Visible = False
+        'chkHelio
+        Me.chkHelio.AutoSize = True
+        Me.chkHelio.Location = New System.Drawing.Point(25, 48)
+        Me.chkHelio.Margin = New System.Windows.Forms.Padding(4)
+        Me.chkHelio.Name = "chkHelio"
+        Me.chkHelio.Size = New System.Drawing.Size(156, 17)
+        Me.chkHelio.TabIndex = 40
+        Me.chkHelio.Text = "Version Velmelio Pharma"
+        Me.chkHelio.Visible = False
         'chkFichaInfPausas
         Me.chkFichaInfPausas.AutoSize = True
         Me.chkFichaInfPausas.Location = New System.Drawing.Point(25, 76)

@@ -97,7 +97,7 @@ Partial Class FormReportesAsis
     Friend WithEvents chkFichaInfPausas As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents dtiHasta As System.Windows.Forms.DateTimePicker
     Friend WithEvents dtiDesde As System.Windows.Forms.DateTimePicker
-    Friend WithEvents chkDalriren As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkHelio As DevComponents.DotNetBar.Controls.CheckBoxX
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btnPresentismo As System.Windows.Forms.ToolStripButton
     Friend WithEvents chkConFichadas As DevComponents.DotNetBar.Controls.CheckBoxX

@@ -2,8 +2,6 @@ Imports DevComponents.DotNetBar
 Partial Public Class FormReportesAsis
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents chkHelio As DevComponents.DotNetBar.Controls.CheckBoxX
-
     Private Sub FormReportesAsis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Builds the "apellido, nombre" text inside the SQL at 85. PostgreSQL uses || to join
         ' strings, other engines take +. Both forms keep the surrounding spaces so the query text
@@ -76,7 +74,7 @@ Partial Public Class FormReportesAsis
             cbAnormalidad.Items.Add("Llegada tarde")
             cbAnormalidad.Items.Add("Salida anticipada")
             cbAnormalidad.Items.Add("Fichadas impar")
-            cbAnormalidad.Items.Add("Falta registraciones")
+            cbAnormalidad.Items.Add("Falta registracion")
 
             ' Pause and permission anomalies are offered only outside the two lite editions. They
             ' go after the five common ones so those keep the same positions in every edition.
@@ -150,7 +148,7 @@ Partial Public Class FormReportesAsis
         End If
     End Sub
 
-    Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
         Close()
     End Sub
 

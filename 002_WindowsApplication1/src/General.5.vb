@@ -517,7 +517,7 @@ Partial Module General
     ''' so each function can reuse one command for its select, insert or update, and then the
     ''' re-select. A Nothing value is sent as an empty string, not DBNull.
     ''' </summary>
-    Private Sub pParametros(ByVal dCmd As OleDbCommand, ByVal ParamArray valores() As Object)
+    Public Sub pParametros(ByVal dCmd As OleDbCommand, ByVal ParamArray valores() As Object)
         dCmd.Parameters.Clear()
         For Each valor As Object In valores
             If valor Is Nothing Then valor = String.Empty
