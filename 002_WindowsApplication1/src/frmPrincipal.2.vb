@@ -366,7 +366,7 @@ Partial Public Class frmPrincipal
         cbFormatoSalida.Items.Add("REGIS10 = tttttttttt dd/mm/aaaa hh:mm rr ee")
         cbFormatoSalida.Items.Add("SAP LAN = NNNNNNNNnnnnnnnnAAAAmmDDhhmmAAAAmmDDhhmm00P eeRRR")
         cbFormatoSalida.Items.Add("SAP CC = tttttttttt dd/mm/aaaa hh:mm rrrrr ee")
-        cbFormatoSalida.Items.Add("SAP PECOM = eeeRRRRddMMaaaaHHmmSSddMMaaaaHHmmSSttttttttLLLLLLLL")
+        cbFormatoSalida.Items.Add("SAP DALBETEC = eeeRRRRddMMaaaaHHmmSSddMMaaaaHHmmSSttttttttLLLLLLLL")
         cbFormatoSalida.Items.Add("SOFTLAND = e;nnnnn;aaaaMMdd;hhMM")
         cbFormatoSalida.Items.Add("RH-PRO = aaaa/mm/dd,hh:mm,TTTTTT,rrrr")
         cbFormatoSalida.Items.Add("ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e")

@@ -5,14 +5,61 @@ Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Writes info.cfg from oSistemaCFG and oComunicacionCFG. StreamWriter replaces the file
+    ''' completely, so every key is written on each save, in the order pInicializarAplicacion reads
+    ''' them. Shows the error and returns False when the file can't be written.
+    ''' </summary>
+    Public Function fGrabarInfoCFG() As Boolean
+        Dim f As System.IO.StreamWriter
+        Dim ruta As String
+        Try
+            ruta = My.Application.Info.DirectoryPath + "\info.cfg"
+            f = New StreamWriter(ruta)
+            f.WriteLine("BaseDatos=" + oSistemaCFG.DirBaseDatos)
+            f.WriteLine("Estacion=" + oSistemaCFG.Estacion)
+            f.WriteLine("serverCC=" + oSistemaCFG.serverCC)
+            f.WriteLine("motorCC=" + oSistemaCFG.motorCC)
+            f.WriteLine("passCC=" + oSistemaCFG.passCC)
+            f.WriteLine("userCC=" + oSistemaCFG.userCC)
+            f.WriteLine("bdCC=" + oSistemaCFG.bdCC)
+            f.WriteLine("MantenimientoBD=" + If(oSistemaCFG.CompactarBase, "S", "N"))
+            f.WriteLine("Webcam=" + If(oSistemaCFG.WebCam, "S", "N"))
+            f.WriteLine("ServidorBD=" + oSistemaCFG.servidorBD)
+            f.WriteLine("UsuarioBD=" + oSistemaCFG.usuarioBD)
+            f.WriteLine("ClaveBD=" + oSistemaCFG.claveBD)
+            f.WriteLine("nombreBD=" + oSistemaCFG.nombreBD)
+            f.WriteLine("tipoBD=" + oSistemaCFG.tipoBD)
+            If oComunicacionCFG.modoAgente = True Then
+                f.WriteLine("modoAgente=S")
+            Else
+                f.WriteLine("modoAgente=N")
+            End If
+            f.WriteLine("camaraScanner=" + oSistemaCFG.camaraScanner)
+            f.WriteLine("camaraFoto=" + oSistemaCFG.camaraFoto)
+            If oComunicacionCFG.CerrarAutomatico = True Then
+                f.WriteLine("SalirApp=S")
+            Else
+                f.WriteLine("SAlirApp=N")
+            End If
+            f.WriteLine("dirFotos=" + oSistemaCFG.dirFotos)
+
+            f.Close()
+            Return True
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error al grabar archivo de configuracion inicial.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
+        End Try
+
+    End Function
+
+    ''' <summary>
     ''' Saves the general settings. The steps are: validate, take the audit snapshot, copy the form
     ''' into the config objects, write info.cfg, reconnect, update the tables, then audit. Each
     ''' failing step after validation shows its own message and sets hayError.
     ''' </summary>
     Private Sub ButtonX6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabarCFGSistema.Click
         Dim COMANDO As New OleDbCommand
-        Dim f As System.IO.StreamWriter
-        Dim ruta, mantbd, wc, mdgfot As String
+        Dim mdgfot As String
         Dim oAuditoria As New cAuditoria
         Dim hayError As Boolean = False
 
@@ -79,22 +126,16 @@ Partial Public Class frmPrincipal
         oSistemaCFG.camaraFoto = cbCamarasFotoCFG.Text
         oSistemaCFG.dirFotos = txtFotos.Text
 
-        ' The S/N letters are the form written to info.cfg. The Boolean properties keep the same
-        ' state for the rest of the program.
         If chkMantenerBD.Checked = True Then
             oSistemaCFG.CompactarBase = True
-            mantbd = "S"
         Else
             oSistemaCFG.CompactarBase = False
-            mantbd = "N"
         End If
 
         If chkWebCam.Checked = True Then
             oSistemaCFG.WebCam = True
-            wc = "S"
         Else
             oSistemaCFG.WebCam = False
-            wc = "N"
         End If
 
         If chkSincronizarAtt.Checked = True Then
@@ -125,47 +166,9 @@ Partial Public Class frmPrincipal
             oAuditoria.Despues = "DirBD: " + oSistemaCFG.DirBaseDatos + "; Emp:" + oSistemaCFG.Empresa + "; CUIT:" + oSistemaCFG.CUIT + "; MantBD:" + CStr(oSistemaCFG.CompactarBase) + "; WebC:" + CStr(oSistemaCFG.WebCam) + "; SincATT:" + CStr(oSistemaCFG.SincronizarAtt) + "; DirBDatt:" + oSistemaCFG.DirbaseDatosAtt + "; TipoBD:" + oSistemaCFG.tipoBD + "; SrvBD:" + oSistemaCFG.servidorBD + "; NmbBD:" + oSistemaCFG.nombreBD + "; UsuBD:" + oSistemaCFG.usuarioBD + "; dirFotos:" + oSistemaCFG.dirFotos + "; SrvSMTP:" + oAccesosCFG.SMTPServer + "; PtoSMTP:" + oAccesosCFG.SMTPPuerto + "; sslSMTP:" + CStr(oAccesosCFG.SMTPssl) + "; usuSMTP:" + oAccesosCFG.SMTPUsuario
         End If
 
-        ' StreamWriter replaces info.cfg completely, so every key must be written on each save.
-        ' That includes values this screen does not edit, such as Estacion, the CC entries,
-        ' modoAgente and SalirApp.
-        Try
-            ruta = My.Application.Info.DirectoryPath + "\info.cfg"
-            f = New StreamWriter(ruta)
-            f.WriteLine("BaseDatos=" + oSistemaCFG.DirBaseDatos)
-            f.WriteLine("Estacion=" + oSistemaCFG.Estacion)
-            f.WriteLine("serverCC=" + oSistemaCFG.serverCC)
-            f.WriteLine("motorCC=" + oSistemaCFG.motorCC)
-            f.WriteLine("passCC=" + oSistemaCFG.passCC)
-            f.WriteLine("userCC=" + oSistemaCFG.userCC)
-            f.WriteLine("bdCC=" + oSistemaCFG.bdCC)
-            f.WriteLine("MantenimientoBD=" + mantbd)
-            f.WriteLine("Webcam=" + wc)
-            f.WriteLine("ServidorBD=" + oSistemaCFG.servidorBD)
-            f.WriteLine("UsuarioBD=" + oSistemaCFG.usuarioBD)
-            f.WriteLine("ClaveBD=" + oSistemaCFG.claveBD)
-            f.WriteLine("nombreBD=" + oSistemaCFG.nombreBD)
-            f.WriteLine("tipoBD=" + oSistemaCFG.tipoBD)
-            If oComunicacionCFG.modoAgente = True Then
-                f.WriteLine("modoAgente=S")
-            Else
-                f.WriteLine("modoAgente=N")
-            End If
-            f.WriteLine("camaraScanner=" + oSistemaCFG.camaraScanner)
-            f.WriteLine("camaraFoto=" + oSistemaCFG.camaraFoto)
-            If oComunicacionCFG.CerrarAutomatico = True Then
-                f.WriteLine("SalirApp=S")
-            Else
-                f.WriteLine("SAlirApp=N")
-            End If
-            ' The file is written before the database steps, so a failed connection still leaves
-            ' info.cfg saved.
-            f.WriteLine("dirFotos=" + oSistemaCFG.dirFotos)
-
-            f.Close()
-        Catch ex As Exception
-            MessageBox.Show(ex.Message, "Error al grabar archivo de configuracion inicial.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            hayError = True
-        End Try
+        ' The file is written before the database steps, so a failed connection still leaves
+        ' info.cfg saved.
+        If Not fGrabarInfoCFG() Then hayError = True
 
         ' The shared connection is rebuilt from the settings just entered, so the updates below go
         ' to the newly chosen database. If it cannot open, the method leaves here. No table is

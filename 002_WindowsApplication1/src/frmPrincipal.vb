@@ -363,6 +363,77 @@ Partial Public Class frmPrincipal
         If bMostrarResultado Then MessageBox.Show("Grabacion de parametros de accesos exitosa.", "Grabacion parametros de accesos", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
+    ''' <summary>
+    ''' Saves the communication panel into cfgComunicacion, and its station, agent mode and close
+    ''' options into info.cfg. bMostrarResultado shows the outcome; bAuditar writes the before and
+    ''' after values to the audit.
+    ''' </summary>
+    Public Sub pGrabarComunicacionCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
+        Dim oCmd As New OleDb.OleDbCommand
+        Dim oAuditoria As New cAuditoria
+
+        oAuditoria.Usuario = oUsuarioLogueado.id
+        oAuditoria.Fecha = Now
+        oAuditoria.Funcion = "CfgComunicacion"
+        oAuditoria.Antes = fTextoComunicacionCFG()
+
+        oComunicacionCFG.Inicio = txtInicio.Text
+        oComunicacionCFG.Fin = txtFin.Text
+        oComunicacionCFG.FrecuenciaTipo = fTipoFrecuenciaTipo(cbFrecuenciaTipo.Text)
+        oComunicacionCFG.FrecuenciaCantidad = Val(txtFrecuenciaCantidad.Text)
+        oComunicacionCFG.Automatico = optIniciarAutomatico.Checked
+        oComunicacionCFG.Borrar = optBorrarRegistracionees.Checked
+        oComunicacionCFG.ActualizarFechaHora = optActualizarFechaHora.Checked
+        oComunicacionCFG.ArchivoLectura = txtArchivo.Text
+        oComunicacionCFG.FormatoArchivoLectura = fMsgTipoFormato(cbFormato.Text)
+        oComunicacionCFG.FormatoSalida = fMsgTipoFormato(cbFormatoSalida.Text)
+        oComunicacionCFG.MinutosDuplicado = iiMinutosDuplicado.Value
+        oComunicacionCFG.EnvioFTP = If(chkFTP.Checked, tSI, tNO)
+        oComunicacionCFG.ServerFTP = txtServerFTP.Text
+        oComunicacionCFG.PuertoFTP = Val(txtPuertoFTP.Text)
+        oComunicacionCFG.UsuarioFTP = txtUsuarioFTP.Text
+        oComunicacionCFG.ClaveFTP = txtClaveFTP.Text
+        oComunicacionCFG.modoAgente = chkModoAgente.Checked
+        oComunicacionCFG.CerrarAutomatico = chkCerrar.Checked
+        ' "Sin Estacion" is no station row, so it is kept as -1, as the clocks without a station are.
+        oSistemaCFG.Estacion = cbEstaciones.Text
+        oComunicacionCFG.Estacion = If(fValorCFG("select idestacion from estaciones where est_descripcion = ?", cbEstaciones.Text), -1)
+        oAuditoria.Despues = fTextoComunicacionCFG()
+
+        Try
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+            oCmd.Connection = oCNX
+            oCmd.CommandText = "update cfgComunicacion set com_inicio = ?, com_fin = ?, com_frecuencia_tipo = ?, com_frecuencia_cantidad = ?, com_automatico = ?, " &
+                "com_borrar = ?, com_actualizar_fecha_hora = ?, com_archivo_lectura = ?, com_formato_archivo_lectura = ?, com_formato_salida = ?, " &
+                "com_minutos_duplicado = ?, com_estacion = ?, com_ftp = ?, com_ftp_server = ?, com_ftp_puerto = ?, com_ftp_usuario = ?, com_ftp_clave = ?"
+            With oComunicacionCFG
+                For Each valor As Object In New Object() {.Inicio, .Fin, .FrecuenciaTipo, .FrecuenciaCantidad, If(.Automatico, tSI, tNO), If(.Borrar, tSI, tNO),
+                        If(.ActualizarFechaHora, tSI, tNO), .ArchivoLectura, .FormatoArchivoLectura, .FormatoSalida, .MinutosDuplicado, .Estacion,
+                        .EnvioFTP, .ServerFTP, .PuertoFTP, .UsuarioFTP, .ClaveFTP}
+                    oCmd.Parameters.AddWithValue("?", valor)
+                Next
+            End With
+            oCmd.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de comunicacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
+        If Not fGrabarInfoCFG() Then Exit Sub
+
+        If bAuditar Then fGrabarAuditoria(oAuditoria, oCNX, "pGrabarComunicacionCFG")
+        oComunicacionCFG.Cambio = False
+        If bMostrarResultado Then MessageBox.Show("Grabacion de parametros de comunicacion exitosa.", "Grabacion parametros de comunicacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Function fTextoComunicacionCFG() As String
+        With oComunicacionCFG
+            Return "Ini: " & .Inicio & "; Fin: " & .Fin & "; Frec: " & .FrecuenciaCantidad & " " & fMsgFrecuenciaTipo(.FrecuenciaTipo) & "; Aut: " & .Automatico &
+                "; Bor: " & .Borrar & "; FH: " & .ActualizarFechaHora & "; Arch: " & .ArchivoLectura & "; Fmto: " & .FormatoArchivoLectura &
+                "; FmtoSal: " & .FormatoSalida & "; MinDup: " & .MinutosDuplicado & "; Est: " & .Estacion & "; FTP: " & .EnvioFTP & " " & .ServerFTP &
+                ":" & .PuertoFTP & " " & .UsuarioFTP & "; Agente: " & .modoAgente & "; Cerrar: " & .CerrarAutomatico
+        End With
+    End Function
+
     Private Function fTextoAccesosCFG() As String
         With oAccesosCFG
             Return "TO: " & .TimeOut & "; Reint: " & .Reintentos & "; Dup: " & .Duplicadas & "; SincAut: " & .ActualizarFechaHora & "; DifMin: " & .DiferenciaMinutos &
