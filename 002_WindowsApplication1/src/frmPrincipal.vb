@@ -244,7 +244,6 @@ Partial Public Class frmPrincipal
     ''' the outcome; bAuditar writes the before and after values to the audit.
     ''' </summary>
     Public Sub pGrabarAsistenciaCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
-        Dim oCmd As New OleDb.OleDbCommand
         Dim oAuditoria As New cAuditoria
 
         oAuditoria.Usuario = oUsuarioLogueado.id
@@ -274,22 +273,17 @@ Partial Public Class frmPrincipal
         oAuditoria.Despues = fTextoAsistenciaCFG()
 
         Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-            oCmd.Connection = oCNX
-            oCmd.CommandText = "update cfgAsistencia set asis_extension_busqueda = ?, asis_digitos_legajo = ?, asis_nocturnas = ?, asis_nocturnas_discriminar = ?, " &
-                "asis_nocturnas_desde = ?, asis_nocturnas_hasta = ?, asis_sabado_ingles_concepto = ?, asis_sabado_ingles_inicio = ?, asis_extras_maximo = ?, " &
-                "asis_extras_minimo = ?, asis_archivo_ssjj = ?, asis_horasFijas = ?, asis_proceso_automatico = ?, asis_proceso_automatico_desde = ?, " &
-                "asis_proceso_automatico_hasta = ?, asis_proceso_automatico_frecuencia_tipo = ?, asis_proceso_automatico_frecuencia_cantidad = ?, " &
-                "asis_leer_reloj_al_procesar = ?, asis_cualquierEventoZK = ?"
             With oAsistenciaCFG
-                For Each valor As Object In New Object() {.ExtensionBusqueda, .DigitosLegajo, If(.Nocturnas, tSI, tNO), If(.NocturnasDiscriminar, tSI, tNO),
-                        .NocturnasDesde, .NocturnasHasta, .SabadoInglesConcepto, .SabadoInglesInicio, .ExtrasMaximo, .ExtrasMinimo, If(.ArchivoSSJJ, ""),
-                        .HorasFijas, If(.ProcesoAutomatico, tSI, tNO), .ProcesoAutomaticoDesde, .ProcesoAutomaticoHasta, .ProcesoAutomaticoFrecuenciaTipo,
-                        .ProcesoAutomaticoFrecuenciaCantidad, .LeerRelojAlProcesar, .CualquierEventoZK}
-                    oCmd.Parameters.AddWithValue("?", valor)
-                Next
+                pActualizarCFG("update cfgAsistencia set asis_extension_busqueda = ?, asis_digitos_legajo = ?, asis_nocturnas = ?, asis_nocturnas_discriminar = ?, " &
+                    "asis_nocturnas_desde = ?, asis_nocturnas_hasta = ?, asis_sabado_ingles_concepto = ?, asis_sabado_ingles_inicio = ?, asis_extras_maximo = ?, " &
+                    "asis_extras_minimo = ?, asis_archivo_ssjj = ?, asis_horasFijas = ?, asis_proceso_automatico = ?, asis_proceso_automatico_desde = ?, " &
+                    "asis_proceso_automatico_hasta = ?, asis_proceso_automatico_frecuencia_tipo = ?, asis_proceso_automatico_frecuencia_cantidad = ?, " &
+                    "asis_leer_reloj_al_procesar = ?, asis_cualquierEventoZK = ?",
+                    .ExtensionBusqueda, .DigitosLegajo, If(.Nocturnas, tSI, tNO), If(.NocturnasDiscriminar, tSI, tNO),
+                    .NocturnasDesde, .NocturnasHasta, .SabadoInglesConcepto, .SabadoInglesInicio, .ExtrasMaximo, .ExtrasMinimo, If(.ArchivoSSJJ, ""),
+                    .HorasFijas, If(.ProcesoAutomatico, tSI, tNO), .ProcesoAutomaticoDesde, .ProcesoAutomaticoHasta, .ProcesoAutomaticoFrecuenciaTipo,
+                    .ProcesoAutomaticoFrecuenciaCantidad, .LeerRelojAlProcesar, .CualquierEventoZK)
             End With
-            oCmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de asistencia", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -307,7 +301,6 @@ Partial Public Class frmPrincipal
     ''' values to the audit.
     ''' </summary>
     Public Sub pGrabarAccesosCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
-        Dim oCmd As New OleDb.OleDbCommand
         Dim oAuditoria As New cAuditoria
 
         oAuditoria.Usuario = oUsuarioLogueado.id
@@ -336,23 +329,14 @@ Partial Public Class frmPrincipal
         oAuditoria.Despues = fTextoAccesosCFG()
 
         Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-            oCmd.Connection = oCNX
-            oCmd.CommandText = "update cfgAccesos set acc_timeout = ?, acc_reintentos = ?, acc_duplicadas = ?, acc_sincroauto = ?, acc_difmax = ?, acc_mail_act = ?, " &
-                "acc_mail_AT_sincom = ?, acc_mail_AT_fuehor = ?, acc_mail_AT_ficerr = ?, acc_ET_sincom = ?, acc_ET_fuehor = ?, acc_ET_ficerr = ?, acc_SMTP_rte = ?, " &
-                "acc_SMTP_des = ?, acc_mail_visitado = ?, acc_imprimir_credencial_visita = ?, acc_perfilVisitas = ?"
             With oAccesosCFG
-                For Each valor As Object In New Object() {.TimeOut, .Reintentos, .Duplicadas, .ActualizarFechaHora, .DiferenciaMinutos, .EnvioMail, .EnvioATSC,
-                        .EnvioATFH, .EnvioATRE, .CantidadETSC, .CantidadETFH, .CantidadETRE, .Remitente, .Destinatario, .EnviarMailVisitado,
-                        .ImprimirCredencialVisita, .perfilVisitas}
-                    oCmd.Parameters.AddWithValue("?", valor)
-                Next
+                pActualizarCFG("update cfgAccesos set acc_timeout = ?, acc_reintentos = ?, acc_duplicadas = ?, acc_sincroauto = ?, acc_difmax = ?, acc_mail_act = ?, " &
+                    "acc_mail_AT_sincom = ?, acc_mail_AT_fuehor = ?, acc_mail_AT_ficerr = ?, acc_ET_sincom = ?, acc_ET_fuehor = ?, acc_ET_ficerr = ?, acc_SMTP_rte = ?, " &
+                    "acc_SMTP_des = ?, acc_mail_visitado = ?, acc_imprimir_credencial_visita = ?, acc_perfilVisitas = ?",
+                    .TimeOut, .Reintentos, .Duplicadas, .ActualizarFechaHora, .DiferenciaMinutos, .EnvioMail, .EnvioATSC, .EnvioATFH, .EnvioATRE,
+                    .CantidadETSC, .CantidadETFH, .CantidadETRE, .Remitente, .Destinatario, .EnviarMailVisitado, .ImprimirCredencialVisita, .perfilVisitas)
             End With
-            oCmd.ExecuteNonQuery()
-            oCmd.Parameters.Clear()
-            oCmd.CommandText = "update cfgAsistencia set asis_digitos_legajo = ?"
-            oCmd.Parameters.AddWithValue("?", oAsistenciaCFG.DigitosLegajo)
-            oCmd.ExecuteNonQuery()
+            pActualizarCFG("update cfgAsistencia set asis_digitos_legajo = ?", oAsistenciaCFG.DigitosLegajo)
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de accesos", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -452,6 +436,16 @@ Partial Public Class frmPrincipal
                 "; PAFr: " & .ProcesoAutomaticoFrecuenciaCantidad & " " & .ProcesoAutomaticoFrecuenciaTipo & "; LeerRel: " & .LeerRelojAlProcesar & "; EvtZK: " & .CualquierEventoZK
         End With
     End Function
+
+    ''' <summary>Runs an update of a settings table with the values for its "?" marks, in order.</summary>
+    Private Sub pActualizarCFG(ByVal sSql As String, ByVal ParamArray valores() As Object)
+        Dim oCmd As New OleDb.OleDbCommand(sSql, oCNX)
+        If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+        For Each valor As Object In valores
+            oCmd.Parameters.AddWithValue("?", valor)
+        Next
+        oCmd.ExecuteNonQuery()
+    End Sub
 
     ''' <summary>The first row of a settings table; Nothing when the table has no row.</summary>
     Private Function fLeerFilaCFG(ByVal sTabla As String, ByVal cnx As OleDb.OleDbConnection) As DataRow

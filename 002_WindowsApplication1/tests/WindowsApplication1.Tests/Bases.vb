@@ -52,6 +52,31 @@ Public Module Bases
             "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia;")
         General.oCNX.Open()
     End Sub
+
+    ''' <summary>
+    ''' The program's state after its start (the regional settings that it sets, the settings read
+    ''' from the base) and the login of the seeded user, on the base.
+    ''' </summary>
+    Public Sub Ingresar(base As String)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-AR")
+        Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
+        Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongTimePattern = "HH:mm:ss"
+        General.pInicializarAplicacion()
+        Conectar(base)
+        Using principal As New frmPrincipal
+            principal.pLeerCFG(General.oCNX, True, True, True, True, True, False)
+        End Using
+        General.oUsuarioLogueado = General.fBuscarDatosUsuario(General.oCNX, -1, "admin")
+    End Sub
+
+    ''' <summary>The rows of a select on the program's reportes.mdb, each with its values joined by "|".</summary>
+    Public Function FilasReportes(sql As String) As List(Of String)
+        Dim tipo As Type = GetType(General).GetField("oCNX").FieldType
+        Dim cnx As Object = Activator.CreateInstance(tipo, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Path.Combine(Carpeta, "reportes.mdb"))
+        Dim tabla As New DataTable
+        Activator.CreateInstance(tipo.Assembly.GetType("System.Data.OleDb.OleDbDataAdapter"), sql, cnx).Fill(tabla)
+        Return tabla.Rows.Cast(Of DataRow).Select(Function(fila) String.Join("|", fila.ItemArray)).ToList()
+    End Function
     ''' <summary>
     ''' Runs the action (a click, a call) and answers each message box that it shows with the
     ''' given button. Gives back "caption: text" of each box, in order.
