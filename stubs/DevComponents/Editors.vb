@@ -88,8 +88,9 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public ReadOnly Property ButtonDropDown As New InputButtonSettings
         Public ReadOnly Property MonthCalendar As New MonthCalendarItem
 
-        ' As the real input: a short date, and no date at all after an empty text (it then shows
-        ' blank, its text reads empty and its value is Date.MinValue) until a date is set or picked.
+        ' As the real input: a short date, and no date at all at first and after an empty text (it
+        ' then shows blank, its text reads empty and its value is Date.MinValue) until a date is
+        ' set or picked.
         Private Property vacio As Boolean
             Get
                 Return Format = DateTimePickerFormat.Custom
@@ -101,7 +102,7 @@ Namespace DevComponents.Editors.DateTimeAdv
         End Property
 
         Public Sub New()
-            vacio = False
+            vacio = True
         End Sub
 
         Public Overrides Property Text As String
@@ -132,6 +133,11 @@ Namespace DevComponents.Editors.DateTimeAdv
         Protected Overrides Sub OnValueChanged(e As EventArgs)
             vacio = False
             MyBase.OnValueChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnCloseUp(e As EventArgs)
+            vacio = False
+            MyBase.OnCloseUp(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

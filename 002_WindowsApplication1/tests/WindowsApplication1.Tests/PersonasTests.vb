@@ -1,0 +1,225 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports WindowsApplication1
+
+' The people screens through the program's own forms and routines, each on a database of its own:
+' the people ABM, the groups, the people sync from a file and the camera scanner. Run under
+' xvfb-run.
+Public Class PersonasTests
+
+    ''' <summary>The program after its start and login, in the edition opened behind the licence check.</summary>
+    Private Shared Sub Preparar(base As String, producto As String)
+        Ingresar(base)
+        General.sPRODUCTO = producto
+    End Sub
+
+    Private Shared Sub Clic(f As Form, metodo As String)
+        f.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Elegir(lista As ListView, fila As Integer)
+        lista.Items(fila).Focused = True
+        lista.Items(fila).Selected = True
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>The form's default instance, the one that the program's own code reaches.</summary>
+    Private Shared Function Instancia(Of T As Form)() As T
+        Dim proyecto As Type = GetType(formPersonas).Assembly.GetType("WindowsApplication1.My.MyProject")
+        Dim formularios As Object = proyecto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formularios.GetType().GetProperty(GetType(T).Name).GetValue(formularios), T)
+    End Function
+
+    Private Shared Function Filas(base As String) As String
+        Return CStr(Ejecutar(base, "select string_agg(per_legajo || '|' || per_apellido || '|' || per_nombre || '|' || coalesce(per_numero::text, '') || '|' || per_tarjeta || '|' || per_fecha_alta || '|' || per_fecha_baja || '|' || per_agrupacion1 || '|' || per_horario || '|' || per_categoria || '|' || per_idperfil || '|' || per_vencimiento1, ';' order by per_legajo) from personas"))
+    End Function
+
+    ' Adds, finds, edits and deletes people with their grouping, schedule, category, access
+    ' profile, card and expiry; a repeated legajo and an empty surname are refused; the cards of
+    ' the profile's clock are queued as commands.
+    <Fact>
+    Public Sub AbmDePersonas()
+        Dim base As String = NuevaBase("per_abm")
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas'), ('A', 'Administracion');" &
+                 "insert into categorias (cat_descripcion) values ('Mensual');" &
+                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1');" &
+                 "insert into accesosperfiles (per_descripcion) values ('Planta');" &
+                 "insert into registradores (rel_descripcion, rel_numero, rel_modelo, rel_clave, rel_activo, rel_eslector, rel_controlasistencia, rel_tipoacceso, rel_tiempoapertura, rel_modotarjeta) values ('Puerta', '01', '5', '0', true, false, false, 'E', 5, '5');" &
+                 "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj, idhorario1, idhorario2) values (1, 1, -1, -1)")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim vence As Date = Today.AddDays(30)
+        Dim encontrados As String = ""
+        Dim f As New formPersonas
+        Dim alta = Sub(legajo As String, apellido As String, nombre As String, enroll As String, tarjeta As String, grupo As String)
+                       Clic(f, "ToolStripButton1_Click")
+                       f.txtLegajo.Text = legajo
+                       f.txtApellido.Text = apellido
+                       f.txtNombre.Text = nombre
+                       f.txtIDEnroll.Text = enroll
+                       f.txtTarjeta.Text = tarjeta
+                       f.cbAgrupacion1.Text = grupo
+                       f.cbHorario.Text = "Manana"
+                       f.cbCategoria.Text = "Mensual"
+                       f.cbPerfilesAccesos.Text = "Planta"
+                       f.dtiFechaAlta.Value = Today
+                       f.dtiVencimiento1.Value = vence
+                       f.txtVencimiento1.Text = "18:30"
+                       Clic(f, "ToolStripButton2_Click")
+                   End Sub
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  alta("1", "Perez", "Juan", "15", "1234", "Ventas")
+                                  alta("2", "Gomez", "Ana", "16", "0", "Administracion")
+                                  alta("1", "Lopez", "Luis", "17", "0", "Ventas")
+                                  Clic(f, "ToolStripButton5_Click")
+                                  alta("3", "", "Luis", "17", "0", "Ventas")
+                                  Clic(f, "ToolStripButton5_Click")
+                                  f.cbBuscarPor.Text = "Apellido"
+                                  f.txtBuscar.Text = "ome"
+                                  Clic(f, "btnBuscar_Click_1")
+                                  For Each fila As ListViewItem In f.lvPersonas.Items
+                                      encontrados &= fila.SubItems(2).Text
+                                  Next
+                                  f.txtBuscar.Text = ""
+                                  Clic(f, "btnBuscar_Click_1")
+                                  Elegir(f.lvPersonas, 1)
+                                  Clic(f, "EditarPersonaToolStripMenuItem_Click")
+                                  f.txtNombre.Text = "Juan Carlos"
+                                  f.cbAgrupacion1.Text = "Administracion"
+                                  Clic(f, "ToolStripButton2_Click")
+                                  Elegir(f.lvPersonas, 0)
+                                  Clic(f, "ToolStripButton3_Click")
+                              End Sub)
+        f.Close()
+
+        Assert.Equal("Gomez", encontrados)
+        Assert.Equal({"Dato duplicado: El legajo que intenta dar de alta ya existe",
+                      "Edicion de persona: No puede dejar vacio el campo apellido",
+                      "Confirmacion de borrado: Realmente desea borrar a la persona Gomez, Ana (Legajo: 2)",
+                      "Baja exitosa: Se ha borrado correctamente a la persona"}, vistos)
+        Assert.Equal("1|Perez|Juan Carlos|15|1234|" & Today.ToString("yyyyMMdd") & "||2|1|1|1|" & vence.ToString("yyyyMMdd") & "1830", Filas(base))
+        Assert.Equal("0150001500|Alta tarjeta;0150001600|Alta tarjeta;01400016|Baja tarjeta",
+                     Ejecutar(base, "select string_agg(cmd_comando || '|' || cmd_descripcion, ';' order by idcomando) from comandos"))
+    End Sub
+
+    ' Adds groups to each of the three groupings, refuses a repeated code, edits and deletes one.
+    <Fact>
+    Public Sub GruposDeLasTresAgrupaciones()
+        Dim base As String = NuevaBase("per_grupos")
+        Preparar(base, General.pAsisXXI)
+        Dim f As New formGrupos
+        Dim grupo = Sub(agrupacion As String, codigo As String, descripcion As String)
+                        f.cbAgrupaciones.Text = agrupacion
+                        Clic(f, "btnNuevo_Click")
+                        f.txtCodigo.Text = codigo
+                        f.txtDescripcion.Text = descripcion
+                        Clic(f, "btnGrabar_Click_1")
+                    End Sub
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  grupo("AGRUPACION1", "V", "Ventas")
+                                  grupo("AGRUPACION1", "A", "Administracion")
+                                  grupo("AGRUPACION1", "V", "Otra")
+                                  Clic(f, "btnCancelar_Click_1")
+                                  grupo("AGRUPACION2", "N", "Norte")
+                                  grupo("AGRUPACION3", "T", "Tarde")
+                                  f.cbAgrupaciones.Text = "AGRUPACION1"
+                                  Clic(f, "btnBuscar_Click")
+                                  Elegir(f.lvGrupos, 0)
+                                  Clic(f, "EditarGrupoToolStripMenuItem_Click")
+                                  f.txtDescripcion.Text = "Administracion General"
+                                  Clic(f, "btnGrabar_Click_1")
+                                  Elegir(f.lvGrupos, 1)
+                                  Clic(f, "btnBorrar_Click_1")
+                              End Sub, DialogResult.Yes)
+        f.Close()
+
+        Assert.Contains("Error en alta de gruopo: El codigo de grupo que intenta ingresar ya existe", vistos)
+        Assert.Contains("Baja de grupo: Esta seguro que quiere eliminar el grupo Ventas", vistos)
+        Assert.Equal("A|Administracion General", Ejecutar(base, "select string_agg(agrup1_codigo || '|' || agrup1_descripcion, ';') from agrupacion1"))
+        Assert.Equal("N|Norte", Ejecutar(base, "select string_agg(agrup2_codigo || '|' || agrup2_descripcion, ';') from agrupacion2"))
+        Assert.Equal("T|Tarde", Ejecutar(base, "select string_agg(agrup3_codigo || '|' || agrup3_descripcion, ';') from agrupacion3"))
+    End Sub
+
+    ' The sync screen runs the sync pass over a file: adds, a change and a removal are applied;
+    ' an unknown operation, a short line and an empty surname are discarded and logged; the file
+    ' is kept aside and the time of the sync saved.
+    <Fact>
+    Public Sub SincronizacionDesdeArchivo()
+        Dim base As String = NuevaBase("per_sincro")
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas'), ('A', 'Administracion');" &
+                 "insert into categorias (cat_descripcion) values ('Mensual');" &
+                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1');" &
+                 "insert into accesosperfiles (per_descripcion) values ('Planta');" &
+                 "insert into estaciones (est_descripcion) values ('Central');" &
+                 "insert into personas (per_legajo, per_apellido, per_nombre, per_numero, per_tarjeta, per_agrupacion1, per_horario, per_categoria, per_idperfil, per_fecha_alta, per_fecha_baja, per_vencimiento1) values " &
+                 "('0008', 'Diaz', 'Eva', 8, 0, 1, 1, 1, 1, '20200101', '', ''), ('0009', 'Viejo', 'Borrar', 9, 0, 1, 1, 1, 1, '20200101', '', '')")
+        Preparar(base, General.pAsisXXI)
+        Dim archivo As String = Path.Combine(Path.GetTempPath(), "per_sincro_" & Guid.NewGuid().ToString("N") & ".txt")
+        File.WriteAllLines(archivo, {
+            "A;1;11;Perez;Juan;Mensual;Ventas;S;Manana;N;01/03/2025;N;1234;;Planta;31/12/2026",
+            "A;2;12;Gomez;Ana;Mensual;Administracion;N;M;N;02/03/2025;N;;;Planta;",
+            "M;8;8;Diaz;Eva Maria;Mensual;Administracion;N;Manana;N;01/01/2020;N;;;Planta;",
+            "B;9;;;;;;;;;;;;;;",
+            "X;3;13;Mal;Operacion;Mensual;Ventas;N;Manana;N;;N;;;;",
+            "A;4;14;Corta",
+            "A;5;15;;SinApellido;Mensual;Ventas;N;Manana;N;;N;;;;"})
+        Dim f = Instancia(Of formPersonasSincronizacion)()
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  f.txtArchivo.Text = archivo
+                                  f.txtSincroDigitosLegajo.Text = "4"
+                                  Clic(f, "btnGrabar_Click")
+                                  Clic(f, "btnSincronizar_Click")
+                              End Sub)
+        f.Close()
+
+        Assert.Contains("Resultado Sincronizar: Fin de la sincronizacion. Hay registros descartados. Revise el log.", vistos)
+        Assert.Equal("0001|Perez|Juan|11|1234|20250301||1|1|1|1|20261231;0002|Gomez|Ana|12|0|20250302||2|1|1|1|;0008|Diaz|Eva Maria|8|0|20200101||2|1|1|1|", Filas(base))
+        ' The program's logs\ folder, which MONO_IOMAP may match to a LOGS folder already there.
+        Dim descartes As String = File.ReadAllText(Directory.GetFiles(Carpeta, "sincro-ultima-error.log", SearchOption.AllDirectories).OrderBy(Function(a) File.GetLastWriteTime(a)).Last())
+        Assert.Contains("Error operacion desconocida = X", descartes)
+        Assert.Contains("Registro 6 = A;4;14;Corta", descartes)
+        Assert.Contains("Apellido vacio, se descarta el registro", descartes)
+        Assert.False(File.Exists(archivo))
+        Assert.Single(Directory.GetFiles(Path.GetTempPath(), Path.GetFileName(archivo) & "-*"))
+        Assert.Equal(archivo & "|" & Today.ToString("yyyyMMdd"), Ejecutar(base, "select archivo || '|' || ultimasincrofecha from cfgsincropersonas"))
+    End Sub
+
+    ' The camera stand-in has no device, so the scanner says the configured camera is missing; the
+    ' blank frames that a started device sends hold no code: the scanner reads nothing from them
+    ' and keeps scanning.
+    <Fact>
+    Public Sub EscanerConLaCamaraDePrueba()
+        Dim base As String = NuevaBase("per_escaner")
+        Preparar(base, General.pChekinXXI)
+        General.oSistemaCFG.camaraScanner = "USB Camera"
+        Dim f As New formCamaraScanner
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                              End Sub)
+        Assert.Equal({": no se encontro la camara. Verifique."}, vistos)
+        Assert.False(f.timerBegin.Enabled)
+
+        Dim camara As New AForge.Video.DirectShow.VideoCaptureDevice("USB Camera")
+        Dim cuadro As MethodInfo = GetType(formCamaraScanner).GetMethod("video_nuevoFrame1", BindingFlags.NonPublic Or BindingFlags.Instance)
+        AddHandler camara.NewFrame, Sub(s, e) cuadro.Invoke(f, {s, e})
+        GetType(formCamaraScanner).GetField("texto", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, "")
+        f.timerBegin.Enabled = True
+        camara.Start()
+        Threading.Thread.Sleep(500)
+        Clic(f, "timerBegin_Tick")
+        camara.SignalToStop()
+
+        Assert.NotNull(f.pbScanner.Image)
+        Assert.Equal("", f.lblDoc.Text)
+        Assert.True(f.timerBegin.Enabled)
+        f.Close()
+    End Sub
+
+End Class
