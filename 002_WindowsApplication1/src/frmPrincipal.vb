@@ -353,7 +353,6 @@ Partial Public Class frmPrincipal
     ''' after values to the audit.
     ''' </summary>
     Public Sub pGrabarComunicacionCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
-        Dim oCmd As New OleDb.OleDbCommand
         Dim oAuditoria As New cAuditoria
 
         oAuditoria.Usuario = oUsuarioLogueado.id
@@ -385,19 +384,14 @@ Partial Public Class frmPrincipal
         oAuditoria.Despues = fTextoComunicacionCFG()
 
         Try
-            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
-            oCmd.Connection = oCNX
-            oCmd.CommandText = "update cfgComunicacion set com_inicio = ?, com_fin = ?, com_frecuencia_tipo = ?, com_frecuencia_cantidad = ?, com_automatico = ?, " &
-                "com_borrar = ?, com_actualizar_fecha_hora = ?, com_archivo_lectura = ?, com_formato_archivo_lectura = ?, com_formato_salida = ?, " &
-                "com_minutos_duplicado = ?, com_estacion = ?, com_ftp = ?, com_ftp_server = ?, com_ftp_puerto = ?, com_ftp_usuario = ?, com_ftp_clave = ?"
             With oComunicacionCFG
-                For Each valor As Object In New Object() {.Inicio, .Fin, .FrecuenciaTipo, .FrecuenciaCantidad, If(.Automatico, tSI, tNO), If(.Borrar, tSI, tNO),
-                        If(.ActualizarFechaHora, tSI, tNO), .ArchivoLectura, .FormatoArchivoLectura, .FormatoSalida, .MinutosDuplicado, .Estacion,
-                        .EnvioFTP, .ServerFTP, .PuertoFTP, .UsuarioFTP, .ClaveFTP}
-                    oCmd.Parameters.AddWithValue("?", valor)
-                Next
+                pActualizarCFG("update cfgComunicacion set com_inicio = ?, com_fin = ?, com_frecuencia_tipo = ?, com_frecuencia_cantidad = ?, com_automatico = ?, " &
+                    "com_borrar = ?, com_actualizar_fecha_hora = ?, com_archivo_lectura = ?, com_formato_archivo_lectura = ?, com_formato_salida = ?, " &
+                    "com_minutos_duplicado = ?, com_estacion = ?, com_ftp = ?, com_ftp_server = ?, com_ftp_puerto = ?, com_ftp_usuario = ?, com_ftp_clave = ?",
+                    .Inicio, .Fin, .FrecuenciaTipo, .FrecuenciaCantidad, If(.Automatico, tSI, tNO), If(.Borrar, tSI, tNO),
+                    If(.ActualizarFechaHora, tSI, tNO), .ArchivoLectura, .FormatoArchivoLectura, .FormatoSalida, .MinutosDuplicado, .Estacion,
+                    .EnvioFTP, .ServerFTP, .PuertoFTP, .UsuarioFTP, .ClaveFTP)
             End With
-            oCmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Grabacion parametros de comunicacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
