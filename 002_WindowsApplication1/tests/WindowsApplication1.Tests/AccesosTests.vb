@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports WindowsApplication1
@@ -39,8 +38,9 @@ Public Class AccesosTests
         Return String.Join(";", lv.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(",", i.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))))
     End Function
 
+    ''' <summary>The rows of the table in the order of its first column, as "a|b;a|b".</summary>
     Private Shared Function Filas(base As String, columnas As String, tabla As String) As String
-        Return CStr(Ejecutar(base, "select string_agg(concat_ws('|', " & columnas & "), ';' order by 1) from (select * from " & tabla & " order by 1) t"))
+        Return CStr(Ejecutar(base, "select string_agg(concat_ws('|', " & columnas & "), ';') from (select * from " & tabla & " order by 1) t"))
     End Function
 
     ' The access settings panel: what is saved is read back into the panel and the settings.
