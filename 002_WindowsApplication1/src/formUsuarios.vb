@@ -102,6 +102,8 @@ Partial Public Class formUsuarios
         ' Operacion is 1 for new, 2 for edit and 0 for none. The form sets it before the panels
         ' are enabled.
         oUsuario.Operacion = 1 'Nuevo usuario
+        ' The new user starts without the password of the user shown before it.
+        oUsuario.Clave = ""
 
         pInhabilitarControles()
         pHabilitarControlesEdicion()

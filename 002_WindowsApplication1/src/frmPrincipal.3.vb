@@ -96,6 +96,8 @@ Partial Public Class frmPrincipal
 
             If oUsuarioLogueado.PermisoProcesos = 1 Then
                 panelProcesos.Enabled = False
+            Else
+                panelProcesos.Enabled = True
             End If
 
             If sPRODUCTO = "F22 Net" Then
