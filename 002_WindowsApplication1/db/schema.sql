@@ -198,6 +198,8 @@ CREATE TABLE categorias (
     cat_pausa_horario varchar(1)
 );
 
+-- A person inserted without a leaving date or a type (the people import) is active and an
+-- employee: the people lists select per_fecha_baja = '' and per_tipo_persona = 0.
 CREATE TABLE personas (
     idpersona serial PRIMARY KEY,
     per_legajo varchar,
@@ -207,7 +209,7 @@ CREATE TABLE personas (
     per_numero double precision,
     per_tarjeta double precision,
     per_fecha_alta varchar(8),
-    per_fecha_baja varchar(8),
+    per_fecha_baja varchar(8) DEFAULT '',
     per_agrupacion1 integer,
     per_agrupacion2 integer,
     per_agrupacion3 integer,
@@ -221,7 +223,7 @@ CREATE TABLE personas (
     per_privilegio_reloj integer,
     per_clave_reloj varchar(15),
     per_idperfil integer,
-    per_tipo_persona integer,
+    per_tipo_persona integer DEFAULT 0,
     per_destino integer,
     per_empresa_visita varchar(25),
     per_vencimiento1 varchar(30),

@@ -24,6 +24,20 @@ Public Class PersonasTests
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Answers the next file dialog that opens with the file, as a user picking it.</summary>
+    Private Shared Sub ElegirArchivo(ruta As String)
+        Dim reloj As New Timer With {.Interval = 100}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim dialogo As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(d) d.GetType().FullName.EndsWith("DialogForm"))
+                If dialogo Is Nothing Then Return
+                reloj.Dispose()
+                dialogo.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
+                dialogo.AcceptButton.PerformClick()
+            End Sub
+        reloj.Start()
+    End Sub
+
     ''' <summary>The form's default instance, the one that the program's own code reaches.</summary>
     Private Shared Function Instancia(Of T As Form)() As T
         Dim proyecto As Type = GetType(formPersonas).Assembly.GetType("WindowsApplication1.My.MyProject")
@@ -104,11 +118,14 @@ Public Class PersonasTests
                      Ejecutar(base, "select string_agg(cmd_comando || '|' || cmd_descripcion, ';' order by idcomando) from comandos"))
     End Sub
 
-    ' Adds groups to each of the three groupings, refuses a repeated code, edits and deletes one.
+    ' Adds groups to each of the three groupings, refuses a repeated code, edits and deletes one,
+    ' imports groups from a file.
     <Fact>
     Public Sub GruposDeLasTresAgrupaciones()
         Dim base As String = NuevaBase("per_grupos")
         Preparar(base, General.pAsisXXI)
+        Dim archivo As String = Path.Combine(Path.GetTempPath(), "per_sectores.txt")
+        File.WriteAllLines(archivo, {"D1;Deposito", "D2;Planta"})
         Dim f As New formGrupos
         Dim grupo = Sub(agrupacion As String, codigo As String, descripcion As String)
                         f.cbAgrupaciones.Text = agrupacion
@@ -134,14 +151,42 @@ Public Class PersonasTests
                                   Clic(f, "btnGrabar_Click_1")
                                   Elegir(f.lvGrupos, 1)
                                   Clic(f, "btnBorrar_Click_1")
+                                  ElegirArchivo(archivo)
+                                  Clic(f, "ToolStripButton1_Click_1")
                               End Sub, DialogResult.Yes)
         f.Close()
 
         Assert.Contains("Error en alta de gruopo: El codigo de grupo que intenta ingresar ya existe", vistos)
         Assert.Contains("Baja de grupo: Esta seguro que quiere eliminar el grupo Ventas", vistos)
-        Assert.Equal("A|Administracion General", Ejecutar(base, "select string_agg(agrup1_codigo || '|' || agrup1_descripcion, ';') from agrupacion1"))
+        Assert.Contains("Fin de la importacion: Se importaron 2 registros", vistos)
+        Assert.Equal("A|Administracion General;D1|Deposito;D2|Planta", Ejecutar(base, "select string_agg(agrup1_codigo || '|' || agrup1_descripcion, ';' order by idagrupacion1) from agrupacion1"))
         Assert.Equal("N|Norte", Ejecutar(base, "select string_agg(agrup2_codigo || '|' || agrup2_descripcion, ';') from agrupacion2"))
         Assert.Equal("T|Tarde", Ejecutar(base, "select string_agg(agrup3_codigo || '|' || agrup3_descripcion, ';') from agrupacion3"))
+    End Sub
+
+    ' People imported from a file are listed with the others: active and employees.
+    <Fact>
+    Public Sub ImportacionDePersonas()
+        Dim base As String = NuevaBase("per_importar")
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas');" &
+                 "insert into categorias (cat_descripcion) values ('Mensual');" &
+                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1')")
+        Preparar(base, General.pAsisXXI)
+        Dim archivo As String = Path.Combine(Path.GetTempPath(), "per_personas.txt")
+        File.WriteAllLines(archivo, {"0010;21;Ruiz;Mensual;V;N;M;Pedro;False;01/02/2025;N;555", "0011;22;Sosa Marta;Mensual;V;S;M;;True;03/02/2025;N;0"})
+        Dim f As New formPersonas
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  ElegirArchivo(archivo)
+                                  Clic(f, "btnImportar_Click")
+                                  Clic(f, "btnBuscar_Click_1")
+                              End Sub)
+        Dim lista As String = String.Join(";", f.lvPersonas.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(7).Text))
+        f.Close()
+
+        Assert.Equal({"Fin de la importacion: Se importaron 2 registros"}, vistos)
+        Assert.Equal("0010|Ruiz|Pedro|01/02/2025;0011|Sosa|Marta|03/02/2025", lista)
     End Sub
 
     ' The sync screen runs the sync pass over a file: adds, a change and a removal are applied;
