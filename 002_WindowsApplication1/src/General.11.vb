@@ -232,7 +232,7 @@ Partial Module General
                 cF.Fecha = tEO + Mid(sFichada, 10, 2) + Mid(sFichada, 7, 2) + Mid(sFichada, 4, 2)
                 cF.Numero = Mid(sFichada, 19, 8)
                 cF.Hora = fHoraStrInt(Mid(sFichada, 13, 5))
-                cF.Registrador = Mid(sFichada, 25, 2)
+                cF.Registrador = Mid(sFichada, 1, 2)
                 cF.Estado = "N"
                 ' An "E" in column 28 maps to event tEO. Any other character maps to "21".
                 If Mid(sFichada, 28, 1) = "E" Then
@@ -341,9 +341,42 @@ Partial Module General
                 '' 00001	04/08/2015 11:58	000	000	0	000	000	000	000	000	0	0
 
 
-            ElseIf sFormato = "3" Then
-                '' 001	26/06/2019 14:05	000	000	0	000	000	000	000	000	0	0
-                ''  10  12  15  17    21  23  26  29  32  35  38   
+            ElseIf sFormato = "H" Or sFormato = "L" Or sFormato = "3" Then '' RH-PRO, NUCLEUS, CAS
+                ' The layouts that fFormatearFichadaSalida writes: RH-PRO aaaa/mm/dd,hh:mm,tttttt,rrrr;
+                ' NUCLEUS ttttt;dd/mm/aaaa;hh:mm;rrrrr;00; CAS t;ddmmaaaa;hh:mm;E;rrr;checksum, where
+                ' S is an exit. The other two have no event, so it is tEO.
+                Dim s() As String = Split(sFichada, If(sFormato = "H", ",", ";"))
+                If s.Length < If(sFormato = "3", 5, 4) Then
+                    cF.id = -1
+                    cF.Fecha = "Longitud de registro incorrecta"
+                    GoTo salir
+                End If
+                cF.Evento = tEO
+                If sFormato = "H" Then
+                    cF.FechaSTR = Mid(s(0), 9, 2) & "/" & Mid(s(0), 6, 2) & "/" & Mid(s(0), 1, 4)
+                    cF.Numero = Trim(s(2))
+                    cF.HoraSTR = Trim(s(1))
+                    cF.Registrador = Trim(s(3))
+                ElseIf sFormato = "L" Then
+                    cF.FechaSTR = Trim(s(1))
+                    cF.Numero = Trim(s(0))
+                    cF.HoraSTR = Trim(s(2))
+                    cF.Registrador = Trim(s(3))
+                Else
+                    cF.FechaSTR = Mid(s(1), 1, 2) & "/" & Mid(s(1), 3, 2) & "/" & Mid(s(1), 5, 4)
+                    cF.Numero = Trim(s(0))
+                    cF.HoraSTR = Trim(s(2))
+                    cF.Registrador = Trim(s(4))
+                    If Trim(s(3)) = "S" Then cF.Evento = "21"
+                End If
+                If fValidarFecha(cF.FechaSTR) = False Then
+                    cF.id = -1
+                    cF.Fecha = "Fecha incorrecta"
+                    GoTo salir
+                End If
+                cF.Fecha = Mid(cF.FechaSTR, 7, 4) & Mid(cF.FechaSTR, 4, 2) & Mid(cF.FechaSTR, 1, 2)
+                cF.Hora = fHoraStrInt(cF.HoraSTR)
+                cF.Estado = "N"
             End If
 salir:
             Return cF

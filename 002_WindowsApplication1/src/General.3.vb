@@ -352,7 +352,7 @@ Partial Module General
             If oSistemaCFG.tipoBD = bdSQL Then
                 cm.CommandText = "update registradores " &
                            "set rel_descripcion = '" & fTextoSQL(Registrador.Descripcion) & "', " &
-                            "rel_numero = '" & fTextoSQL(Trim(Registrador.Numero)) & " ', " &
+                            "rel_numero = '" & fTextoSQL(Trim(Registrador.Numero)) & "', " &
                             "rel_modelo = '" & fTextoSQL(Registrador.Modelo) & "', " &
                            "rel_tipo_comunicacion = '" & Registrador.TipoComunicacion & "', " &
                             "rel_ip = '" & fTextoSQL(Trim(Registrador.IP)) & "', " &
@@ -374,7 +374,7 @@ Partial Module General
             Else
                 cm.CommandText = "update registradores " &
                            "set rel_descripcion = '" & fTextoSQL(Registrador.Descripcion) & "', " &
-                            "rel_numero = '" & fTextoSQL(Trim(Registrador.Numero)) & " ', " &
+                            "rel_numero = '" & fTextoSQL(Trim(Registrador.Numero)) & "', " &
                             "rel_modelo = '" & fTextoSQL(Registrador.Modelo) & "', " &
                            "rel_tipo_comunicacion = '" & Registrador.TipoComunicacion & "', " &
                             "rel_ip = '" & fTextoSQL(Trim(Registrador.IP)) & "', " &
