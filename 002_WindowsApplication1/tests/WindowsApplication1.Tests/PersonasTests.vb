@@ -4,8 +4,8 @@ Imports System.Windows.Forms
 Imports WindowsApplication1
 
 ' The people screens through the program's own forms and routines, each on a database of its own:
-' the people ABM, the groups, the people sync from a file and the camera scanner. Run under
-' xvfb-run.
+' the people ABM and import, the groups, the people sync from a file and the camera scanner. Run
+' under xvfb-run.
 Public Class PersonasTests
 
     ''' <summary>The program after its start and login, in the edition opened behind the licence check.</summary>
