@@ -21,8 +21,11 @@ Partial Public Class FormAuditoria
         If oSistemaCFG.tipoBD = "PostgreSQL" Then sSQL = "select usuario_apellido || ', ' || usuario_nombre as descripcion from usuarios order by usuario_login asc"
         Call pCargarComboTS(sSQL, cbUsuario, oCNX)
 
+        ' Each name is the function that the screens record (aud_funcion), or a part of it that the
+        ' search below matches: "Proceso" takes in "Reproceso", "Perfil" both "Perfiles Acceso" and
+        ' "Perfil-A".
         Me.cbFuncion.Items.Clear()
-        Me.cbFuncion.Items.Add("CfgSistema")
+        Me.cbFuncion.Items.Add("CFG General")
         Me.cbFuncion.Items.Add("Usuarios")
         Me.cbFuncion.Items.Add("Mantenimiento")
 
@@ -35,8 +38,8 @@ Partial Public Class FormAuditoria
         Me.cbFuncion.Items.Add("Personas")
 
         If sPRODUCTO = "Asis / Chekin XXI" Or sPRODUCTO = "Asis XXI" Or sPRODUCTO = "F22 Net" Or sPRODUCTO = "F22net / Chekin XXI" Then
-            Me.cbFuncion.Items.Add("CfgAsistencia")
-            Me.cbFuncion.Items.Add("Procesos")
+            Me.cbFuncion.Items.Add("CFG Asistencia")
+            Me.cbFuncion.Items.Add("Proceso")
             Me.cbFuncion.Items.Add("Conceptos")
 
             Me.cbFuncion.Items.Add("Horarios")
@@ -50,10 +53,10 @@ Partial Public Class FormAuditoria
 
         ' Combined editions match both conditions and get both sets of functions.
         If sPRODUCTO = "Chekin XXI" Or sPRODUCTO = "Asis / Chekin XXI" Or sPRODUCTO = "F22net / Chekin XXI" Then
-            Me.cbFuncion.Items.Add("CfgAccesos")
+            Me.cbFuncion.Items.Add("CFG Accesos")
             Me.cbFuncion.Items.Add("Horarios Acc")
             Me.cbFuncion.Items.Add("Accesos Acc")
-            Me.cbFuncion.Items.Add("Perfiles Acc")
+            Me.cbFuncion.Items.Add("Perfil")
             Me.cbFuncion.Items.Add("Notificaciones")
             Me.cbFuncion.Items.Add("Visitas")
             Me.cbFuncion.Items.Add("Operaciones Acc")
@@ -72,7 +75,9 @@ Partial Public Class FormAuditoria
         End If
 
         ' The first list loads only when PermisoAuditoria is 0, while a value of 1 disables the
-        ' filter toolbar.
+        ' filter toolbar. The screen is opened again for each user, so a user without the
+        ' permission doesn't see the list left by the one before.
+        lvAuditoria.Items.Clear()
         If oUsuarioLogueado.PermisoAuditoria = 0 Then pCargarListaAuditoria(SQL, lvAuditoria)
 
     End Sub

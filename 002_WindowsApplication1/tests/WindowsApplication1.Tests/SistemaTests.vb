@@ -186,4 +186,102 @@ Public Class SistemaTests
         CType(formularios.GetType().GetProperty("formUsuarios").GetValue(formularios), Form).ShowDialog()
     End Sub
 
+    ' The audit lists today's records of the screens with the user's name; the search takes a
+    ' range of days, a user and a function; a user without the audit permission sees no records.
+    <Fact>
+    Public Sub Auditoria()
+        Dim base As String = NuevaBase("sis_auditoria")
+        Ejecutar(base, "create temp table u as select * from usuarios where usuario_login = 'admin';" &
+                 "update u set usuario_id = nextval('usuarios_usuario_id_seq'), usuario_apellido = 'Perez', usuario_nombre = 'Juan', usuario_login = 'jperez', permiso_auditoria = '1';" &
+                 "insert into usuarios select * from u")
+        Dim f As frmPrincipal = Iniciar(base)
+        For Each registro In {New cAuditoria With {.Usuario = 1, .Fecha = Now.AddDays(-1), .Funcion = "Usuarios", .Operacion = "Alta", .Despues = "AyN: Perez Juan"},
+                              New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "CFG General", .Antes = "Emp:", .Despues = "Emp:Cronos"},
+                              New cAuditoria With {.Usuario = 2, .Fecha = Now, .Funcion = "Estaciones", .Operacion = "Alta", .Despues = "id: 1; Desc: Central"},
+                              New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "Usuarios", .Operacion = "Baja", .Antes = "Id: 3; Usu: Ruiz Luis"}}
+            General.fGrabarAuditoria(registro, General.oCNX, "SistemaTests")
+        Next
+        Dim listas As New List(Of String)
+        Dim leer = Sub(a As FormAuditoria)
+                       listas.Add(String.Join(";", a.lvAuditoria.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(5).Text)))
+                   End Sub
+        Dim vistos = Dialogos(Sub() Ingresar(f, "admin", ""))
+        EnPantalla(Of FormAuditoria)(Sub() Pulsar(f.btnAuditoria),
+            Sub(a)
+                leer(a)
+                a.dtiDesde.Value = Today.AddDays(-1)
+                a.cbUsuario.Text = "Administrador, Sistema"
+                a.cbFuncion.Text = "Usuarios"
+                a.btnBuscar.PerformClick()
+                leer(a)
+                a.cbUsuario.Text = ""
+                a.cbFuncion.Text = "CFG General"
+                a.btnBuscar.PerformClick()
+                leer(a)
+            End Sub)
+        vistos.AddRange(Dialogos(Sub()
+                                     Pulsar(f.btnLogout)
+                                     Ingresar(f, "jperez", "")
+                                 End Sub))
+        EnPantalla(Of FormAuditoria)(Sub() Pulsar(f.btnAuditoria),
+            Sub(a)
+                leer(a)
+                listas.Add(a.ToolStrip1.Enabled.ToString())
+            End Sub)
+        f.Close()
+
+        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA", "Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN"}, vistos)
+        Assert.Equal({"Administrador, Sistema|CFG General||Emp:Cronos|Emp:;Perez, Juan|Estaciones|Alta|id: 1; Desc: Central|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
+                      "Administrador, Sistema|Usuarios|Alta|AyN: Perez Juan|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
+                      "Administrador, Sistema|CFG General||Emp:Cronos|Emp:",
+                      "", "False"}, listas)
+    End Sub
+
+    ' Adds stations with their clocks, refuses an empty description, renames one and deletes
+    ' another; the clocks point at their station and each change is in the audit.
+    <Fact>
+    Public Sub Estaciones()
+        Dim base As String = NuevaBase("sis_estaciones")
+        Ejecutar(base, "insert into registradores (rel_descripcion, rel_numero, rel_modelo, rel_estacion) values ('Puerta', '01', '5', -1), ('Porton', '02', '5', -1)")
+        Dim f As frmPrincipal = Iniciar(base)
+        Dim lista As String = ""
+        Dim vistos = Dialogos(Sub() Ingresar(f, "admin", ""))
+        EnPantalla(Of FormEstaciones)(Sub() Pulsar(f.btnComunicacionEstaciones),
+            Sub(e)
+                Dim alta = Sub(descripcion As String, reloj As String)
+                               e.btnNuevo.PerformClick()
+                               e.txtDescripcion.Text = descripcion
+                               e.cbRegistradores.Text = reloj
+                               e.btnAgregar.PerformClick()
+                               e.btnGrabar.PerformClick()
+                           End Sub
+                vistos.AddRange(Dialogos(Sub()
+                                             alta("Central", "Puerta")
+                                             alta("", "Porton")
+                                             e.btnCancelar.PerformClick()
+                                             alta("Deposito", "Porton")
+                                             Elegir(e.lvEstaciones, 0)
+                                             e.tsmEditar.PerformClick()
+                                             e.txtDescripcion.Text = "Central Norte"
+                                             e.btnGrabar.PerformClick()
+                                             Elegir(e.lvEstaciones, 1)
+                                             e.btnBorrar.PerformClick()
+                                         End Sub))
+                For Each fila As ListViewItem In e.lvEstaciones.Items
+                    lista &= fila.SubItems(1).Text & " "
+                Next
+            End Sub)
+        f.Close()
+
+        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA",
+                      ": Debe escribir la descripcion de la estacion",
+                      "Confirmacion de borrado: Realmente desea borrar la estacion  Deposito",
+                      "Baja exitosa: Se ha borrado correctamente la estacion"}, vistos)
+        Assert.Equal("Central Norte ", lista)
+        Assert.Equal("1|Central Norte", Ejecutar(base, "select string_agg(idestacion || '|' || est_descripcion, ';') from estaciones"))
+        Assert.Equal("Porton|2;Puerta|1", Ejecutar(base, "select string_agg(rel_descripcion || '|' || rel_estacion, ';' order by rel_descripcion) from registradores"))
+        Assert.Equal("Alta|Desc: Central;Alta|Relojes: Puerta; ;Alta|Desc: Deposito;Alta|Relojes: Porton; ;Edicion|Desc: Central Norte;Edicion|Relojes: Puerta; ;Baja|",
+                     Ejecutar(base, "select string_agg(aud_operacion || '|' || regexp_replace(aud_despues, '^id: -?\d+; ', ''), ';' order by idauditoria) from auditoria where aud_funcion = 'Estaciones'"))
+    End Sub
+
 End Class
