@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 SUDO=""; [ "$(id -u)" -eq 0 ] || SUDO=sudo
 export DEBIAN_FRONTEND=noninteractive
 
-PAQUETES="mono-complete xvfb xauth postgresql sqlite3 socat imagemagick"
+PAQUETES="mono-complete xvfb xauth postgresql sqlite3 socat imagemagick python3-aiosmtpd python3-pyftpdlib"
 faltan=""
 for p in $PAQUETES; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
 if [ -n "$faltan" ]; then

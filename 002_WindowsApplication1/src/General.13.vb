@@ -265,13 +265,13 @@ Partial Module General
                                             " (" & oRegistrador.IDRegistrador & ",'" & _
                                             strPersona & "','Baja tarjeta')"
                     comandosql.ExecuteNonQuery()
-                    ' Clearing per_numero stops this person from matching per_numero > 0 on the
-                    ' next run.
-                    comandosql.CommandText = "UPDATE personas SET per_numero = null where idpersona = " & dr1.Item("idpersona")
-                    comandosql.ExecuteNonQuery()
-                    ContadorBajas = ContadorBajas + 1
                 End While
                 dr2.Close()
+                ' Clearing per_numero stops this person from matching per_numero > 0 on the
+                ' next run.
+                comandosql.CommandText = "UPDATE personas SET per_numero = null where idpersona = " & dr1.Item("idpersona")
+                comandosql.ExecuteNonQuery()
+                ContadorBajas = ContadorBajas + 1
             End While
 
             dr1.Close()

@@ -153,6 +153,12 @@ Partial Public Class frmPrincipal
                                     sDirLog = My.Application.Info.DirectoryPath & "\LOGS\generarReportes.log"
                                     sMsg = "Se hizo el envio del reporte: " & oEnvio.Descripcion & " - Ultimo envio: " & fFechaIntStr(oEnvio.ultimoEnvio) & ". Condiciones: " & sPuntoSistema & " Hora de envio: " & fHoraIntStr(oEnvio.horaEnvio)
                                     fEscribirLog(sDirLog, sMsg)
+                                    'Envio por FTP el reporte, como el archivo de fichadas
+                                    If oComunicacionCFG.EnvioFTP = tSI Then
+                                        sMsg = EnviarArchivoFTP(sArchivoGenerado, oComunicacionCFG)
+                                        If sMsg = "OK" Then sMsg = "Envio del archivo " & sArchivoGenerado & " por FTP con exito" Else sMsg = "Error en el envio FTP. Detalle: " & sMsg
+                                        fEscribirLog(sDirLog, sMsg)
+                                    End If
 
                                 End If
                             End If
