@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 SUDO=""; [ "$(id -u)" -eq 0 ] || SUDO=sudo
 export DEBIAN_FRONTEND=noninteractive
 
-PAQUETES="mono-complete xvfb xauth postgresql sqlite3 socat imagemagick python3-aiosmtpd python3-pyftpdlib"
+PAQUETES="mono-complete xvfb xauth postgresql sqlite3 socat imagemagick python3-aiosmtpd python3-pyftpdlib mariadb-server"
 faltan=""
 for p in $PAQUETES; do dpkg -s "$p" >/dev/null 2>&1 || faltan="$faltan $p"; done
 if [ -n "$faltan" ]; then
@@ -26,4 +26,9 @@ if [ "$(pg -c "select 1 from pg_database where datname='asistencia'")" != "1" ];
         PGPASSWORD=asistencia psql -v ON_ERROR_STOP=1 -q -h 127.0.0.1 -U asistencia -d asistencia -f 002_WindowsApplication1/db/schema.sql
     fi
 fi
+
+# MariaDB: a records database (ralmedex) and its user, for the communication panel's connection test.
+$SUDO service mariadb start >/dev/null 2>&1 || true
+until $SUDO mysql -e "select 1" >/dev/null 2>&1; do sleep 1; done
+$SUDO mysql -e "create database if not exists ralmedex; create user if not exists 'asistencia'@'%' identified by 'asistencia'; grant all on ralmedex.* to 'asistencia'@'%'"
 echo "setup: listo"

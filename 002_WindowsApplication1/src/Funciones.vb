@@ -601,10 +601,10 @@ L0:
         Dim proximaEjecucionSegundos As Integer
         Dim resultado As String
 
-        ' For tipo "A" the amount is used as minutes. Type 0 (hours) multiplies it by 60, and any
-        ' other type takes it as minutes.
+        ' For tipo "A" the amount is used as minutes. Its type is the label that the attendance
+        ' panel saves: hours ("Horas") multiply it by 60, and any other type takes it as minutes.
         If tipo = "A" Then
-            If oasistenciacfg.ProcesoAutomaticoFrecuenciaTipo = 0 Then
+            If fTipoFrecuenciaTipo(oasistenciacfg.ProcesoAutomaticoFrecuenciaTipo) = tHORA Then
                 proximaEjecucionSegundos = 60 * oasistenciacfg.ProcesoAutomaticoFrecuenciaCantidad
             Else
                 proximaEjecucionSegundos = oasistenciacfg.ProcesoAutomaticoFrecuenciaCantidad

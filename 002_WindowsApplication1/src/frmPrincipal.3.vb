@@ -182,6 +182,7 @@ Partial Public Class frmPrincipal
 
             TimerComunicacion.Enabled = True
             timerReportes.Enabled = True
+            timerSincro.Enabled = True
 
             If lbldemo.Visible = False Then
                 timerProteccion.Enabled = True

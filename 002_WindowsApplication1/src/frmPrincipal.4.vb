@@ -278,7 +278,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub lblSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSalir.Click
+    Private Sub lblSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblSalir.Click, ButtonItem3.Click, btnCerrar.Click
         ' The shared connection is closed before the form closes.
         If oCNX.State = ConnectionState.Open Then oCNX.Close()
         Me.Close()

@@ -349,8 +349,8 @@ Partial Public Class frmPrincipal
 
     ''' <summary>
     ''' Saves the communication panel into cfgComunicacion, and its station, agent mode and close
-    ''' options into info.cfg. bMostrarResultado shows the outcome; bAuditar writes the before and
-    ''' after values to the audit.
+    ''' options and the records database (ralmedex) into info.cfg. bMostrarResultado shows the
+    ''' outcome; bAuditar writes the before and after values to the audit.
     ''' </summary>
     Public Sub pGrabarComunicacionCFG(ByVal bMostrarResultado As Boolean, ByVal bAuditar As Boolean)
         Dim oAuditoria As New cAuditoria
@@ -380,6 +380,10 @@ Partial Public Class frmPrincipal
         oComunicacionCFG.CerrarAutomatico = chkCerrar.Checked
         ' "Sin Estacion" is no station row, so it is kept as -1, as the clocks without a station are.
         oSistemaCFG.Estacion = cbEstaciones.Text
+        oSistemaCFG.serverCC = txtMySQLServidor.Text
+        oSistemaCFG.bdCC = txtMySQLBase.Text
+        oSistemaCFG.userCC = txtMySQLUsuario.Text
+        oSistemaCFG.passCC = txtMySQLClave.Text
         oComunicacionCFG.Estacion = If(fValorCFG("select idestacion from estaciones where est_descripcion = ?", cbEstaciones.Text), -1)
         oAuditoria.Despues = fTextoComunicacionCFG()
 
