@@ -338,8 +338,9 @@ Partial Public Class frmRegistradores
                 oCNXAtt.Open()
                 oCmdAtt.Connection = oCNXAtt
                 ' The terminal is matched in Att by alias (its description). A negative result
-                ' from fBuscarID leads to an insert, otherwise to an update.
-                If fBuscarID("SELECT  id FROM machines WHERE machinealias = '" & Replace(oRegistrador.Descripcion, "'", "''") & "'", oCNXAtt) < 0 Then
+                ' from fBuscarID leads to an insert, otherwise to an update of that machine.
+                Dim idAtt As Long = fBuscarID("SELECT  id FROM machines WHERE machinealias = '" & Replace(oRegistrador.Descripcion, "'", "''") & "'", oCNXAtt)
+                If idAtt < 0 Then
                     Try
                         oCmdAtt.CommandText = "INSERT INTO machines (MachineAlias, ConnectType, IP, SerialPort, Port, Baudrate, " _
                             & " MachineNumber, IsHost, Enabled, CommPassword, UILanguage, DateFormat, InOutRecordWarn, " _
@@ -365,7 +366,7 @@ Partial Public Class frmRegistradores
                         oCmdAtt.CommandText = "UPDATE machines SET MachineAlias = ?, ConnectType = 1, IP = ?, SerialPort = 1, Port = " _
                                     & "?,Baudrate = ?, MachineNumber = ?,IsHost = 0, Enabled = -1, CommPassword = " _
                                     & "?, UILanguage = -1, DateFormat = -1, InOutRecordWarn = -1, Idle = -1, Voice =-1 , " _
-                                     & " managercount  =-1, usercount = -1, fingercount =-1, SecretCount = -1, LockControl =-1, Purpose = 0 WHERE id = " & oRegistrador.IDRegistrador
+                                     & " managercount  =-1, usercount = -1, fingercount =-1, SecretCount = -1, LockControl =-1, Purpose = 0 WHERE id = " & idAtt
                         oCmdAtt.Parameters.Clear()
                         oCmdAtt.Parameters.AddWithValue("@MachineAlias", oRegistrador.Descripcion)
                         oCmdAtt.Parameters.AddWithValue("@IP", oRegistrador.IP)

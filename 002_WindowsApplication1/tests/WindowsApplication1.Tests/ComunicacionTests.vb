@@ -16,7 +16,6 @@ Public Class ComunicacionTests
     Private Shared Sub Preparar(base As String)
         Ingresar(base)
         Directory.CreateDirectory(Path.Combine(Carpeta, "LOGS"))
-        Directory.CreateDirectory(Path.Combine(Carpeta, "relojes"))
     End Sub
 
     Private Shared Sub Clic(f As Form, metodo As String)
@@ -33,6 +32,7 @@ Public Class ComunicacionTests
 
     ''' <summary>Writes the clock's file (a clock at that address), or with no lines takes it away.</summary>
     Private Shared Function Reloj(direccion As String, ParamArray lineas() As String) As String
+        Directory.CreateDirectory(Path.Combine(Carpeta, "relojes"))
         Dim archivo As String = Path.Combine(Carpeta, "relojes", direccion & ".txt")
         If lineas.Length = 0 Then File.Delete(archivo) Else File.WriteAllLines(archivo, lineas)
         Return archivo
@@ -130,15 +130,15 @@ Public Class ComunicacionTests
         Assert.Contains("hora|" & Now.ToString("yyyy-MM-dd"), File.ReadAllText(archivo))
     End Sub
 
-    ' Copies the ZK clocks into the attendance database's machines (an Access file, read through
-    ' the OLE DB replacement as SQLite): the one it holds is updated, the other added.
+    ' With the attendance database synchronised, a ZK clock that is added goes into its machines
+    ' (an Access file, read through the OLE DB replacement as SQLite) and one that is edited
+    ' updates the machine of its name.
     <Fact>
     Public Sub SincronizacionConAtt()
         Dim base As String = NuevaBase("com_att")
         Preparar(base)
-        Ejecutar(base, Relojes & "('1', 'Entrada', '2', '127.0.0.31', 4370, 1, 'COM1', 115200, '0', '', true, false, true, 'M', 2, '0', -1)," &
-                 "('2', 'Salida', '1', '127.0.0.32', 4370, 1, 'COM1', 9600, '5', '', true, false, true, 'M', 2, '0', -1)," &
-                 "('3', 'Molinete', '5', '127.0.0.33', 7001, 1, 'COM1', 9600, '0', '', true, false, false, 'M', 2, '0', -1)")
+        Ejecutar(base, Relojes & "('1', 'Molinete', '5', '127.0.0.33', 7001, 1, 'COM1', 9600, '0', '', true, false, false, 'M', 2, '0', -1)," &
+                 "('2', 'Salida', '1', '127.0.0.32', 4370, 1, 'COM1', 9600, '5', '', true, false, true, 'M', 2, '0', -1)")
         Dim att As String = Path.Combine(Carpeta, "att2000.mdb")
         File.WriteAllBytes(att, {})
         Dim tipo As Type = GetType(General).GetField("oCNX").FieldType
@@ -150,20 +150,29 @@ Public Class ComunicacionTests
                 "insert into machines (MachineAlias, IP, Port, MachineNumber) values ('Salida', '10.0.0.1', 4370, 9), ('Vieja', '10.0.0.2', 4370, 8)"}
             Activator.CreateInstance(tipo.Assembly.GetType("System.Data.OleDb.OleDbCommand"), orden, cnx).ExecuteNonQuery()
         Next
+        General.oSistemaCFG.SincronizarAtt = True
         General.oSistemaCFG.DirbaseDatosAtt = att
         Dim f As New frmRegistradores
-        Dim vistos = Dialogos(Sub()
-                                  f.Show()
-                                  Application.DoEvents()
-                                  Clic(f, "ToolStripButton1_Click_1")
-                              End Sub, DialogResult.No)
+        Dialogos(Sub()
+                     f.Show()
+                     Application.DoEvents()
+                     Clic(f, "btnNuevo_Click")
+                     f.txtDescripcion.Text = "Entrada"
+                     f.txtNumero.Text = "3"
+                     f.cbModelo.Text = "ZK - TFT"
+                     f.txtIP.Text = "127.0.0.31"
+                     Clic(f, "btnGrabar_Click")
+                     Elegir(f.lvRegistradores, "Salida")
+                     Clic(f, "EditarToolStripMenuItem_Click")
+                     f.txtIP.Text = "127.0.0.34"
+                     Clic(f, "btnGrabar_Click")
+                 End Sub)
         f.Close()
         Dim maquinas As New DataTable
         Activator.CreateInstance(tipo.Assembly.GetType("System.Data.OleDb.OleDbDataAdapter"), "select MachineAlias, IP, Port, Baudrate, MachineNumber, CommPassword from machines order by id", cnx).Fill(maquinas)
         cnx.Close()
 
-        Assert.Equal("Fin de la sincronizacion ATT: Se han insertado 1 registradores. Se han actualizado 1 registradores.", vistos.Last)
-        Assert.Equal({"Salida|127.0.0.32|4370|9600|2|5", "Vieja|10.0.0.2|4370||8|", "Entrada|127.0.0.31|4370|115200|1|0"},
+        Assert.Equal({"Salida|127.0.0.34|4370|9600|2|5", "Vieja|10.0.0.2|4370||8|", "Entrada|127.0.0.31|4370|115200|3|0"},
                      maquinas.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Sub
 
@@ -319,5 +328,87 @@ Public Class ComunicacionTests
                       d & " 17:00 42 2 Perez,Juan;" & d & " 08:00 42 1 Perez,Juan", d & " 17:00 42 2 Perez,Juan", "15/03/2025 08:10 99 1 ,",
                       "15/03/2025 08:10 99 1 ,"}, listas)
         Assert.Equal({": Fecha incorrecta"}, vistos)
+    End Sub
+    ' The communication panel saved and read back: its window, frequency, options, records file and
+    ' formats, duplicates minutes and station into cfgComunicacion, agent mode and close into
+    ' info.cfg.
+    <Fact>
+    Public Sub ParametrosDeComunicacion()
+        Dim base As String = NuevaBase("com_parametros")
+        Ejecutar(base, "insert into estaciones (idestacion, est_descripcion) values (4, 'Planta')")
+        Dim infoCfg As String = Path.Combine(Carpeta, "info.cfg")
+        Dim original As String = File.ReadAllText(infoCfg)
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Dim leido As New frmPrincipal
+        Try
+            PrincipalTests.Pulsar(f.btnComunicacionCfg)
+            f.txtInicio.Text = "07:00"
+            f.txtFin.Text = "20:00"
+            f.cbFrecuenciaTipo.Text = "Horas"
+            f.txtFrecuenciaCantidad.Text = "2"
+            f.optIniciarAutomatico.Checked = True
+            f.optBorrarRegistracionees.Checked = True
+            f.optActualizarFechaHora.Checked = True
+            f.txtArchivo.Text = "C:\relojes\regis.cro"
+            f.cbFormato.Text = "Opcom 2000 2 dig añi = ttttt dd/mm/aa hh:mm rr ll"
+            f.cbFormatoSalida.Text = "ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e"
+            f.iiMinutosDuplicado.Value = 5
+            f.cbEstaciones.Text = "Planta"
+            f.chkModoAgente.Checked = True
+            f.chkCerrar.Checked = True
+            Dialogos(Sub() f.bntComunicacionGrabar.PerformClick())
+            General.pInicializarAplicacion()
+            leido.pLeerCFG(General.oCNX, False, True, False, False, False, True)
+
+            Assert.Equal({"07:00", "20:00", "Horas", "2", "C:\relojes\regis.cro", "Opcom 2000 2 dig añi = ttttt dd/mm/aa hh:mm rr ll", "ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e", "5"},
+                         {leido.txtInicio.Text, leido.txtFin.Text, leido.cbFrecuenciaTipo.Text, leido.txtFrecuenciaCantidad.Text, leido.txtArchivo.Text, leido.cbFormato.Text, leido.cbFormatoSalida.Text, CStr(leido.iiMinutosDuplicado.Value)})
+            Assert.True(leido.optIniciarAutomatico.Checked And leido.optBorrarRegistracionees.Checked And leido.optActualizarFechaHora.Checked)
+            Assert.Equal({"O", "D", "4"}, {General.oComunicacionCFG.FormatoArchivoLectura, General.oComunicacionCFG.FormatoSalida, CStr(General.oComunicacionCFG.Estacion)})
+            Assert.True(General.oComunicacionCFG.modoAgente And General.oComunicacionCFG.CerrarAutomatico)
+            Assert.Equal("Planta", General.oSistemaCFG.Estacion)
+        Finally
+            leido.Dispose()
+            f.Close()
+            File.WriteAllText(infoCfg, original)
+            General.pInicializarAplicacion()
+        End Try
+    End Sub
+
+    ' Iniciar reads the records of every clock of the station, of each model (ZK, Cronos FC and FP),
+    ' and reports the one that doesn't answer; after Detener the cycle's timer reads nothing.
+    <Fact>
+    Public Sub InicioYDetencionDeLaComunicacion()
+        Dim base As String = NuevaBase("com_ciclo")
+        Reloj("127.0.0.61", "fichada|42|2025-03-15 08:30:00|1|0", "fichada|43|2025-03-15 08:31:00|1|1")
+        Reloj("127.0.0.62", "fichada|42|2025-03-15 09:30:00|1|0")
+        Dim fp As String = Reloj("127.0.0.63", "fichada|43|2025-03-15 10:30:00|1|1")
+        Reloj("127.0.0.64")
+        Dim salida As String = Path.Combine(Carpeta, "ciclo.txt")
+        File.Delete(salida)
+        Ejecutar(base, "insert into estaciones (idestacion, est_descripcion) values (1, 'Planta');" &
+                 "insert into personas (per_legajo, per_apellido, per_nombre, per_numero, per_agrupacion1) values ('42', 'Perez', 'Juan', 42, 1), ('43', 'Gomez', 'Ana', 43, 1);" &
+                 Relojes & "('1', 'Entrada', '2', '127.0.0.61', 4370, 1, 'COM1', 115200, '0', '" & salida & "', true, false, true, 'M', 2, '0', 1)," &
+                 "('2', 'Cronos FC', '7', '127.0.0.62', 5005, 1, 'COM1', 115200, '0', '" & salida & "', true, false, true, 'M', 2, '0', 1)," &
+                 "('3', 'Cronos FP', '8', '127.0.0.63', 5005, 1, 'COM1', 115200, '0', '" & salida & "', true, false, true, 'M', 2, '0', 1)," &
+                 "('4', 'Sin respuesta', '2', '127.0.0.64', 4370, 1, 'COM1', 115200, '0', '" & salida & "', true, false, true, 'M', 2, '0', 1);" &
+                 "update cfgcomunicacion set com_estacion = 1, com_inicio = '00:00', com_fin = '23:59', com_frecuencia_tipo = 1, com_frecuencia_cantidad = 30, com_automatico = 'N', com_borrar = 'S'")
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Try
+            General.oSistemaCFG.serverCC = ""
+            PrincipalTests.Pulsar(f.btnMonitor)
+            f.btnIniciar.PerformClick()
+            f.btnDetener.PerformClick()
+            File.AppendAllLines(fp, {"fichada|42|2025-03-15 18:00:00|1|1"})
+            General.oComunicacionCFG.HoraEjecucion = "00:00:00"
+            f.GetType().GetMethod("TimerComunicacion_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+
+            Assert.Equal("510|1|0|1|1;511|1|1|2|1;570|2|1|1|2;630|3|1|2|3",
+                         Filas(base, "select fichada_hora || '|' || fichada_registrador || '|' || fichada_evento || '|' || fichada_idpersona || '|' || fichada_idreloj as fila from fichadas where fichada_fecha = '20250315' order by idfichada"))
+            Assert.Contains(f.lvComunicacion.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text = "Sin respuesta" And i.SubItems(3).Text = "Error en la conexion. Error: -307 Error desconocido")
+            Assert.Equal(4, File.ReadAllLines(salida).Length)
+            Assert.Equal("Proxima ejecucion: detenida", f.lblComProximaEjecucion.Text)
+        Finally
+            f.Close()
+        End Try
     End Sub
 End Class

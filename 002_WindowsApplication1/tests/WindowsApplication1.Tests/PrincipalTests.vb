@@ -14,7 +14,7 @@ Public Class PrincipalTests
     ''' <summary>
     ''' The program's start with its connection then pointed at the base, and admin logged in.
     ''' </summary>
-    Private Shared Function Abrir(base As String) As frmPrincipal
+    Friend Shared Function Abrir(base As String) As frmPrincipal
         Dim app As New Global.WindowsApplication1.My.MyApplication
         Dim tipo As Type = GetType(Global.WindowsApplication1.My.MyApplication)
         tipo.GetMethod("MyApplication_Startup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, {app, Nothing})
@@ -30,7 +30,7 @@ Public Class PrincipalTests
     End Function
 
     ''' <summary>A menu item clicked as the user clicks it.</summary>
-    Private Shared Sub Pulsar(item As DevComponents.DotNetBar.BaseItem)
+    Friend Shared Sub Pulsar(item As DevComponents.DotNetBar.BaseItem)
         CType(GetType(DevComponents.DotNetBar.BaseItem).GetField("ItemControl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(item), Button).PerformClick()
     End Sub
 
