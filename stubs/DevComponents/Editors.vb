@@ -90,7 +90,7 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         ' As the real input: a short date, and no date at all at first and after an empty text (it
         ' then shows blank, its text reads empty and its value is Date.MinValue) until a date is
-        ' set or picked.
+        ' set or chosen.
         Private Property vacio As Boolean
             Get
                 Return Format = DateTimePickerFormat.Custom
@@ -103,6 +103,9 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Public Sub New()
             vacio = True
+            ' Opening the calendar is choosing a date: Mono raises no CloseUp, and picking the date
+            ' already held raises no ValueChanged.
+            AddHandler DropDown, Sub() vacio = False
         End Sub
 
         Public Overrides Property Text As String
@@ -133,11 +136,6 @@ Namespace DevComponents.Editors.DateTimeAdv
         Protected Overrides Sub OnValueChanged(e As EventArgs)
             vacio = False
             MyBase.OnValueChanged(e)
-        End Sub
-
-        Protected Overrides Sub OnCloseUp(e As EventArgs)
-            vacio = False
-            MyBase.OnCloseUp(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
