@@ -78,6 +78,10 @@ Partial Public Class frmPrincipal
         FormAccesosOperaciones.ShowDialog()
     End Sub
 
+    Private Sub btnAutomatizarReportes_Click(sender As Object, e As EventArgs) Handles btnAutomatizarReportes.Click
+        FormEnvioReportes.ShowDialog()
+    End Sub
+
     Private Sub btnAccesosReportes_Click(sender As Object, e As EventArgs) Handles btnAccesosReportes.Click
         FormAccesosReportes.ShowDialog()
     End Sub

@@ -5,10 +5,10 @@ Imports WindowsApplication1
 
 ' The main window's own controls, clicked and filled as a user does after the program's start and
 ' the login of the seeded user admin, each on a database of its own: a settings field and the
-' communication panel's save, a menu button, the communication cycle with a clock (its text file
-' in relojes\ beside the tests, stubs/zkemkeeper/Reloj.vb), the licence timer, and the test of
-' the records database's connection against MariaDB (user and password asistencia, database
-' ralmedex on 127.0.0.1, made by setup.sh). Run under xvfb-run.
+' communication panel's save, a menu button and its screen, the communication cycle with a clock
+' (its text file in relojes\ beside the tests, stubs/zkemkeeper/Reloj.vb), the licence timer, and
+' the test of the records database's connection against MariaDB (user and password asistencia,
+' database ralmedex on 127.0.0.1, made by setup.sh). Run under xvfb-run.
 Public Class PrincipalTests
 
     ''' <summary>
@@ -34,19 +34,38 @@ Public Class PrincipalTests
         CType(GetType(DevComponents.DotNetBar.BaseItem).GetField("ItemControl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(item), Button).PerformClick()
     End Sub
 
-    ' A menu button shows its panel in place of the one shown at login.
+    ' The menu's automatic sending of reports opens its screen, where a new rule is saved.
     <Fact>
-    Public Sub ElMenuMuestraElPanelDeComunicacion()
-        Dim f As frmPrincipal = Abrir(NuevaBase("pri_menu"))
-        Try
-            Assert.True(f.panelMonitoreo.Visible)
-            Pulsar(f.btnComunicacionCfg)
-            Assert.True(f.panelComunicacionCFG.Visible)
-            Assert.True(f.panelComunicacionCFG.Enabled)
-            Assert.False(f.panelMonitoreo.Visible)
-        Finally
-            f.Close()
-        End Try
+    Public Sub ElMenuAbreElEnvioDeReportesQueGrabaUnaRegla()
+        Dim base As String = NuevaBase("pri_envios")
+        Ejecutar(base, "insert into reportesplantillas (plantilla, tiporeporte) values ('Resumen mensual', 'Exportacion a SSJJ')")
+        Dim f As frmPrincipal = Abrir(base)
+        Dim vistos As New List(Of String)
+        Dim reloj As New Timer With {.Interval = 200}
+        AddHandler reloj.Tick,
+            Sub()
+                Dim p As FormEnvioReportes = Application.OpenForms.OfType(Of FormEnvioReportes).FirstOrDefault()
+                If p Is Nothing OrElse Not p.Visible Then Exit Sub
+                reloj.Stop()
+                p.btnNuevo.PerformClick()
+                p.txtDescripcion.Text = "Resumen semanal"
+                p.cbPlantilla.Text = "Resumen mensual"
+                p.txtMail.Text = "jefe@empresa.local"
+                p.txtHoraEnvio.Text = "09:00"
+                p.chkLunes.Checked = True
+                p.txtDiasDesde.Text = "7"
+                p.txtDiasHasta.Text = "1"
+                vistos.AddRange(Dialogos(Sub() p.btnGrabar.PerformClick()))
+                p.btnSalir.PerformClick()
+            End Sub
+        reloj.Start()
+        Pulsar(f.btnAutomatizarReportes)
+        reloj.Dispose()
+        f.Close()
+
+        Assert.Equal({"Envio automatico de reportes: Grabacion exitosa del envio Resumen semanal."}, vistos)
+        Assert.Equal("Resumen semanal|1|true|7|1|540|jefe@empresa.local",
+                     Ejecutar(base, "select descripcion || '|' || idplantilla || '|' || lunes || '|' || diasdesde || '|' || diashasta || '|' || horaenvio || '|' || mail from reportesenvios"))
     End Sub
 
     ' Typing in a communication field marks the settings as changed; Grabar writes the panel to
