@@ -107,28 +107,26 @@ Public Class EnviosTests
     End Function
 
     ''' <summary>
-    ''' A rule on the template for last week, sent on day dia of the month, or with dia 0 on the
-    ''' weekdays given.
+    ''' A rule saved on the rules screen (FormEnvioReportes) for the template and last week, sent
+    ''' at 00:00 on day dia of the month, or with dia 0 on the weekdays given.
     ''' </summary>
     Private Shared Sub Regla(descripcion As String, dia As Integer, ParamArray dias() As DayOfWeek)
-        With General.oEnvioReporte
-            .inicializarEnvio()
-            .Descripcion = descripcion
-            .plantilla = CLng(Ejecutar(General.oSistemaCFG.nombreBD, "select idplantilla from reportesplantillas where plantilla = 'Liquidacion'"))
-            .diaEnvio1 = dia
-            .lunes = dias.Contains(DayOfWeek.Monday)
-            .martes = dias.Contains(DayOfWeek.Tuesday)
-            .miercoles = dias.Contains(DayOfWeek.Wednesday)
-            .jueves = dias.Contains(DayOfWeek.Thursday)
-            .viernes = dias.Contains(DayOfWeek.Friday)
-            .sabado = dias.Contains(DayOfWeek.Saturday)
-            .domingo = dias.Contains(DayOfWeek.Sunday)
-            .diasDesde = 7
-            .diasHasta = 1
-            .horaEnvio = 0
-            .email = "rrhh@empresa.example"
-        End With
-        Assert.True(General.fAltaEnvios(General.oCNX, General.oEnvioReporte) > 0)
+        Using f As New FormEnvioReportes
+            f.Show()
+            f.btnNuevo.PerformClick()
+            f.txtDescripcion.Text = descripcion
+            f.cbPlantilla.Text = "Liquidacion"
+            f.txtMail.Text = "rrhh@empresa.example"
+            f.txtHoraEnvio.Text = "00:00"
+            f.txtDiaEnvio.Text = dia
+            Dim casillas As CheckBox() = {f.chkDomingo, f.chkLunes, f.chkMartes, f.chkMiercoles, f.chkJueves, f.chkViernes, f.chkSabado}
+            For Each d As DayOfWeek In dias
+                casillas(d).Checked = True
+            Next
+            f.txtDiasDesde.Text = "7"
+            f.txtDiasHasta.Text = "1"
+            Assert.Equal({"Envio automatico de reportes: Grabacion exitosa del envio " & descripcion & "."}, Dialogos(Sub() f.btnGrabar.PerformClick()))
+        End Using
     End Sub
 
     ''' <summary>One tick of timerReportes on the main window, answering the export's message.</summary>
