@@ -1,0 +1,33 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports WindowsApplication1
+
+' The program's start: My.Application makes frmPrincipal its main form, whose Load reads info.cfg
+' beside the program (the PostgreSQL database asistencia), connects and, with no licence key,
+' sets the window up as the communication-only edition waiting at the login panel. Run under
+' xvfb-run.
+Public Class InicioTests
+
+    <Fact>
+    Public Sub ArrancaEnLaEdicionDeComunicacionEsperandoElIngreso()
+        Dim app As New Global.WindowsApplication1.My.MyApplication
+        GetType(Global.WindowsApplication1.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
+        Dim f As frmPrincipal = CType(GetType(WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app), frmPrincipal)
+
+        f.Show()
+        Application.DoEvents()
+        Try
+            Assert.Equal("Opcom XXI", General.sPRODUCTO)
+            Assert.Equal(ConnectionState.Open, General.oCNX.State)
+            Assert.True(f.panelLogin.Visible)
+            Assert.False(f.panelSistemaCFG.Visible)
+            Assert.True(f.ebgCOM.Visible)
+            Assert.False(f.ebgASIS.Visible)
+            Assert.False(f.btnComunicacionCfg.Enabled)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+End Class
