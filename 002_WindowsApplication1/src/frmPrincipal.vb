@@ -176,7 +176,9 @@ Partial Public Class frmPrincipal
         txtMySQLUsuario.Text = oSistemaCFG.userCC
         txtMySQLClave.Text = oSistemaCFG.passCC
         txtSMTPServidor.Text = oAccesosCFG.SMTPServer
-        txtSMTPPuerto.Text = oAccesosCFG.SMTPPuerto
+        ' Port 0 is no port: the box stays empty, as the all-or-nothing SMTP check of the save
+        ' expects of an SMTP that isn't set.
+        txtSMTPPuerto.Text = If(oAccesosCFG.SMTPPuerto = "0", "", oAccesosCFG.SMTPPuerto)
         txtSMTPUsuario.Text = oAccesosCFG.SMTPUsuario
         txtSMTPClave.Text = oAccesosCFG.SMTPClave
         chkSMTPssl.Checked = oAccesosCFG.SMTPssl

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports WindowsApplication1
 
@@ -9,41 +8,23 @@ Imports WindowsApplication1
 ' xvfb-run.
 Public Class SistemaTests
 
-    ''' <summary>
-    ''' The program's start (regional settings, frmPrincipal as main form, its Load reading info.cfg)
-    ''' with the program's connection then pointed at the test's base, waiting at the login panel.
-    ''' </summary>
-    Private Shared Function Iniciar(base As String) As frmPrincipal
-        Dim app As New Global.WindowsApplication1.My.MyApplication
-        Dim tipo As Type = GetType(Global.WindowsApplication1.My.MyApplication)
-        tipo.GetMethod("MyApplication_Startup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, {app, Nothing})
-        tipo.GetMethod("OnCreateMainForm", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(app, Nothing)
-        Dim f As frmPrincipal = CType(GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(app), frmPrincipal)
-        f.Show()
-        Application.DoEvents()
-        Conectar(base)
-        f.pLeerCFG(General.oCNX, True, True, True, True, True, True)
-        Return f
-    End Function
-
     ''' <summary>The program's own password hash (Funciones.GenerarHashMD5).</summary>
     Private Shared Function Hash(clave As String) As String
         Return CStr(GetType(General).Assembly.GetType("WindowsApplication1.Funciones").GetMethod("GenerarHashMD5").Invoke(Nothing, {clave}))
     End Function
 
-    Private Shared Sub Ingresar(f As frmPrincipal, usuario As String, clave As String)
+    ''' <summary>A second user, jperez (Perez, Juan), with the seeded admin's permissions but the one denied.</summary>
+    Private Shared Sub OtroUsuario(base As String, permisoDenegado As String, Optional clave As String = "")
+        Ejecutar(base, "create temp table u as select * from usuarios where usuario_login = 'admin';" &
+                 "update u set usuario_id = nextval('usuarios_usuario_id_seq'), usuario_apellido = 'Perez', usuario_nombre = 'Juan', usuario_login = 'jperez', " &
+                 "usuario_clave = '" & clave & "', " & permisoDenegado & " = '1';" &
+                 "insert into usuarios select * from u")
+    End Sub
+
+    Private Shared Sub Entrar(f As frmPrincipal, usuario As String, clave As String)
         f.txtUsuario.Text = usuario
         f.txtClave.Text = clave
         f.btnLogin.PerformClick()
-    End Sub
-
-    ''' <summary>A menu item clicked as the user clicks it: nothing happens while it is disabled.</summary>
-    Private Shared Sub Pulsar(item As DevComponents.DotNetBar.BaseItem)
-        CType(GetType(DevComponents.DotNetBar.BaseItem).GetField("ItemControl", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(item), Button).PerformClick()
-    End Sub
-
-    Private Shared Sub Clic(f As Form, metodo As String)
-        f.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public).Invoke(f, {f, EventArgs.Empty})
     End Sub
 
     Private Shared Sub Elegir(lista As ListView, fila As Integer)
@@ -86,21 +67,20 @@ Public Class SistemaTests
     <Fact>
     Public Sub IngresoYSalida()
         Dim base As String = NuevaBase("sis_ingreso")
-        Ejecutar(base, "create temp table u as select * from usuarios where usuario_login = 'admin';" &
-                 "update u set usuario_id = nextval('usuarios_usuario_id_seq'), usuario_apellido = 'Perez', usuario_nombre = 'Juan', usuario_login = 'jperez', usuario_clave = '" & Hash("clave1") & "', permiso_procesos = '1';" &
-                 "insert into usuarios select * from u")
-        Dim f As frmPrincipal = Iniciar(base)
+        OtroUsuario(base, "permiso_procesos", Hash("clave1"))
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
         Dim estado As New List(Of String)
         Dim vistos = Dialogos(Sub()
-                                  Ingresar(f, "nadie", "")
+                                  PrincipalTests.Pulsar(f.btnLogout)
+                                  Entrar(f, "nadie", "")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled)
-                                  Ingresar(f, "jperez", "otra")
+                                  Entrar(f, "jperez", "otra")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled)
-                                  Ingresar(f, "jperez", "clave1")
+                                  Entrar(f, "jperez", "clave1")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & f.btnProcesar.Enabled & " " & f.lblUsuario.Text)
-                                  Pulsar(f.btnLogout)
+                                  PrincipalTests.Pulsar(f.btnLogout)
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & General.oUsuarioLogueado.id)
-                                  Ingresar(f, "admin", "")
+                                  Entrar(f, "admin", "")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & f.btnProcesar.Enabled & " " & f.lblUsuario.Text)
                               End Sub)
         f.Close()
@@ -118,10 +98,10 @@ Public Class SistemaTests
     <Fact>
     Public Sub UsuariosYClaves()
         Dim base As String = NuevaBase("sis_usuarios")
-        Dim f As frmPrincipal = Iniciar(base)
-        Dim vistos = Dialogos(Sub() Ingresar(f, "admin", ""))
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Dim vistos As New List(Of String)
         Dim lista As String = ""
-        EnPantalla(Of formUsuarios)(Sub() formUsuarios_Abrir(f),
+        EnPantalla(Of formUsuarios)(Sub() PrincipalTests.Pulsar(f.btnSistemaUsuarios),
             Sub(u)
                 Dim alta = Sub(apellido As String, nombre As String, login As String, clave As String)
                                u.btnNuevo.PerformClick()
@@ -156,14 +136,13 @@ Public Class SistemaTests
                 Next
             End Sub)
         vistos.AddRange(Dialogos(Sub()
-                                     Pulsar(f.btnLogout)
-                                     Ingresar(f, "jperez", "clave1")
-                                     Ingresar(f, "jperez", "nueva2")
+                                     PrincipalTests.Pulsar(f.btnLogout)
+                                     Entrar(f, "jperez", "clave1")
+                                     Entrar(f, "jperez", "nueva2")
                                  End Sub))
         f.Close()
 
-        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA",
-                      "Confirmacion: No ha ingresado una clave para el usaurio, desea contiuar grabando de todas formas?.",
+        Assert.Equal({"Confirmacion: No ha ingresado una clave para el usaurio, desea contiuar grabando de todas formas?.",
                       "Aviso: No puede dejar en blanco el campo Usuario.",
                       "Alta de usuario: El usuario ingresado ya existe, selecciones otro codigo para ingreso al sistema.",
                       "Edicion de usuario: Se ha actualizado al usuario con exito.",
@@ -179,22 +158,13 @@ Public Class SistemaTests
         Assert.Equal("Alta;Alta;Alta;Edicion;Baja", Ejecutar(base, "select string_agg(aud_operacion, ';' order by idauditoria) from auditoria where aud_funcion = 'Usuarios'"))
     End Sub
 
-    ''' <summary>Until the menu's handler is there, the screen that it opens.</summary>
-    Private Shared Sub formUsuarios_Abrir(f As frmPrincipal)
-        Dim proyecto As Type = GetType(formUsuarios).Assembly.GetType("WindowsApplication1.My.MyProject")
-        Dim formularios As Object = proyecto.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        CType(formularios.GetType().GetProperty("formUsuarios").GetValue(formularios), Form).ShowDialog()
-    End Sub
-
     ' The audit lists today's records of the screens with the user's name; the search takes a
     ' range of days, a user and a function; a user without the audit permission sees no records.
     <Fact>
     Public Sub Auditoria()
         Dim base As String = NuevaBase("sis_auditoria")
-        Ejecutar(base, "create temp table u as select * from usuarios where usuario_login = 'admin';" &
-                 "update u set usuario_id = nextval('usuarios_usuario_id_seq'), usuario_apellido = 'Perez', usuario_nombre = 'Juan', usuario_login = 'jperez', permiso_auditoria = '1';" &
-                 "insert into usuarios select * from u")
-        Dim f As frmPrincipal = Iniciar(base)
+        OtroUsuario(base, "permiso_auditoria")
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
         For Each registro In {New cAuditoria With {.Usuario = 1, .Fecha = Now.AddDays(-1), .Funcion = "Usuarios", .Operacion = "Alta", .Despues = "AyN: Perez Juan"},
                               New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "CFG General", .Antes = "Emp:", .Despues = "Emp:Cronos"},
                               New cAuditoria With {.Usuario = 2, .Fecha = Now, .Funcion = "Estaciones", .Operacion = "Alta", .Despues = "id: 1; Desc: Central"},
@@ -205,8 +175,8 @@ Public Class SistemaTests
         Dim leer = Sub(a As FormAuditoria)
                        listas.Add(String.Join(";", a.lvAuditoria.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(5).Text)))
                    End Sub
-        Dim vistos = Dialogos(Sub() Ingresar(f, "admin", ""))
-        EnPantalla(Of FormAuditoria)(Sub() Pulsar(f.btnAuditoria),
+        Dim vistos As New List(Of String)
+        EnPantalla(Of FormAuditoria)(Sub() PrincipalTests.Pulsar(f.btnAuditoria),
             Sub(a)
                 leer(a)
                 a.dtiDesde.Value = Today.AddDays(-1)
@@ -220,17 +190,17 @@ Public Class SistemaTests
                 leer(a)
             End Sub)
         vistos.AddRange(Dialogos(Sub()
-                                     Pulsar(f.btnLogout)
-                                     Ingresar(f, "jperez", "")
+                                     PrincipalTests.Pulsar(f.btnLogout)
+                                     Entrar(f, "jperez", "")
                                  End Sub))
-        EnPantalla(Of FormAuditoria)(Sub() Pulsar(f.btnAuditoria),
+        EnPantalla(Of FormAuditoria)(Sub() PrincipalTests.Pulsar(f.btnAuditoria),
             Sub(a)
                 leer(a)
                 listas.Add(a.ToolStrip1.Enabled.ToString())
             End Sub)
         f.Close()
 
-        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA", "Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN"}, vistos)
+        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN"}, vistos)
         Assert.Equal({"Administrador, Sistema|CFG General||Emp:Cronos|Emp:;Perez, Juan|Estaciones|Alta|id: 1; Desc: Central|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
                       "Administrador, Sistema|Usuarios|Alta|AyN: Perez Juan|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
                       "Administrador, Sistema|CFG General||Emp:Cronos|Emp:",
@@ -243,10 +213,10 @@ Public Class SistemaTests
     Public Sub Estaciones()
         Dim base As String = NuevaBase("sis_estaciones")
         Ejecutar(base, "insert into registradores (rel_descripcion, rel_numero, rel_modelo, rel_estacion) values ('Puerta', '01', '5', -1), ('Porton', '02', '5', -1)")
-        Dim f As frmPrincipal = Iniciar(base)
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
         Dim lista As String = ""
-        Dim vistos = Dialogos(Sub() Ingresar(f, "admin", ""))
-        EnPantalla(Of FormEstaciones)(Sub() Pulsar(f.btnComunicacionEstaciones),
+        Dim vistos As New List(Of String)
+        EnPantalla(Of FormEstaciones)(Sub() PrincipalTests.Pulsar(f.btnComunicacionEstaciones),
             Sub(e)
                 Dim alta = Sub(descripcion As String, reloj As String)
                                e.btnNuevo.PerformClick()
@@ -273,8 +243,7 @@ Public Class SistemaTests
             End Sub)
         f.Close()
 
-        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA",
-                      ": Debe escribir la descripcion de la estacion",
+        Assert.Equal({": Debe escribir la descripcion de la estacion",
                       "Confirmacion de borrado: Realmente desea borrar la estacion  Deposito",
                       "Baja exitosa: Se ha borrado correctamente la estacion"}, vistos)
         Assert.Equal("Central Norte ", lista)
@@ -282,6 +251,144 @@ Public Class SistemaTests
         Assert.Equal("Porton|2;Puerta|1", Ejecutar(base, "select string_agg(rel_descripcion || '|' || rel_estacion, ';' order by rel_descripcion) from registradores"))
         Assert.Equal("Alta|Desc: Central;Alta|Relojes: Puerta; ;Alta|Desc: Deposito;Alta|Relojes: Porton; ;Edicion|Desc: Central Norte;Edicion|Relojes: Puerta; ;Baja|",
                      Ejecutar(base, "select string_agg(aud_operacion || '|' || regexp_replace(aud_despues, '^id: -?\d+; ', ''), ';' order by idauditoria) from auditoria where aud_funcion = 'Estaciones'"))
+    End Sub
+
+    ' Maintenance deletes the log files and the audit records older than the chosen days, keeps
+    ' the newer ones and records the purge; a user without the maintenance permission can't purge.
+    <Fact>
+    Public Sub Mantenimiento()
+        Dim base As String = NuevaBase("sis_depurar")
+        OtroUsuario(base, "permiso_mantenimiento")
+        Ejecutar(base, "insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_operacion) values (now() - interval '40 days', 1, 'Usuarios', 'Alta'), (now() - interval '2 days', 1, 'Usuarios', 'Baja')")
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Dim logs As String = Path.Combine(Carpeta, "LOGS")
+        Directory.CreateDirectory(logs)
+        Dim viejo As String = Path.Combine(logs, "sis_depurar_viejo.log")
+        Dim nuevo As String = Path.Combine(logs, "sis_depurar_nuevo.log")
+        Dim otro As String = Path.Combine(logs, "sis_depurar_viejo.txt")
+        For Each archivo In {viejo, nuevo, otro}
+            File.WriteAllText(archivo, "log")
+        Next
+        File.SetLastWriteTime(viejo, Now.AddDays(-40))
+        File.SetLastWriteTime(otro, Now.AddDays(-40))
+        Dim habilitado As Boolean
+        Dim vistos = Dialogos(Sub()
+                                  PrincipalTests.Pulsar(f.btnLogout)
+                                  Entrar(f, "jperez", "")
+                              End Sub)
+        EnPantalla(Of FormDepurar)(Sub() PrincipalTests.Pulsar(f.btnMantenimiento),
+            Sub(d)
+                habilitado = d.btnDepurar.Enabled
+                d.btnDepurar.PerformClick()
+            End Sub)
+        vistos.AddRange(Dialogos(Sub()
+                                     PrincipalTests.Pulsar(f.btnLogout)
+                                     Entrar(f, "admin", "")
+                                 End Sub))
+        EnPantalla(Of FormDepurar)(Sub() PrincipalTests.Pulsar(f.btnMantenimiento),
+            Sub(d)
+                d.nudDias.Value = 30
+                vistos.AddRange(Dialogos(Sub() d.btnDepurar.PerformClick()))
+            End Sub)
+        f.Close()
+
+        Assert.False(habilitado)
+        Assert.Equal({"Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN",
+                      "Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA",
+                      "Depuracion: Se borraron 1 archivos de log y 1 registros de auditoria."}, vistos)
+        Assert.Equal({False, True, True}, {viejo, nuevo, otro}.Select(Function(a) File.Exists(a)))
+        Assert.Equal("Baja|;Depuracion|Dias: 30; Logs: 1; Auditoria: 1", Ejecutar(base, "select string_agg(aud_operacion || '|' || coalesce(aud_despues, ''), ';' order by idauditoria) from auditoria"))
+        File.Delete(nuevo)
+        File.Delete(otro)
+    End Sub
+
+    ' The settings panel: an Access database that isn't there is refused, Conectar tries the
+    ' PostgreSQL fields (a wrong password fails), Grabar writes the company and CUIT to the
+    ' database and the connection, photos folder, webcam and keep-database option to info.cfg,
+    ' with an audit record; Revisar puts back a column that the database lacks.
+    <Fact>
+    Public Sub ConfiguracionDelSistema()
+        Dim base As String = NuevaBase("sis_config")
+        Ejecutar(base, "alter table cfggeneral drop column diasdepuracion")
+        Dim info As String = Path.Combine(Carpeta, "info.cfg")
+        Dim original As String = File.ReadAllText(info)
+        Try
+            Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+            Dim visible As Boolean
+            Dim vistos = Dialogos(Sub()
+                                      PrincipalTests.Pulsar(f.btnSistemaCfg)
+                                      visible = f.panelSistemaCFG.Visible
+                                      f.rbAccess.Checked = True
+                                      f.txtDirBaseDatos.Text = Path.Combine(Carpeta, "no_existe.mdb")
+                                      f.btnGrabarCFGSistema.PerformClick()
+                                      f.rbPG.Checked = True
+                                      f.txtBD.Text = base
+                                      f.txtClaveBD.Text = "mala"
+                                      f.btnConectarBD.PerformClick()
+                                      f.txtClaveBD.Text = "asistencia"
+                                      f.btnConectarBD.PerformClick()
+                                      f.txtEmpresa.Text = "Cronos SA"
+                                      f.txtCUIT.Text = "30-12345678-9"
+                                      f.txtFotos.Text = "/tmp/fotos"
+                                      f.chkWebCam.Checked = True
+                                      f.chkMantenerBD.Checked = False
+                                      f.btnGrabarCFGSistema.PerformClick()
+                                      f.btnRevisarBaseDatos.PerformClick()
+                                  End Sub)
+            f.Close()
+
+            Assert.True(visible)
+            Assert.Equal(6, vistos.Count)
+            Assert.Equal("Directorio de base de datos Access: No existe la base " & Path.Combine(Carpeta, "no_existe.mdb") & ". Verifique", vistos(0))
+            Assert.StartsWith("Conexion a la base de datos: No se pudo conectar a la base de datos. Error: ", vistos(1))
+            Assert.Equal({"Conexion a la base de datos: Conexion exitosa con la base de datos.",
+                          "Grabacion datos de sistema: Grabacion de datos de sistema exitosa.",
+                          "Control y actualizacion de base de datos: Se agrego el campo diasDepuracion en la tabla cfgGeneral.",
+                          "Revisar base: Revision de la base de datos finalizada."}, vistos.Skip(2))
+            Assert.Equal("Cronos SA|30-12345678-9|30", Ejecutar(base, "select empresa || '|' || cuit || '|' || diasdepuracion from cfggeneral"))
+            Assert.Contains("Emp:Cronos SA; CUIT:30-12345678-9", CStr(Ejecutar(base, "select aud_despues from auditoria where aud_funcion = 'CFG General'")))
+            Dim lineas = File.ReadAllLines(info)
+            For Each linea In {"MantenimientoBD=N", "Webcam=S", "ServidorBD=127.0.0.1", "nombreBD=" & base, "tipoBD=PostgreSQL", "dirFotos=/tmp/fotos"}
+                Assert.Contains(linea, lineas)
+            Next
+        Finally
+            File.WriteAllText(info, original)
+        End Try
+    End Sub
+
+    ' Without a key the program is the communication edition and the licence screen offers its
+    ' activation: with no activation file it is refused, the request for credentials by mail
+    ' needs the customer, and the credentials can't be made without the machine's serial.
+    <Fact>
+    Public Sub LicenciaSinLlave()
+        Dim base As String = NuevaBase("sis_licencia")
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Dim semilla As String = Path.Combine(Carpeta, "semilla.dat")
+        File.Delete(semilla)
+        Dim vistos As New List(Of String)
+        Dim textos As String = ""
+        EnPantalla(Of FormLicencia)(Sub() Call New FormLicencia().ShowDialog(),
+            Sub(l)
+                textos = l.lblProducto.Text & "|" & l.lblVigencia.Text & "|" & l.btnLeerSemilla.Text & "|" & Path.GetFileName(l.txtArchivo.Text)
+                l.txtArchivo.Text = Path.Combine(Carpeta, "sis_licencia_no_existe.dat")
+                vistos.AddRange(Dialogos(Sub()
+                                             l.btnLeerSemilla.PerformClick()
+                                             l.chkMail.Checked = True
+                                             l.txtCliente.Text = ""
+                                             l.btnGenerarSemilla.PerformClick()
+                                             l.chkMail.Checked = False
+                                             l.btnGenerarSemilla.PerformClick()
+                                         End Sub))
+            End Sub)
+        f.Close()
+
+        Assert.Equal("Producto: Opcom XXI|Vence: Sin vencimiento.|Activar licencia|activacion.dat", textos)
+        Assert.Equal(3, vistos.Count)
+        Assert.StartsWith("Renovacion de licencia: Se ha producido un error al abrir el archivo = " & Path.Combine(Carpeta, "sis_licencia_no_existe.dat") & " =.", vistos(0))
+        Assert.Equal(": Debe completar el campo cliente", vistos(1))
+        Assert.StartsWith("Gestion de licencia: Error al generar las credenciales.", vistos(2))
+        Assert.False(File.Exists(semilla))
+        Assert.Equal("Opcom XXI", General.sPRODUCTO)
     End Sub
 
 End Class
