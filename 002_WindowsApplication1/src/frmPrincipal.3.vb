@@ -318,7 +318,7 @@ Partial Public Class frmPrincipal
 
     Private Sub btnLogout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLogout.Click
         oUsuarioLogueado.id = -3
-
+        lblUsuario.Text = "No ha iniciado sesion"
 
         pOcultarPaneles()
         panelLogin.Visible = True

@@ -63,7 +63,7 @@ Public Class SistemaTests
 
     ' A user that doesn't exist and a wrong password are refused at the login panel; the right
     ' password lets in, shows the user and enables the menus, with the processes left off for a
-    ' user without that permission; logout goes back to the panel with the menus off.
+    ' user without that permission; logout goes back to the panel with the menus off and no user.
     <Fact>
     Public Sub IngresoYSalida()
         Dim base As String = NuevaBase("sis_ingreso")
@@ -79,7 +79,7 @@ Public Class SistemaTests
                                   Entrar(f, "jperez", "clave1")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & f.btnProcesar.Enabled & " " & f.lblUsuario.Text)
                                   PrincipalTests.Pulsar(f.btnLogout)
-                                  estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & General.oUsuarioLogueado.id)
+                                  estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & General.oUsuarioLogueado.id & " " & f.lblUsuario.Text)
                                   Entrar(f, "admin", "")
                                   estado.Add(f.panelLogin.Visible & " " & f.btnSistemaUsuarios.Enabled & " " & f.btnProcesar.Enabled & " " & f.lblUsuario.Text)
                               End Sub)
@@ -89,7 +89,7 @@ Public Class SistemaTests
                       "Ingreso al sistema: Usuario y/o clave incrrectos. Reintente",
                       "Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN",
                       "Ingreso al sistema: Bienvenido al sistema ADMINISTRADOR, SISTEMA"}, vistos)
-        Assert.Equal({"True False", "True False", "False True False PEREZ, JUAN", "True False -3", "False True True ADMINISTRADOR, SISTEMA"}, estado)
+        Assert.Equal({"True False", "True False", "False True False PEREZ, JUAN", "True False -3 No ha iniciado sesion", "False True True ADMINISTRADOR, SISTEMA"}, estado)
     End Sub
 
     ' Adds users with and without a password, each with its permissions, refuses an empty login
