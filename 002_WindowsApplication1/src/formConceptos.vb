@@ -12,7 +12,7 @@ Partial Public Class formConceptos
     ''' Controls start locked and are unlocked only after the permission check, so the concepts stay
     ''' on screen even for users who cannot edit them.
     ''' </summary>
-    Private Sub formConceptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub formConceptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call pMostrarConceptos()
         ' This must run before pHabilitarControles. In the other order the controls would end up
         ' locked for every user, whatever their permission.

@@ -7,7 +7,7 @@ Imports System.Drawing.Printing
 Partial Public Class formMMD
     Inherits System.Windows.Forms.Form
 
-    Private Sub formMMD_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub formMMD_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         lblAgrup1.Text = General.oSistemaCFG.Agrupacion1
         lblAgrup2.Text = General.oSistemaCFG.Agrupacion2

@@ -41,7 +41,7 @@ Public Class formNovedadPersonas
             oLista.Columns.Add("Apellido, Nombre", 200, HorizontalAlignment.Left)
         End If
         For Each oItem As ListViewItem In lvPersonas.CheckedItems
-            If oLista.FindItemWithText(oItem.Text, False, 0, False) Is Nothing Then
+            If oLista.Items.Count = 0 OrElse oLista.FindItemWithText(oItem.Text, False, 0, False) Is Nothing Then
                 oLista.Items.Add(oItem.Text).SubItems.Add(oItem.SubItems(1).Text)
             End If
         Next

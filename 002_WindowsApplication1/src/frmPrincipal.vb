@@ -43,7 +43,7 @@ Partial Public Class frmPrincipal
 
     ''' <summary>
     ''' Reads the settings tables into the settings objects: cfgGeneral (bSistema), cfgComunicacion
-    ''' (bComunicacion), cfgAsistencia (bAsistencia), cfgAccesos (bAccesos) and cfgSincroPersonas
+    ''' (bComunicacion), cfgAsistencia and the concepts (bAsistencia), cfgAccesos (bAccesos) and cfgSincroPersonas
     ''' (bSincro); with bMostrar the panels' fields show them. Each table's first row is used, and
     ''' the change flags end False, since filling the fields raises them.
     ''' </summary>
@@ -107,6 +107,15 @@ Partial Public Class frmPrincipal
                 oAsistenciaCFG.LeerRelojAlProcesar = fCampoCFG(fila, "asis_leer_reloj_al_procesar", tNO)
                 oAsistenciaCFG.CualquierEventoZK = fCampoCFG(fila, "asis_cualquierEventoZK", False)
                 oAsistenciaCFG.HorasFijas = fCampoCFG(fila, "asis_horasFijas", -9999)
+                ' The concepts' rounding and export codes, which processing, formConceptos and
+                ' FormParametrosF22 read from oConceptos.
+                Dim tConceptos As New DataTable
+                Call New OleDb.OleDbDataAdapter("select * from conceptos order by idconcepto", cnx).Fill(tConceptos)
+                oConceptos.Clear()
+                For Each fila In tConceptos.Rows
+                    oConceptos.Add(New cConcepto With {.ID = fila("idconcepto"), .Etiqueta = fCampoCFG(fila, "con_etiqueta", ""), .Codigo = fCampoCFG(fila, "con_codigo", ""),
+                        .UL = fCampoCFG(fila, "con_ul", 1), .TOL = fCampoCFG(fila, "con_tolerancia", 0), .Expo = fCampoCFG(fila, "con_exportacion", "")})
+                Next
             End If
             If bAccesos Then
                 oAccesosCFG.Inicializar()
