@@ -801,8 +801,8 @@ INSERT INTO cfgasistencia (asis_extras_maximo, asis_extras_minimo, asis_proceso_
 VALUES (0, 0, 'N', '', 'N', 'N', false, -9999, 0);
 
 INSERT INTO cfgcomunicacion (com_ftp, com_ftp_server, com_ftp_puerto, com_ftp_usuario,
-    com_ftp_clave, com_comunicacion_en_ejecucion, com_formato_salida)
-VALUES ('N', '', 0, '', '', false, 'C');
+    com_ftp_clave, com_comunicacion_en_ejecucion, com_formato_salida, com_estacion)
+VALUES ('N', '', 0, '', '', false, 'C', -1);
 
 INSERT INTO cfgaccesos (acc_timeout, acc_reintentos, acc_duplicadas, acc_lotecomandos,
     acc_sincroauto, acc_difmax, acc_mail_act, acc_mail_at_sincom, acc_mail_at_fuehor,

@@ -11,8 +11,12 @@ Public Module Bases
 
     Public ReadOnly Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
 
-    ''' <summary>Drops and creates the database, then loads schema.sql into it.</summary>
+    ''' <summary>
+    ''' Drops and creates the database, then loads schema.sql into it. The earlier tests' idle
+    ''' pooled connections are closed first, so a whole run stays within the server's connections.
+    ''' </summary>
     Public Function NuevaBase(nombre As String) As String
+        Npgsql.NpgsqlConnection.ClearAllPools()
         Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
             c.Open()
             For Each orden As String In {"drop database if exists " & nombre & " with (force)", "create database " & nombre}
@@ -48,6 +52,7 @@ Public Module Bases
             .usuarioBD = "asistencia"
             .claveBD = "asistencia"
         End With
+        If General.oCNX IsNot Nothing Then General.oCNX.Close()
         General.oCNX = Activator.CreateInstance(GetType(General).GetField("oCNX").FieldType,
             "Provider=PostgreSQL OLE DB Provider;Data Source=127.0.0.1;location=" & base & ";User ID=asistencia;password=asistencia;")
         General.oCNX.Open()
