@@ -5,6 +5,18 @@ Partial Class frmPrincipal
     Private FUENTES As AForge.Video.DirectShow.FilterInfoCollection
     Private IMAGEN As System.Drawing.Bitmap
     Public regFPClock As New FP_CLOCKLib.FP_CLOCK
+    'Form overrides dispose to clean up the component list (its timers among them).
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Panel1 As System.Windows.Forms.Panel

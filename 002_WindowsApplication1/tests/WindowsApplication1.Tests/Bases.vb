@@ -12,10 +12,16 @@ Public Module Bases
     Public ReadOnly Carpeta As String = AppDomain.CurrentDomain.BaseDirectory
 
     ''' <summary>
-    ''' Drops and creates the database, then loads schema.sql into it. The earlier tests' idle
-    ''' pooled connections are closed first, so a whole run stays within the server's connections.
+    ''' Drops and creates the database, then loads schema.sql into it. The earlier tests' windows
+    ''' (with their timers, such as the main window's licence timer) and idle pooled connections
+    ''' are closed first, so each test starts alone and a whole run stays within the server's
+    ''' connections.
     ''' </summary>
     Public Function NuevaBase(nombre As String) As String
+        For Each ventana As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ventana.Dispose()
+        Next
+        WindowsApplication1.My.MyProject.Forms.frmPrincipal = Nothing
         Npgsql.NpgsqlConnection.ClearAllPools()
         Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
             c.Open()
