@@ -74,20 +74,7 @@ Partial Public Class FormReportesAsis
             fGrabarPlantilla(oFiltro, oCNX)
         End If
 
-        ' The report routines read the result, person, category and grouping columns of each row
-        ' and add their own order. Only ids and digits go into the text.
-        sSQL = "select * from ((((resultados r inner join personas p on r.res_idpersona = p.idpersona)" &
-            " left join categorias c on p.per_categoria = c.idcategoria) left join agrupacion1 a1 on p.per_agrupacion1 = a1.idagrupacion1)" &
-            " left join agrupacion2 a2 on p.per_agrupacion2 = a2.idagrupacion2) left join agrupacion3 a3 on p.per_agrupacion3 = a3.idagrupacion3" &
-            " where r.res_fecha >= '" & oFiltro.Desde & "' and r.res_fecha <= '" & oFiltro.Hasta & "'"
-        If oFiltro.Persona > 0 Then sSQL &= " and r.res_idpersona = " & oFiltro.Persona
-        If oFiltro.Categoria.Length > 0 Then sSQL &= " and p.per_categoria = " & fValorConsulta(cmdID, "select idcategoria from categorias where cat_descripcion = ?", -1, oFiltro.Categoria)
-        If oFiltro.Agrupacion1.Length > 0 Then sSQL &= " and p.per_agrupacion1 = " & fValorConsulta(cmdID, "select idagrupacion1 from agrupacion1 where agrup1_descripcion = ?", -1, oFiltro.Agrupacion1)
-        If oFiltro.Agrupacion2.Length > 0 Then sSQL &= " and p.per_agrupacion2 = " & fValorConsulta(cmdID, "select idagrupacion2 from agrupacion2 where agrup2_descripcion = ?", -1, oFiltro.Agrupacion2)
-        If oFiltro.Agrupacion3.Length > 0 Then sSQL &= " and p.per_agrupacion3 = " & fValorConsulta(cmdID, "select idagrupacion3 from agrupacion3 where agrup3_descripcion = ?", -1, oFiltro.Agrupacion3)
-        If oFiltro.personasConHorario Then sSQL &= " and p.per_horario > 0"
-        If oFiltro.personasConFichadas Then sSQL &= " and r.idresultado in (select idresultado from fichadasresultado)"
-        If oFiltro.TipoReporte = tANORMINF Then sSQL &= fFiltroAnormalidades(oFiltro)
+        sSQL = fComandoResultados(oFiltro, oCNX)
 
         Select Case oFiltro.TipoReporte
             Case tENTSAINF
@@ -471,5 +458,29 @@ Partial Public Class FormReportesAsis
     Private Sub txtSSJJArchivoDestino_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSSJJArchivoDestino.TextChanged
         oFiltro.ArchivoExpo = txtSSJJArchivoDestino.Text
     End Sub
+
+    ''' <summary>
+    ''' The select of the results of oFiltro's range that match its person, category, groupings
+    ''' and options, with the person, category and grouping columns that the report routines read
+    ''' (they add their own order). Only ids and digits go into the text.
+    ''' </summary>
+    Public Function fComandoResultados(ByVal oFiltro As cFiltroReporte, ByVal cnx As OleDb.OleDbConnection) As String
+        Dim sSQL As String
+        Dim cmdID As New OleDb.OleDbCommand("", cnx)
+
+        sSQL = "select * from ((((resultados r inner join personas p on r.res_idpersona = p.idpersona)" &
+            " left join categorias c on p.per_categoria = c.idcategoria) left join agrupacion1 a1 on p.per_agrupacion1 = a1.idagrupacion1)" &
+            " left join agrupacion2 a2 on p.per_agrupacion2 = a2.idagrupacion2) left join agrupacion3 a3 on p.per_agrupacion3 = a3.idagrupacion3" &
+            " where r.res_fecha >= '" & oFiltro.Desde & "' and r.res_fecha <= '" & oFiltro.Hasta & "'"
+        If oFiltro.Persona > 0 Then sSQL &= " and r.res_idpersona = " & oFiltro.Persona
+        If oFiltro.Categoria.Length > 0 Then sSQL &= " and p.per_categoria = " & fValorConsulta(cmdID, "select idcategoria from categorias where cat_descripcion = ?", -1, oFiltro.Categoria)
+        If oFiltro.Agrupacion1.Length > 0 Then sSQL &= " and p.per_agrupacion1 = " & fValorConsulta(cmdID, "select idagrupacion1 from agrupacion1 where agrup1_descripcion = ?", -1, oFiltro.Agrupacion1)
+        If oFiltro.Agrupacion2.Length > 0 Then sSQL &= " and p.per_agrupacion2 = " & fValorConsulta(cmdID, "select idagrupacion2 from agrupacion2 where agrup2_descripcion = ?", -1, oFiltro.Agrupacion2)
+        If oFiltro.Agrupacion3.Length > 0 Then sSQL &= " and p.per_agrupacion3 = " & fValorConsulta(cmdID, "select idagrupacion3 from agrupacion3 where agrup3_descripcion = ?", -1, oFiltro.Agrupacion3)
+        If oFiltro.personasConHorario Then sSQL &= " and p.per_horario > 0"
+        If oFiltro.personasConFichadas Then sSQL &= " and r.idresultado in (select idresultado from fichadasresultado)"
+        If oFiltro.TipoReporte = tANORMINF Then sSQL &= fFiltroAnormalidades(oFiltro)
+        Return sSQL
+    End Function
 
 End Class

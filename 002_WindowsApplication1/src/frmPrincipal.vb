@@ -482,16 +482,13 @@ Partial Public Class frmPrincipal
     ''' <summary>
     ''' Makes the file of a saved template for the automatic sending and returns its path, or ""
     ''' when no file is made. The export to payroll (SSJJ) writes its file through
-    ''' FormReportesAsis.pExpoSSJJ over the results of the template's dates; the dates are the
-    ''' yyyyMMdd texts set by timerReportes_Tick and go into the select as digits only.
+    ''' FormReportesAsis.pExpoSSJJ over the results that match the template's dates (set by
+    ''' timerReportes_Tick) and filters, selected as the reports screen selects them.
     ''' </summary>
     Private Function pGenerarReporte(ByVal oPlantilla As cFiltroReporte, ByVal cnx As OleDb.OleDbConnection) As String
         If oPlantilla.TipoReporte <> tSSJJ OrElse Not oPlantilla.ExpoArchivo OrElse oPlantilla.ArchivoExpo = "" Then Return ""
         If IO.File.Exists(oPlantilla.ArchivoExpo) Then IO.File.Delete(oPlantilla.ArchivoExpo)
-        FormReportesAsis.pExpoSSJJ("select * from ((((resultados r inner join personas p on r.res_idpersona = p.idpersona)" &
-            " left join categorias c on p.per_categoria = c.idcategoria) left join agrupacion1 a1 on p.per_agrupacion1 = a1.idagrupacion1)" &
-            " left join agrupacion2 a2 on p.per_agrupacion2 = a2.idagrupacion2) left join agrupacion3 a3 on p.per_agrupacion3 = a3.idagrupacion3" &
-            " where r.res_fecha >= '" & Format(CLng(oPlantilla.Desde), "00000000") & "' and r.res_fecha <= '" & Format(CLng(oPlantilla.Hasta), "00000000") & "'", oPlantilla, cnx)
+        FormReportesAsis.pExpoSSJJ(FormReportesAsis.fComandoResultados(oPlantilla, cnx), oPlantilla, cnx)
         If IO.File.Exists(oPlantilla.ArchivoExpo) Then Return oPlantilla.ArchivoExpo
         Return ""
     End Function
