@@ -204,6 +204,7 @@ Partial Public Class frmPrincipal
 
     Private Sub pHabilitarMenuPrincipal()
         btnSistemaUsuarios.Enabled = True
+        btnAutomatizarReportes.Enabled = True
         btnLogout.Enabled = True
         btnAuditoria.Enabled = True
         btnMantenimiento.Enabled = True
@@ -259,6 +260,7 @@ Partial Public Class frmPrincipal
     Private Sub pInHabilitarMenuPrincipal()
         btnMantenimiento.Enabled = False
         btnSistemaUsuarios.Enabled = False
+        btnAutomatizarReportes.Enabled = False
         btnLogout.Enabled = False
         btnAuditoria.Enabled = False
         btnComunicacionCfg.Enabled = False

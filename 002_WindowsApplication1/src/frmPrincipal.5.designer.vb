@@ -684,6 +684,7 @@ Partial Class frmPrincipal
         'btnAutomatizarReportes
         Me.btnAutomatizarReportes.ButtonStyle = DevComponents.DotNetBar.eButtonStyle.ImageAndText
         Me.btnAutomatizarReportes.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.btnAutomatizarReportes.Enabled = False
         Me.btnAutomatizarReportes.ForeColor = System.Drawing.Color.FromArgb(CType(CType(63, Byte), Integer), CType(CType(61, Byte), Integer), CType(CType(61, Byte), Integer))
         Me.btnAutomatizarReportes.HotFontUnderline = True
         Me.btnAutomatizarReportes.HotForeColor = System.Drawing.Color.FromArgb(CType(CType(126, Byte), Integer), CType(CType(124, Byte), Integer), CType(CType(124, Byte), Integer))

@@ -25,6 +25,7 @@ Public Class InicioTests
             Assert.True(f.ebgCOM.Visible)
             Assert.False(f.ebgASIS.Visible)
             Assert.False(f.btnComunicacionCfg.Enabled)
+            Assert.False(f.btnAutomatizarReportes.Enabled)
         Finally
             f.Close()
         End Try
