@@ -24,16 +24,7 @@ Public Class ReportesAsisTests
             "(1, '20250310', 1, '', -1, " & resultado & "), (2, '20250311', 1, 'T', -1, " & resultado & "), (3, '20250310', 2, '', -1, " & resultado & "), (4, '20250311', 2, 'A', 1, " & resultado & ");" &
             "insert into fichadasresultado values (1, '20250310', 480), (1, '20250310', 1020), (2, '20250311', 500), (2, '20250311', 1020), (3, '20250310', 480), (3, '20250310', 720), (3, '20250310', 780), (3, '20250310', 1020)")
 
-        ' The regional settings that the program sets at its start.
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-AR")
-        Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.ShortDatePattern = "dd/MM/yyyy"
-        Threading.Thread.CurrentThread.CurrentCulture.DateTimeFormat.LongTimePattern = "HH:mm:ss"
-        General.pInicializarAplicacion()
-        Conectar(base)
-        Using principal As New frmPrincipal
-            principal.pLeerCFG(General.oCNX, True, True, True, True, True, False)
-        End Using
-        General.oUsuarioLogueado = General.fBuscarDatosUsuario(General.oCNX, -1, "admin")
+        Ingresar(base)
         Dim f As New FormReportesAsis
         f.Show()
         Application.DoEvents()
