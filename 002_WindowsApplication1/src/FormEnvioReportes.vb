@@ -14,22 +14,13 @@ Public Class FormEnvioReportes
         btnGrabar.Enabled = False
     End Sub
 
-    ''' <summary>First column of the first row of sSql run with one value, or Nothing.</summary>
-    Private Function fValor(ByVal sSql As String, ByVal valor As Object) As Object
-        Dim oCmd As New OleDbCommand(sSql, oCNX)
-        oCmd.Parameters.AddWithValue("?", valor)
-        Dim vResultado As Object = oCmd.ExecuteScalar
-        If IsDBNull(vResultado) Then Return Nothing
-        Return vResultado
-    End Function
-
     Private Sub lvEnvios_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvEnvios.SelectedIndexChanged
         If lvEnvios.SelectedItems.Count = 0 Then Exit Sub
         oEnvioReporte.operacion = tEDIT
         oEnvioReporte = fBuscarEnvios(CLng(lvEnvios.SelectedItems(0).Text), oCNX)
         With oEnvioReporte
             txtDescripcion.Text = .Descripcion
-            cbPlantilla.Text = "" & fValor("select plantilla from reportesPlantillas where idplantilla = ?", .plantilla)
+            cbPlantilla.Text = "" & fValorConsulta(oCNX, "select plantilla from reportesPlantillas where idplantilla = ?", .plantilla)
             txtMail.Text = .email
             txtHoraEnvio.Text = fHoraIntStr(.horaEnvio)
             txtDiaEnvio.Text = Math.Max(.diaEnvio1, 0)
@@ -67,7 +58,7 @@ Public Class FormEnvioReportes
         Dim iResultado As Integer
         With oEnvioReporte
             .Descripcion = txtDescripcion.Text
-            .plantilla = If(fValor("select idplantilla from reportesPlantillas where plantilla = ?", cbPlantilla.Text), -1)
+            .plantilla = If(fValorConsulta(oCNX, "select idplantilla from reportesPlantillas where plantilla = ?", cbPlantilla.Text), -1)
             .email = txtMail.Text
             .horaEnvio = fHoraStrInt(fMascaraHora(txtHoraEnvio.Text))
             .diaEnvio1 = Val(txtDiaEnvio.Text)

@@ -16,7 +16,6 @@ Partial Public Class FormReportesAsis
         Dim sSQL As String
         Dim sPersona() As String
         Dim fReporte As Form = Nothing
-        Dim cmdID As New OleDb.OleDbCommand("", oCNX)
 
         lblProcesando.Visible = True
         imgProcesando.Visible = True
@@ -37,7 +36,7 @@ Partial Public Class FormReportesAsis
             sPersona = cbPersonas.Text.Split(",")
             oFiltro.apellido = sPersona(0)
             oFiltro.Nombre = Trim(Mid(cbPersonas.Text, sPersona(0).Length + 2))
-            oFiltro.Persona = fValorConsulta(cmdID, "select idpersona from personas where per_apellido = ? and per_nombre = ?", -1, oFiltro.apellido, oFiltro.Nombre)
+            oFiltro.Persona = If(fValorConsulta(oCNX, "select idpersona from personas where per_apellido = ? and per_nombre = ?", oFiltro.apellido, oFiltro.Nombre), -1)
         End If
         oFiltro.AgrupadoPor = cbAgrupadoPor.Text
         oFiltro.Orden = cbOrden.Text
@@ -205,20 +204,6 @@ Partial Public Class FormReportesAsis
         fReporte.ShowDialog()
     End Sub
 
-    ''' <summary>
-    ''' The first value that the select finds with the values as its parameters, or vNulo when it
-    ''' finds none.
-    ''' </summary>
-    Private Function fValorConsulta(ByVal cmd As OleDb.OleDbCommand, ByVal sComando As String, ByVal vNulo As Long, ByVal ParamArray aValores() As Object) As Long
-        Dim vValor As Object
-
-        cmd.CommandText = sComando
-        pParametros(cmd, aValores)
-        vValor = cmd.ExecuteScalar
-        If vValor Is Nothing OrElse IsDBNull(vValor) Then Return vNulo
-        Return CLng(vValor)
-    End Function
-
     ''' <summary>A command on reportes.mdb, the report work file beside the program, opened.</summary>
     Private Function fComandoRpt() As OleDb.OleDbCommand
         Dim cnxRpt As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & My.Application.Info.DirectoryPath & "\reportes.mdb;")
@@ -384,13 +369,13 @@ Partial Public Class FormReportesAsis
             cmdRpt.CommandText = "delete from rptestadistica"
             cmdRpt.ExecuteNonQuery()
 
-            lNormales = fValorConsulta(cmdRpt, "select sum(hnormales) from rptfichainf", 0)
-            lAusentismo = fValorConsulta(cmdRpt, "select sum(hausente) from rptfichainf where idjustificacion <> ?", 0, pFiltro.Justificacion)
+            lNormales = If(fValorConsulta(cmdRpt.Connection, "select sum(hnormales) from rptfichainf"), 0)
+            lAusentismo = If(fValorConsulta(cmdRpt.Connection, "select sum(hausente) from rptfichainf where idjustificacion <> ?", pFiltro.Justificacion), 0)
             pAgregarEstadistica(cmdRpt, "Horas normales", lNormales, lNormales + lAusentismo, "N")
             pAgregarEstadistica(cmdRpt, "Ausentismo", lAusentismo, lNormales + lAusentismo, "N")
             lJustificadas = 0
             For Each oJus As cJustificacion In pFiltro.listaJustificaciones
-                lHoras = fValorConsulta(cmdRpt, "select sum(hausente) from rptfichainf where idjustificacion = ?", 0, oJus.IDJustificacion)
+                lHoras = If(fValorConsulta(cmdRpt.Connection, "select sum(hausente) from rptfichainf where idjustificacion = ?", oJus.IDJustificacion), 0)
                 lJustificadas += lHoras
                 pAgregarEstadistica(cmdRpt, oJus.Descripcion, lHoras, lNormales + lAusentismo, "S")
             Next
@@ -466,17 +451,16 @@ Partial Public Class FormReportesAsis
     ''' </summary>
     Public Function fComandoResultados(ByVal oFiltro As cFiltroReporte, ByVal cnx As OleDb.OleDbConnection) As String
         Dim sSQL As String
-        Dim cmdID As New OleDb.OleDbCommand("", cnx)
 
         sSQL = "select * from ((((resultados r inner join personas p on r.res_idpersona = p.idpersona)" &
             " left join categorias c on p.per_categoria = c.idcategoria) left join agrupacion1 a1 on p.per_agrupacion1 = a1.idagrupacion1)" &
             " left join agrupacion2 a2 on p.per_agrupacion2 = a2.idagrupacion2) left join agrupacion3 a3 on p.per_agrupacion3 = a3.idagrupacion3" &
             " where r.res_fecha >= '" & oFiltro.Desde & "' and r.res_fecha <= '" & oFiltro.Hasta & "'"
         If oFiltro.Persona > 0 Then sSQL &= " and r.res_idpersona = " & oFiltro.Persona
-        If oFiltro.Categoria.Length > 0 Then sSQL &= " and p.per_categoria = " & fValorConsulta(cmdID, "select idcategoria from categorias where cat_descripcion = ?", -1, oFiltro.Categoria)
-        If oFiltro.Agrupacion1.Length > 0 Then sSQL &= " and p.per_agrupacion1 = " & fValorConsulta(cmdID, "select idagrupacion1 from agrupacion1 where agrup1_descripcion = ?", -1, oFiltro.Agrupacion1)
-        If oFiltro.Agrupacion2.Length > 0 Then sSQL &= " and p.per_agrupacion2 = " & fValorConsulta(cmdID, "select idagrupacion2 from agrupacion2 where agrup2_descripcion = ?", -1, oFiltro.Agrupacion2)
-        If oFiltro.Agrupacion3.Length > 0 Then sSQL &= " and p.per_agrupacion3 = " & fValorConsulta(cmdID, "select idagrupacion3 from agrupacion3 where agrup3_descripcion = ?", -1, oFiltro.Agrupacion3)
+        If oFiltro.Categoria.Length > 0 Then sSQL &= " and p.per_categoria = " & If(fValorConsulta(cnx, "select idcategoria from categorias where cat_descripcion = ?", oFiltro.Categoria), -1)
+        If oFiltro.Agrupacion1.Length > 0 Then sSQL &= " and p.per_agrupacion1 = " & If(fValorConsulta(cnx, "select idagrupacion1 from agrupacion1 where agrup1_descripcion = ?", oFiltro.Agrupacion1), -1)
+        If oFiltro.Agrupacion2.Length > 0 Then sSQL &= " and p.per_agrupacion2 = " & If(fValorConsulta(cnx, "select idagrupacion2 from agrupacion2 where agrup2_descripcion = ?", oFiltro.Agrupacion2), -1)
+        If oFiltro.Agrupacion3.Length > 0 Then sSQL &= " and p.per_agrupacion3 = " & If(fValorConsulta(cnx, "select idagrupacion3 from agrupacion3 where agrup3_descripcion = ?", oFiltro.Agrupacion3), -1)
         If oFiltro.personasConHorario Then sSQL &= " and p.per_horario > 0"
         If oFiltro.personasConFichadas Then sSQL &= " and r.idresultado in (select idresultado from fichadasresultado)"
         If oFiltro.TipoReporte = tANORMINF Then sSQL &= fFiltroAnormalidades(oFiltro)

@@ -525,4 +525,16 @@ Partial Module General
         Next
     End Sub
 
+    ''' <summary>
+    ''' First column of the first row that sSql finds with the values as its parameters, or
+    ''' Nothing when it finds no row or a Null.
+    ''' </summary>
+    Public Function fValorConsulta(ByVal cnx As OleDbConnection, ByVal sSql As String, ByVal ParamArray valores() As Object) As Object
+        Dim dCmd As New OleDbCommand(sSql, cnx)
+        pParametros(dCmd, valores)
+        Dim vResultado As Object = dCmd.ExecuteScalar
+        If IsDBNull(vResultado) Then Return Nothing
+        Return vResultado
+    End Function
+
 End Module

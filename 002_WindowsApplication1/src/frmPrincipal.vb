@@ -216,7 +216,7 @@ Partial Public Class frmPrincipal
         txtNocturnasDesde.Text = fHoraIntStr(oAsistenciaCFG.NocturnasDesde)
         txtNocturnasHasta.Text = fHoraIntStr(oAsistenciaCFG.NocturnasHasta)
         pCargarCombo("select con_etiqueta as descripcion from conceptos where con_seleccionable = 'S' order by con_etiqueta", cbSabadoInglesConcepto, oCNX)
-        cbSabadoInglesConcepto.Text = "" & fValorCFG("select con_etiqueta from conceptos where idconcepto = ?", oAsistenciaCFG.SabadoInglesConcepto)
+        cbSabadoInglesConcepto.Text = "" & fValorConsulta(oCNX, "select con_etiqueta from conceptos where idconcepto = ?", oAsistenciaCFG.SabadoInglesConcepto)
         txtSabadoInglesInicio.Text = fHoraIntStr(oAsistenciaCFG.SabadoInglesInicio)
         txtExtrasMaximo.Text = fHoraIntStr(oAsistenciaCFG.ExtrasMaximo)
         txtExtrasMinimo.Text = fHoraIntStr(oAsistenciaCFG.ExtrasMinimo)
@@ -246,7 +246,7 @@ Partial Public Class frmPrincipal
         txtDestinatario.Text = oAccesosCFG.Destinatario
         chkMailVisitado.Checked = oAccesosCFG.EnviarMailVisitado
         chkImprimirCredencialVisita.Checked = oAccesosCFG.ImprimirCredencialVisita
-        cbPerfilVisitas.Text = "" & fValorCFG("select per_descripcion from accesosperfiles where idperfil = ?", oAccesosCFG.perfilVisitas)
+        cbPerfilVisitas.Text = "" & fValorConsulta(oCNX, "select per_descripcion from accesosperfiles where idperfil = ?", oAccesosCFG.perfilVisitas)
         txtAccDigitosLegajo.Text = oAsistenciaCFG.DigitosLegajo
     End Sub
 
@@ -268,7 +268,7 @@ Partial Public Class frmPrincipal
         oAsistenciaCFG.NocturnasDiscriminar = chkNocturnasDiscriminar.Checked
         oAsistenciaCFG.NocturnasDesde = fHoraStrInt(txtNocturnasDesde.Text)
         oAsistenciaCFG.NocturnasHasta = fHoraStrInt(txtNocturnasHasta.Text)
-        oAsistenciaCFG.SabadoInglesConcepto = If(fValorCFG("select idconcepto from conceptos where con_etiqueta = ?", cbSabadoInglesConcepto.Text), -1)
+        oAsistenciaCFG.SabadoInglesConcepto = If(fValorConsulta(oCNX, "select idconcepto from conceptos where con_etiqueta = ?", cbSabadoInglesConcepto.Text), -1)
         oAsistenciaCFG.SabadoInglesInicio = fHoraStrInt(txtSabadoInglesInicio.Text)
         oAsistenciaCFG.ExtrasMaximo = fHoraStrInt(txtExtrasMaximo.Text)
         oAsistenciaCFG.ExtrasMinimo = fHoraStrInt(txtExtrasMinimo.Text)
@@ -335,7 +335,7 @@ Partial Public Class frmPrincipal
         oAccesosCFG.Destinatario = txtDestinatario.Text
         oAccesosCFG.EnviarMailVisitado = chkMailVisitado.Checked
         oAccesosCFG.ImprimirCredencialVisita = chkImprimirCredencialVisita.Checked
-        oAccesosCFG.perfilVisitas = If(fValorCFG("select idperfil from accesosperfiles where per_descripcion = ?", cbPerfilVisitas.Text), -1)
+        oAccesosCFG.perfilVisitas = If(fValorConsulta(oCNX, "select idperfil from accesosperfiles where per_descripcion = ?", cbPerfilVisitas.Text), -1)
         oAsistenciaCFG.DigitosLegajo = Val(txtAccDigitosLegajo.Text)
         oAuditoria.Despues = fTextoAccesosCFG()
 
@@ -395,7 +395,7 @@ Partial Public Class frmPrincipal
         oSistemaCFG.bdCC = txtMySQLBase.Text
         oSistemaCFG.userCC = txtMySQLUsuario.Text
         oSistemaCFG.passCC = txtMySQLClave.Text
-        oComunicacionCFG.Estacion = If(fValorCFG("select idestacion from estaciones where est_descripcion = ?", cbEstaciones.Text), -1)
+        oComunicacionCFG.Estacion = If(fValorConsulta(oCNX, "select idestacion from estaciones where est_descripcion = ?", cbEstaciones.Text), -1)
         oAuditoria.Despues = fTextoComunicacionCFG()
 
         Try
@@ -468,15 +468,6 @@ Partial Public Class frmPrincipal
     Private Function fCampoCFG(ByVal fila As DataRow, ByVal sCampo As String, ByVal vDefecto As Object) As Object
         If fila Is Nothing OrElse Not fila.Table.Columns.Contains(sCampo) OrElse IsDBNull(fila(sCampo)) Then Return vDefecto
         Return fila(sCampo)
-    End Function
-
-    ''' <summary>First column of the first row of sSql run with one value, or Nothing.</summary>
-    Private Function fValorCFG(ByVal sSql As String, ByVal valor As Object) As Object
-        Dim oCmd As New OleDb.OleDbCommand(sSql, oCNX)
-        oCmd.Parameters.AddWithValue("?", valor)
-        Dim vResultado As Object = oCmd.ExecuteScalar
-        If IsDBNull(vResultado) Then Return Nothing
-        Return vResultado
     End Function
 
     ''' <summary>
