@@ -272,7 +272,7 @@ Partial Module modProsesamiento
         Next
     End Sub
     ''' <summary>
-    ''' Rounds each non-zero total with its concept's tolerance and unit: (value + TOL) \ UL * UL.
+    ''' Rounds each non-zero total with its concept's tolerance and unit: ((value + TOL) \ UL) * UL.
     ''' Example: TOL 10, UL 30 turns 50 into 60 and 40 into 30. Unlike fAplicarUlTol, negative
     ''' totals are also rounded here.
     ''' </summary>
@@ -287,50 +287,50 @@ Partial Module modProsesamiento
 
         If oResultado.hExtrasId3 <> 0 Then
             pBuscarUL_TOL(3, oConceptos, iTOL, iUL)
-            oResultado.hExtrasId3 = (oResultado.hExtrasId3 + iTOL) \ iUL * iUL
+            oResultado.hExtrasId3 = ((oResultado.hExtrasId3 + iTOL) \ iUL) * iUL
         End If
         If oResultado.hExtrasId4 <> 0 Then
             pBuscarUL_TOL(4, oConceptos, iTOL, iUL)
-            oResultado.hExtrasId4 = (oResultado.hExtrasId4 + iTOL) \ iUL * iUL
+            oResultado.hExtrasId4 = ((oResultado.hExtrasId4 + iTOL) \ iUL) * iUL
         End If
         If oResultado.hExtrasId5 <> 0 Then
             pBuscarUL_TOL(5, oConceptos, iTOL, iUL)
-            oResultado.hExtrasId5 = (oResultado.hExtrasId5 + iTOL) \ iUL * iUL
+            oResultado.hExtrasId5 = ((oResultado.hExtrasId5 + iTOL) \ iUL) * iUL
         End If
 
         If oResultado.hNocturnas <> 0 Then
             pBuscarUL_TOL(24, oConceptos, iTOL, iUL)
-            oResultado.hNocturnas = (oResultado.hNocturnas + iTOL) \ iUL * iUL
+            oResultado.hNocturnas = ((oResultado.hNocturnas + iTOL) \ iUL) * iUL
         End If
 
         If oResultado.hNocturnasNormales <> 0 Then
             pBuscarUL_TOL(2, oConceptos, iTOL, iUL)
-            oResultado.hNocturnasNormales = (oResultado.hNocturnasNormales + iTOL) \ iUL * iUL
+            oResultado.hNocturnasNormales = ((oResultado.hNocturnasNormales + iTOL) \ iUL) * iUL
         End If
 
 
         If oResultado.hNocturnasExtrasId3 <> 0 Then
             pBuscarUL_TOL(7, oConceptos, iTOL, iUL)
-            oResultado.hNocturnasExtrasId3 = (oResultado.hNocturnasExtrasId3 + iTOL) \ iUL * iUL
+            oResultado.hNocturnasExtrasId3 = ((oResultado.hNocturnasExtrasId3 + iTOL) \ iUL) * iUL
         End If
 
         If oResultado.hNocturnasExtrasId4 <> 0 Then
             pBuscarUL_TOL(8, oConceptos, iTOL, iUL)
-            oResultado.hNocturnasExtrasId4 = (oResultado.hNocturnasExtrasId4 + iTOL) \ iUL * iUL
+            oResultado.hNocturnasExtrasId4 = ((oResultado.hNocturnasExtrasId4 + iTOL) \ iUL) * iUL
         End If
         If oResultado.hNocturnasExtrasId5 <> 0 Then
             pBuscarUL_TOL(9, oConceptos, iTOL, iUL)
-            oResultado.hNocturnasExtrasId5 = (oResultado.hNocturnasExtrasId5 + iTOL) \ iUL * iUL
+            oResultado.hNocturnasExtrasId5 = ((oResultado.hNocturnasExtrasId5 + iTOL) \ iUL) * iUL
         End If
 
         If oResultado.hFeriado <> 0 Then
             pBuscarUL_TOL(6, oConceptos, iTOL, iUL)
-            oResultado.hFeriado = (oResultado.hFeriado + iTOL) \ iUL * iUL
+            oResultado.hFeriado = ((oResultado.hFeriado + iTOL) \ iUL) * iUL
         End If
 
         If oResultado.hFeriadoNocturnas <> 0 Then
             pBuscarUL_TOL(25, oConceptos, iTOL, iUL)
-            oResultado.hFeriadoNocturnas = (oResultado.hFeriadoNocturnas + iTOL) \ iUL * iUL
+            oResultado.hFeriadoNocturnas = ((oResultado.hFeriadoNocturnas + iTOL) \ iUL) * iUL
         End If
         Return oResultado
     End Function
@@ -343,7 +343,7 @@ Partial Module modProsesamiento
         fAplicarUlTol = 0
         Try
             If iValor > 0 Then
-                fAplicarUlTol = (iValor + iTOL) \ iUL * iUL
+                fAplicarUlTol = ((iValor + iTOL) \ iUL) * iUL
             Else
                 fAplicarUlTol = iValor
             End If

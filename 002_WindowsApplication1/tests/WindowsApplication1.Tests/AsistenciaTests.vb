@@ -88,20 +88,22 @@ Public Class AsistenciaTests
 
     ''' <summary>
     ''' Monday of last week, and a database where Ana works 08:00-17:00 (tolerance 5, extras after
-    ''' 17:00 until 20:00 as Hs Extras 1) and Juan 22:00-06:00 (extras until 08:00 as Hs Extras 2),
-    ''' both monday to friday, night hours from 22:00 to 06:00. Ana: monday on time, tuesday 20
-    ''' minutes late, absent wednesday, thursday two hours over, friday on time. Juan: monday on
-    ''' time, tuesday 10 minutes late, wednesday two hours over, absent thursday, friday on time.
+    ''' 17:00 until 20:00 as Hs Extras 1, in units of 30 minutes) and Juan 22:00-06:00 (extras until
+    ''' 08:00 as Hs Extras 2), both monday to friday, night hours from 22:00 to 06:00. Ana: monday on
+    ''' time, tuesday 20 minutes late, absent wednesday, thursday 130 minutes over, friday on time.
+    ''' Juan: monday on time, tuesday 10 minutes late, wednesday two hours over, absent thursday,
+    ''' friday on time.
     ''' </summary>
     Private Shared Function Semana(base As String) As Date
         Dim lunes As Date = Today.AddDays(-((Today.DayOfWeek + 6) Mod 7) - 7)
         Dim fichadas As New List(Of String)
-        For Each f In {"1 0 07:58", "1 0 17:00", "1 1 08:20", "1 1 17:00", "1 3 07:55", "1 3 19:00", "1 4 08:00", "1 4 17:00",
+        For Each f In {"1 0 07:58", "1 0 17:00", "1 1 08:20", "1 1 17:00", "1 3 07:55", "1 3 19:10", "1 4 08:00", "1 4 17:00",
                        "2 0 22:00", "2 1 06:00", "2 1 22:10", "2 2 06:00", "2 2 21:55", "2 3 08:00", "2 4 22:00", "2 5 06:00"}
             Dim p = f.Split(" "c)
             fichadas.Add("('" & Dia(lunes.AddDays(CInt(p(1)))) & "', " & Funciones.fHoraStrInt(p(2)) & ", '" & p(0) & "', '1', '0', 'N', " & p(0) & ", 1)")
         Next
         Ejecutar(base, "update cfgasistencia set asis_nocturnas = 'S', asis_nocturnas_desde = 1320, asis_nocturnas_hasta = 1800, asis_extension_busqueda = 120;" &
+            "update conceptos set con_ul = 30 where idconcepto = 3;" &
             "insert into categorias (idcategoria, cat_descripcion, cat_ausencia, cat_tarde, cat_anticipada, cat_psp, cat_pausa, cat_feriado, cat_franco, cat_pausa_horario) values (1, 'Operarios', 'S', 'S', 'S', 'N', 'N', 'S', 'N', 'N');" &
             "insert into registradores (idreloj, rel_descripcion, rel_numero, rel_controlasistencia) values (1, 'Entrada', '1', true);" &
             "insert into justificaciones (idjustificacion, jus_codigo, jus_descripcion, jus_exportacion_horas, jus_exportacion_veces, jus_pagahoras, jus_premio) values (1, 'TRA', 'Tramite', '', '', 'N', 0);" &
