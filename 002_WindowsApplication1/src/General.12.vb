@@ -39,7 +39,7 @@ Partial Module General
             While oDataReader.Read
                 Dim oLvItem As New ListViewItem
 
-                oLvItem.Text = Format(oDataReader("aud_fecha"), "dd/MM/yyyy hh:mm")
+                oLvItem.Text = Format(oDataReader("aud_fecha"), "dd/MM/yyyy HH:mm")
 
                 ' Each database joins text with its own operator (+ or ||). One of these two
                 ' branches must add the user sub-item, or the later sub-items shift and the six
