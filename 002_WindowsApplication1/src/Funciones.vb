@@ -701,23 +701,13 @@ L0:
     End Function
 
     ''' <summary>
-    ''' Uploads the file to the server root under its own name, the text after the last backslash.
-    ''' Returns "OK", or the exception message with a leading space. If the path has no backslash,
-    ''' the name is empty and the URI ends in "/".
+    ''' Uploads the file to the server root under its own name, taken by the system's path rules.
+    ''' Returns "OK", or the exception message with a leading space.
     ''' </summary>
     Public Function EnviarArchivoFTP(ByVal OrigenArchivo As String, cfgComunicacion As comunicacionCFG) As String
 
-        Dim i, j As Integer
-
         EnviarArchivoFTP = ""
-        j = 0
-        For i = 1 To OrigenArchivo.Length
-            If Mid(OrigenArchivo, i, 1) = "\" Then j = i
-        Next
-        Dim sArchivo As String = ""
-        If j > 0 Then
-            sArchivo = Mid(OrigenArchivo, j + 1, OrigenArchivo.Length - j)
-        End If
+        Dim sArchivo As String = IO.Path.GetFileName(OrigenArchivo)
         Dim request As FtpWebRequest
         request = CType(FtpWebRequest.Create("ftp://" & cfgComunicacion.ServerFTP & ":" & cfgComunicacion.PuertoFTP & "/" & sArchivo), FtpWebRequest)
         ' The proxy is cleared so the upload goes straight to the server; FtpWebRequest cannot
