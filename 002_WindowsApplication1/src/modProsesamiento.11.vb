@@ -425,6 +425,7 @@ Partial Module modProsesamiento
 
                     'Envio por FTP el archivo de fichadas
                     If oComunicacionCFG.EnvioFTP = "S" And nroFichada > 0 Then
+                        swArchFichada.Close()
                         resultado = Funciones.EnviarArchivoFTP(RutaSTR, oComunicacionCFG)
                         If resultado = "OK" Then
                             wLOG.WriteLine(Now & " >>> Envio del archivo " & RutaSTR & " por FTP con exito")

@@ -31,8 +31,8 @@ Public Class DispositivosTests
         End Using
     End Sub
 
-    ' Reading the station's ZK clocks saves the records written into the clock's file, then clears
-    ' them from the clock and sets its time, as the communication settings ask.
+    ' Reading the station's ZK clocks saves the records written into the clock's file and sends
+    ' them by FTP, then clears them from the clock and sets its time, as the settings ask.
     <Fact>
     Public Sub LaLecturaGrabaLasFichadasDelRelojYLoVacia()
         Dim base As String = NuevaBase("disp_lectura")
@@ -41,11 +41,16 @@ Public Class DispositivosTests
         Ejecutar(base, "insert into personas (idpersona, per_apellido, per_numero) values (7, 'Perez', 42);" &
             "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
             "values (1, '1', 'Entrada', '2', '127.0.0.3', 4370, 1, 'COM1', '115200', '0', '" & salida & "', true, false, true, 1)")
-        General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .ActualizarFechaHora = True, .FormatoSalida = "C", .EnvioFTP = "N", .MinutosDuplicado = 1}
+        General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .ActualizarFechaHora = True, .FormatoSalida = "C", .EnvioFTP = "S", .MinutosDuplicado = 1,
+            .ServerFTP = "127.0.0.1", .UsuarioFTP = "reportes", .ClaveFTP = "clave"}
         Conectar(base)
         General.oSistemaCFG.serverCC = ""
 
-        modProsesamiento.pLeerRelojes(1)
+        Using s As New EnviosTests.Servidores
+            General.oComunicacionCFG.PuertoFTP = s.Ftp
+            modProsesamiento.pLeerRelojes(1)
+            Assert.Equal(File.ReadAllBytes(salida), File.ReadAllBytes(Path.Combine(s.Recibidos, Path.GetFileName(salida))))
+        End Using
 
         Assert.Equal(2L, CLng(Ejecutar(base, "select count(*) from fichadas where fichada_idpersona = 7 and fichada_idreloj = 1")))
         Assert.Equal(2, File.ReadAllLines(salida).Length)

@@ -18,7 +18,7 @@ Public Class EnviosTests
     ''' The SMTP server, keeping each mail in the Maildir Buzon, and the FTP server of user
     ''' reportes, keeping each upload in Recibidos; stopped and removed on Dispose.
     ''' </summary>
-    Private Class Servidores
+    Friend Class Servidores
         Implements IDisposable
         Public Smtp As Integer = PuertoLibre(), Ftp As Integer = PuertoLibre()
         Public Buzon As String = Path.Combine(Path.GetTempPath(), "env_buzon_" & Guid.NewGuid().ToString("N"))
