@@ -324,6 +324,7 @@ Partial Module modProsesamiento
 
                                         Else
                                             oLogComunicacion.WriteLine(VB.Now & " >>>>> Duplicada" & fic.Fecha)
+                                            iFichDup = iFichDup + 1
 
                                             frmPrincipal.pAgregarItmMonitoreo(VB.Now, rel.Descripcion, "Duplicada", "Reg: " & VB.Format(iFichLeidas, "000") & " - " & VB.Format(CInt(fic.Numero), "00000") & " " & fic.Fecha & " " & fHoraIntStr(fic.Hora) & "; NumReg: " & fic.Registrador & "; RegID: " & fic.idReloj & "; Evto: " & fic.Evento, 2)
                                         End If

@@ -375,12 +375,13 @@ Public Class ComunicacionTests
     End Sub
 
     ' Iniciar reads the records of every clock of the station, of each model (ZK, Cronos FC and FP),
-    ' and reports the one that doesn't answer; after Detener the cycle's timer reads nothing.
+    ' counts a repeated record as duplicate and reports the clock that doesn't answer; after Detener
+    ' the cycle's timer reads nothing.
     <Fact>
     Public Sub InicioYDetencionDeLaComunicacion()
         Dim base As String = NuevaBase("com_ciclo")
         Reloj("127.0.0.61", "fichada|42|2025-03-15 08:30:00|1|0", "fichada|43|2025-03-15 08:31:00|1|1")
-        Reloj("127.0.0.62", "fichada|42|2025-03-15 09:30:00|1|0")
+        Reloj("127.0.0.62", "fichada|42|2025-03-15 09:30:00|1|0", "fichada|42|2025-03-15 09:30:00|1|0")
         Dim fp As String = Reloj("127.0.0.63", "fichada|43|2025-03-15 10:30:00|1|1")
         Reloj("127.0.0.64")
         Dim salida As String = Path.Combine(Carpeta, "ciclo.txt")
@@ -405,7 +406,8 @@ Public Class ComunicacionTests
             Assert.Equal("510|1|0|1|1;511|1|1|2|1;570|2|1|1|2;630|3|1|2|3",
                          Filas(base, "select fichada_hora || '|' || fichada_registrador || '|' || fichada_evento || '|' || fichada_idpersona || '|' || fichada_idreloj as fila from fichadas where fichada_fecha = '20250315' order by idfichada"))
             Assert.Contains(f.lvComunicacion.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text = "Sin respuesta" And i.SubItems(3).Text = "Error en la conexion. Error: -307 Error desconocido")
-            Assert.Equal(4, File.ReadAllLines(salida).Length)
+            Assert.Contains(f.lvComunicacion.Items.Cast(Of ListViewItem), Function(i) i.SubItems(1).Text = "Cronos FC" And i.SubItems(3).Text.EndsWith("Grabadas: 1. Duplicadas: 1."))
+            Assert.Equal(5, File.ReadAllLines(salida).Length)
             Assert.Equal("Proxima ejecucion: detenida", f.lblComProximaEjecucion.Text)
         Finally
             f.Close()
