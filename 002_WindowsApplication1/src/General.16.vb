@@ -30,7 +30,6 @@ Partial Module General
         Dim sComando As String = ""
 
         Paso = "inicio"
-        oPersonaNUEVA.Inicializar()
         oPersonaOLD.Inicializar()
 
         ''otros
@@ -105,6 +104,7 @@ Partial Module General
                     ' group 3. Fields cannot contain a semicolon, because the split has no
                     ' quoting.
                     registro += 1
+                    oPersonaNUEVA.Inicializar()
                     ''en cada vuelta declarar esto en cero
                     iCantCampos = 0
                     ''toma registro por registro del archivo de texto

@@ -207,7 +207,7 @@ Public Class PersonasTests
         File.WriteAllLines(archivo, {
             "A;1;11;Perez;Juan;Mensual;Ventas;S;Manana;N;01/03/2025;N;1234;;Planta;31/12/2026",
             "A;2;12;Gomez;Ana;Mensual;Administracion;N;M;N;02/03/2025;N;;;Planta;",
-            "M;8;8;Diaz;Eva Maria;Mensual;Administracion;N;Manana;N;01/01/2020;N;;;Planta;",
+            "M;8;8;Diaz;Eva Maria;Mensual;Administracion;N;Manana;N;;N;;;Planta;",
             "B;9;;;;;;;;;;;;;;",
             "X;3;13;Mal;Operacion;Mensual;Ventas;N;Manana;N;;N;;;;",
             "A;4;14;Corta",
@@ -224,7 +224,7 @@ Public Class PersonasTests
         f.Close()
 
         Assert.Contains("Resultado Sincronizar: Fin de la sincronizacion. Hay registros descartados. Revise el log.", vistos)
-        Assert.Equal("0001|Perez|Juan|11|1234|20250301||1|1|1|1|20261231;0002|Gomez|Ana|12|0|20250302||2|1|1|1|;0008|Diaz|Eva Maria|8|0|20200101||2|1|1|1|", Filas(base))
+        Assert.Equal("0001|Perez|Juan|11|1234|20250301||1|1|1|1|20261231;0002|Gomez|Ana|12|0|20250302||2|1|1|1|;0008|Diaz|Eva Maria|8|0|||2|1|1|1|", Filas(base))
         ' The program's logs\ folder, which MONO_IOMAP may match to a LOGS folder already there.
         Dim descartes As String = File.ReadAllText(Directory.GetFiles(Carpeta, "sincro-ultima-error.log", SearchOption.AllDirectories).OrderBy(Function(a) File.GetLastWriteTime(a)).Last())
         Assert.Contains("Error operacion desconocida = X", descartes)
