@@ -166,7 +166,7 @@ Public Class SistemaTests
         OtroUsuario(base, "permiso_auditoria")
         Dim f As frmPrincipal = PrincipalTests.Abrir(base)
         For Each registro In {New cAuditoria With {.Usuario = 1, .Fecha = Now.AddDays(-1), .Funcion = "Usuarios", .Operacion = "Alta", .Despues = "AyN: Perez Juan"},
-                              New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "CFG General", .Antes = "Emp:", .Despues = "Emp:Cronos"},
+                              New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "CFG General", .Antes = "Emp:", .Despues = "Emp:Empresa de Prueba"},
                               New cAuditoria With {.Usuario = 2, .Fecha = Now, .Funcion = "Estaciones", .Operacion = "Alta", .Despues = "id: 1; Desc: Central"},
                               New cAuditoria With {.Usuario = 1, .Fecha = Now, .Funcion = "Usuarios", .Operacion = "Baja", .Antes = "Id: 3; Usu: Ruiz Luis"}}
             General.fGrabarAuditoria(registro, General.oCNX, "SistemaTests")
@@ -201,9 +201,9 @@ Public Class SistemaTests
         f.Close()
 
         Assert.Equal({"Ingreso al sistema: Bienvenido al sistema PEREZ, JUAN"}, vistos)
-        Assert.Equal({"Administrador, Sistema|CFG General||Emp:Cronos|Emp:;Perez, Juan|Estaciones|Alta|id: 1; Desc: Central|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
+        Assert.Equal({"Administrador, Sistema|CFG General||Emp:Empresa de Prueba|Emp:;Perez, Juan|Estaciones|Alta|id: 1; Desc: Central|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
                       "Administrador, Sistema|Usuarios|Alta|AyN: Perez Juan|;Administrador, Sistema|Usuarios|Baja||Id: 3; Usu: Ruiz Luis",
-                      "Administrador, Sistema|CFG General||Emp:Cronos|Emp:",
+                      "Administrador, Sistema|CFG General||Emp:Empresa de Prueba|Emp:",
                       "", "False"}, listas)
     End Sub
 
@@ -327,7 +327,7 @@ Public Class SistemaTests
                                       f.btnConectarBD.PerformClick()
                                       f.txtClaveBD.Text = "asistencia"
                                       f.btnConectarBD.PerformClick()
-                                      f.txtEmpresa.Text = "Cronos SA"
+                                      f.txtEmpresa.Text = "Empresa de Prueba SA"
                                       f.txtCUIT.Text = "30-12345678-9"
                                       f.txtFotos.Text = "/tmp/fotos"
                                       f.chkWebCam.Checked = True
@@ -345,8 +345,8 @@ Public Class SistemaTests
                           "Grabacion datos de sistema: Grabacion de datos de sistema exitosa.",
                           "Control y actualizacion de base de datos: Se agrego el campo diasDepuracion en la tabla cfgGeneral.",
                           "Revisar base: Revision de la base de datos finalizada."}, vistos.Skip(2))
-            Assert.Equal("Cronos SA|30-12345678-9|30", Ejecutar(base, "select empresa || '|' || cuit || '|' || diasdepuracion from cfggeneral"))
-            Assert.Contains("Emp:Cronos SA; CUIT:30-12345678-9", CStr(Ejecutar(base, "select aud_despues from auditoria where aud_funcion = 'CFG General'")))
+            Assert.Equal("Empresa de Prueba SA|30-12345678-9|30", Ejecutar(base, "select empresa || '|' || cuit || '|' || diasdepuracion from cfggeneral"))
+            Assert.Contains("Emp:Empresa de Prueba SA; CUIT:30-12345678-9", CStr(Ejecutar(base, "select aud_despues from auditoria where aud_funcion = 'CFG General'")))
             Dim lineas = File.ReadAllLines(info)
             For Each linea In {"MantenimientoBD=N", "Webcam=S", "ServidorBD=127.0.0.1", "nombreBD=" & base, "tipoBD=PostgreSQL", "dirFotos=/tmp/fotos"}
                 Assert.Contains(linea, lineas)
