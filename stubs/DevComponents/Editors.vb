@@ -60,6 +60,15 @@ Namespace DevComponents.Editors
                 [ReadOnly] = value
             End Set
         End Property
+
+        ' As the real input, typed text is the value (and raises ValueChanged) as soon as it is a
+        ' number in range; Mono's NumericUpDown takes it only when Value is read, and loses the
+        ' first edit.
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            Dim numero As Integer
+            If Integer.TryParse(Text, numero) AndAlso numero >= MinValue AndAlso numero <= MaxValue Then Value = numero
+            MyBase.OnTextChanged(e)
+        End Sub
     End Class
 
 End Namespace
@@ -136,6 +145,22 @@ Namespace DevComponents.Editors.DateTimeAdv
         Protected Overrides Sub OnValueChanged(e As EventArgs)
             vacio = False
             MyBase.OnValueChanged(e)
+        End Sub
+
+        ' As the real input, the keys typed since entering are the value as soon as they read as a
+        ' date. They replace the picker's own typing, which in Mono goes into one shown part at a
+        ' time, and nowhere while the input is empty.
+        Private tecleado As String = ""
+
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            tecleado = ""
+            MyBase.OnEnter(e)
+        End Sub
+
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            tecleado &= e.KeyChar
+            Dim fecha As Date
+            If Date.TryParse(tecleado, fecha) AndAlso fecha >= MinDate AndAlso fecha <= MaxDate Then Value = fecha
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
