@@ -508,4 +508,22 @@ Public Class AsistenciaTests
         Assert.True(u.IsDisposed)
     End Sub
 
+    ' A bonus typed into a justification's box is saved as typed.
+    <Fact>
+    Public Sub PremioTecleado()
+        Dim base As String = NuevaBase("asis_premio_tecleado")
+        Preparar(base)
+        Dim j As New formJustificaciones
+        j.Show()
+        Dialogos(Sub()
+                     j.btnNueva.PerformClick()
+                     j.txtCodigo.Text = "ENF"
+                     j.txtDescripcion.Text = "Enfermedad"
+                     j.iiPremio.Controls.OfType(Of TextBox).First().Text = "7"
+                     j.btnGrabar.PerformClick()
+                 End Sub)
+        Assert.Equal(7, Ejecutar(base, "select jus_premio from justificaciones"))
+        j.Close()
+    End Sub
+
 End Class

@@ -49,6 +49,15 @@ Public Class PersonasTests
         Return CStr(Ejecutar(base, "select string_agg(per_legajo || '|' || per_apellido || '|' || per_nombre || '|' || coalesce(per_numero::text, '') || '|' || per_tarjeta || '|' || per_fecha_alta || '|' || per_fecha_baja || '|' || per_agrupacion1 || '|' || per_horario || '|' || per_categoria || '|' || per_idperfil || '|' || per_vencimiento1, ';' order by per_legajo) from personas"))
     End Function
 
+    ''' <summary>A new database with the group, schedule and category that a person needs.</summary>
+    Private Shared Function BaseConUnGrupo(nombre As String) As String
+        Dim base As String = NuevaBase(nombre)
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas');" &
+                 "insert into categorias (cat_descripcion) values ('Mensual');" &
+                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1')")
+        Return base
+    End Function
+
     ' Adds, finds, edits and deletes people with their grouping, schedule, category, access
     ' profile, card and expiry; a repeated legajo and an empty surname are refused; the cards of
     ' the profile's clock are queued as commands.
@@ -167,10 +176,7 @@ Public Class PersonasTests
     ' People imported from a file are listed with the others: active and employees.
     <Fact>
     Public Sub ImportacionDePersonas()
-        Dim base As String = NuevaBase("per_importar")
-        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas');" &
-                 "insert into categorias (cat_descripcion) values ('Mensual');" &
-                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1')")
+        Dim base As String = BaseConUnGrupo("per_importar")
         Preparar(base, General.pAsisXXI)
         Dim archivo As String = Path.Combine(Path.GetTempPath(), "per_personas.txt")
         File.WriteAllLines(archivo, {"0010;21;Ruiz;Mensual;V;N;M;Pedro;False;01/02/2025;N;555", "0011;22;Sosa Marta;Mensual;V;S;M;;True;03/02/2025;N;0"})
@@ -265,6 +271,33 @@ Public Class PersonasTests
         Assert.Equal("", f.lblDoc.Text)
         Assert.True(f.timerBegin.Enabled)
         f.Close()
+    End Sub
+
+    ' A start date typed key by key (the keyboard's WM_CHAR messages) into a new person's box is
+    ' saved as typed.
+    <Fact>
+    Public Sub FechaAltaTecleada()
+        Dim base As String = BaseConUnGrupo("per_fecha_alta_tecleada")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim alta As Date = Today.AddDays(-1)
+        Dim f As New formPersonas
+        Dialogos(Sub()
+                     f.Show()
+                     Clic(f, "ToolStripButton1_Click")
+                     f.txtLegajo.Text = "1"
+                     f.txtApellido.Text = "Perez"
+                     f.txtNombre.Text = "Juan"
+                     f.txtIDEnroll.Text = "15"
+                     f.cbAgrupacion1.Text = "Ventas"
+                     f.cbHorario.Text = "Manana"
+                     f.cbCategoria.Text = "Mensual"
+                     For Each tecla As Char In alta.ToString("dd/MM/yyyy")
+                         f.dtiFechaAlta.WindowTarget.OnMessage(Message.Create(f.dtiFechaAlta.Handle, &H102, New IntPtr(AscW(tecla)), IntPtr.Zero))
+                     Next
+                     Clic(f, "ToolStripButton2_Click")
+                 End Sub)
+        f.Close()
+        Assert.Equal(alta.ToString("yyyyMMdd"), Ejecutar(base, "select per_fecha_alta from personas"))
     End Sub
 
 End Class
