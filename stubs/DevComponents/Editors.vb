@@ -158,7 +158,7 @@ Namespace DevComponents.Editors.DateTimeAdv
         End Sub
 
         Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
-            tecleado &= e.KeyChar
+            tecleado = If(e.KeyChar = ControlChars.Back, tecleado.Substring(0, Math.Max(tecleado.Length - 1, 0)), tecleado & e.KeyChar)
             Dim fecha As Date
             If Date.TryParse(tecleado, fecha) AndAlso fecha >= MinDate AndAlso fecha <= MaxDate Then Value = fecha
         End Sub
