@@ -1,6 +1,7 @@
 Imports System.Data.OleDb
 Public Class FormAccesosAccesos
     Private Sub FormAccesosAccesos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         pInhabilitarControles()
         pHabilitarControles()
         cbBuscarPor.Items.Clear()

@@ -6,6 +6,7 @@ Partial Public Class FormAccesosGestionVisitas
 
     '**********************************************************************************
     Private Sub FormAccesosGestionVisitas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         Dim strSQL As String
         ' SQL Server concatenates with +, PostgreSQL with ||; this builds "Apellido, Nombre" for
         ' the host combo.

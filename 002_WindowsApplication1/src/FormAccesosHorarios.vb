@@ -9,6 +9,7 @@ Public Class FormAccesosHorarios
     ''' the list rows.
     ''' </summary>
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
 
 
         pInhabilitarControles()

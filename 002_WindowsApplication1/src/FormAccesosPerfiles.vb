@@ -8,6 +8,7 @@ Public Class FormAccesosPerfiles
     Public auxID As Long
 
     Private Sub FormAccesosPerfiles_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         ' Everything is disabled first, then pHabilitarControles re-enables only what the user's
         ' permissions allow.
         pInhabilitarControles()

@@ -466,6 +466,25 @@ Partial Module General
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Gives each ToolStripTextBox in the ToolStrips of the control and of its children its designed
+    ''' size (the item's size once AutoSize is off) as the least size of its box, which Mono
+    ''' otherwise lays out 0 pixels wide.
+    ''' </summary>
+    Public Sub pDimensionarTextosTS(ByVal oControl As Control)
+        For Each oHijo As Control In oControl.Controls
+            If TypeOf oHijo Is ToolStrip Then
+                For Each oItem As ToolStripItem In CType(oHijo, ToolStrip).Items
+                    If TypeOf oItem Is ToolStripTextBox Then
+                        oItem.AutoSize = False
+                        CType(oItem, ToolStripTextBox).TextBox.MinimumSize = oItem.Size
+                    End If
+                Next
+            End If
+            pDimensionarTextosTS(oHijo)
+        Next
+    End Sub
+
     Public Function fBuscarID(ByVal sComando As String, ByVal ocnx As OleDbConnection) As Long
 
         Dim ocmd As New OleDbCommand

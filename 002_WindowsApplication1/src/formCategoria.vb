@@ -6,6 +6,7 @@ Public Class formCategoria
     ''' selection has rows to read.
     ''' </summary>
     Private Sub formCategoria_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
 
         pInhabilitarControles()
         pHabilitarControles()

@@ -8,6 +8,7 @@ Public Class formFeriados
 
     End Sub
     Private Sub formFeriados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         cbBuscar.Items.Clear()
         cbBuscar.Items.Add("Descripcion")
         cbBuscar.Items.Add("Fecha")

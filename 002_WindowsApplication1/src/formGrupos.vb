@@ -123,6 +123,7 @@ Public Class formGrupos
     End Sub
 
     Private Sub formGrupos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         General.oSistemaCFG.CambioAgr = False
         txtAgrupacion1.Text = General.oSistemaCFG.Agrupacion1
         txtAgrupacion2.Text = General.oSistemaCFG.Agrupacion2

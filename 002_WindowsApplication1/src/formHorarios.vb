@@ -9,6 +9,7 @@ Partial Public Class formHorarios
     End Sub
 
     Private Sub formHorarios_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         cbBuscar.Items.Clear()
         cbBuscar.Items.Add("Descripcion")
         cbBuscar.Items.Add("Codigo")

@@ -22,6 +22,7 @@ Public Class formJustificaciones
     End Sub
 
     Private Sub formJustificaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         cbBuscar.Items.Clear()
         cbBuscar.Items.Add("Codigo")
         cbBuscar.Items.Add("Descripcion")

@@ -460,6 +460,7 @@ Public Class formNovedades
     ''' justification combo starts visible.
     ''' </summary>
     Private Sub Form9_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
 
         Dim oCmd As New System.Data.OleDb.OleDbCommand
         Dim nCant As Integer = 0

@@ -14,6 +14,7 @@ Partial Public Class formPersonas
 #Region "Controles"
 
     Private Sub formPersonas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
 
         ' Hides the listing button and its separator when the database is PostgreSQL.
         If oSistemaCFG.tipoBD = "PostgreSQL" Then

@@ -3,6 +3,7 @@ Imports System.Data.OleDb
 Public Class formRegistraciones
 
     Private Sub formRegistraciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         ' Reading from a file is enabled only when PermisoRegistros is 0.
         If oUsuarioLogueado.PermisoRegistros = 0 Then
             btnLeer.Enabled = True

@@ -5,6 +5,7 @@ Partial Public Class formUsuarios
     Inherits System.Windows.Forms.Form
 
     Private Sub formUsuarios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
 
         cbBuscarPor.Items.Clear()
         cbBuscarPor.Items.Add("Usuario")

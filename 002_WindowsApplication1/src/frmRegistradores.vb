@@ -12,6 +12,7 @@ Partial Public Class frmRegistradores
 
 
     Private Sub frmRegistradores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        pDimensionarTextosTS(Me)
         cbBuscarPor.Items.Clear()
         cbBuscarPor.Items.Add("Numero")
         cbBuscarPor.Items.Add("Descripcion")

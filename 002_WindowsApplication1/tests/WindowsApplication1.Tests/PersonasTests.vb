@@ -164,6 +164,29 @@ Public Class PersonasTests
         Assert.Equal("T|Tarde", Ejecutar(base, "select string_agg(agrup3_codigo || '|' || agrup3_descripcion, ';') from agrupacion3"))
     End Sub
 
+    ' The toolbar search boxes show at their designed width (Mono lays them out 0 pixels wide); a
+    ' name typed into the groups screen's box and searched lists only its group.
+    <Fact>
+    Public Sub CajasDeBusquedaConSuAncho()
+        Dim base As String = NuevaBase("per_cajas_busqueda")
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas'), ('A', 'Administracion')")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim f As New formGrupos
+        Dim cajas As ToolStripTextBox() = {New formPersonas().txtBuscar, f.txtDato, New formRegistraciones().txtBuscar, New FormAccesosAccesos().txtBuscar,
+                                           New FormAccesosHorarios().txtBuscar, New FormAccesosNotificaciones().txtBuscar, New FormAccesosPerfiles().txtBuscar}
+        Dialogos(Sub()
+                     For Each caja In cajas
+                         caja.Owner.FindForm().Show()
+                     Next
+                     Application.DoEvents()
+                     f.cbBuscar.Text = "Descripcion"
+                     f.txtDato.Text = "Vent"
+                     Clic(f, "btnBuscar_Click")
+                 End Sub)
+        Assert.Equal({120, 132, 132, 100, 132, 100, 132}, cajas.Select(Function(c) c.TextBox.Width))
+        Assert.Equal({"Ventas"}, f.lvGrupos.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+    End Sub
+
     ' People imported from a file are listed with the others: active and employees.
     <Fact>
     Public Sub ImportacionDePersonas()
