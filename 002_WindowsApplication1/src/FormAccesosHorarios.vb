@@ -520,9 +520,9 @@ Public Class FormAccesosHorarios
     End Sub
 
     ''' <summary>
-    ''' The search text is applied when a column header is clicked. Single quotes are doubled to
-    ''' keep the LIKE literal intact. Only columns 0 to 2 set an order; other columns reload in
-    ''' database order.
+    ''' The search text is applied when a column header, or Buscar (as column 2), is clicked. Single
+    ''' quotes are doubled to keep the LIKE literal intact. Only columns 0 to 2 set an order; other
+    ''' columns reload in database order.
     ''' </summary>
     Private Sub lvHorarios_ColumnClick1(sender As Object, e As System.Windows.Forms.ColumnClickEventArgs) Handles lvHorarios.ColumnClick
         Dim sql As String = "select * from accesoshorarios"
@@ -541,6 +541,10 @@ Public Class FormAccesosHorarios
             sql = sql & " order by horacc_descripcion"
         End If
         General.pCargarListaHorariosAccesos(sql, Me.lvHorarios)
+    End Sub
+
+    Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
+        lvHorarios_ColumnClick1(sender, New ColumnClickEventArgs(2))
     End Sub
 
     ''' <summary>

@@ -269,6 +269,10 @@ Public Class FormAccesosNotificaciones
         Me.Close()
     End Sub
 
+    Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
+        pCargarListaNotificaciones("select * from AccesosNotificaciones where not_descripcion like ? order by not_descripcion", lvNotificaciones, "%" & txtBuscar.Text & "%")
+    End Sub
+
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
         pBorrarNotificacion()
         oNotificacion.Operacion = tVIEW

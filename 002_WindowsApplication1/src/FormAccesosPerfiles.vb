@@ -673,8 +673,8 @@ Public Class FormAccesosPerfiles
 
     End Sub
 
-    Private Sub btnBuscar_Click(sender As Object, e As EventArgs)
-
+    Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btbBuscar.Click
+        General.pCargarListaPerfilesAccesos("select * from Accesosperfiles where per_descripcion like ? order by per_descripcion", lvPerfiles, "%" & txtBuscar.Text & "%")
     End Sub
 
     Private Sub AplicarRegistradoresDelAccesoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AplicarRegistradoresDelAccesoToolStripMenuItem.Click

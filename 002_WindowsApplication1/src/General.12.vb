@@ -464,7 +464,7 @@ Partial Module General
     ''' <summary>
     ''' Notification list. not_mail and not_pantalla are shown as S or N.
     ''' </summary>
-    Public Sub pCargarListaNotificaciones(ByVal sSeleccion As String, ByVal oLista As ListView)
+    Public Sub pCargarListaNotificaciones(ByVal sSeleccion As String, ByVal oLista As ListView, Optional ByVal sBuscar As String = Nothing)
 
         Dim oComando As New OleDbCommand
 
@@ -478,6 +478,7 @@ Partial Module General
         oLista.View = View.Details
 
         oComando.CommandText = sSeleccion
+        If sBuscar IsNot Nothing Then oComando.Parameters.AddWithValue("?", sBuscar)
         oComando.Connection = oCNX
 
         Try
@@ -542,7 +543,7 @@ Partial Module General
     ''' Access profile list from a caller-supplied query returning idperfil and per_descripcion. A
     ''' null description is shown as empty.
     ''' </summary>
-    Public Sub pCargarListaPerfilesAccesos(ByVal sSeleccion As String, ByVal oLista As ListView)
+    Public Sub pCargarListaPerfilesAccesos(ByVal sSeleccion As String, ByVal oLista As ListView, Optional ByVal sBuscar As String = Nothing)
 
         Dim oComando As New OleDbCommand
 
@@ -552,6 +553,7 @@ Partial Module General
         oLista.View = View.Details
 
         oComando.CommandText = sSeleccion
+        If sBuscar IsNot Nothing Then oComando.Parameters.AddWithValue("?", sBuscar)
         oComando.Connection = oCNX
 
         Try

@@ -73,7 +73,7 @@ Public Class AccesosTests
         Assert.Equal("4|5|t|20|accesos@empresa.com|t|2|8", Filas(base, "acc_timeout, acc_reintentos, acc_duplicadas, acc_et_sincom, acc_smtp_rte, acc_mail_visitado, acc_perfilvisitas, asis_digitos_legajo", "cfgaccesos, cfgasistencia"))
     End Sub
 
-    ' Access schedules: two saved, one refused for a numeric code, one edited and one deleted. Each
+    ' Access schedules: two saved, one refused for a numeric code, one edited, one found and deleted. Each
     ' save sends the schedules as profiles to every active access panel.
     <Fact>
     Public Sub HorariosAltaEdicionYBaja()
@@ -103,6 +103,10 @@ Public Class AccesosTests
                                       Clic(f, "lvHorarios_MouseDoubleClick")
                                       f.txtHasta.Text = "13:00"
                                       Clic(f, "btnGrabar_Click")
+                                      f.cbBuscarPor.Text = "Descripcion"
+                                      f.txtBuscar.Text = "Tar"
+                                      Clic(f, "btnBuscar_Click")
+                                      Assert.Equal({"Tarde"}, f.lvHorarios.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
                                       Elegir(f.lvHorarios, "Tarde", 2)
                                       Clic(f, "lvHorarios_MouseClick")
                                       Clic(f, "btnBorrar_Click")
@@ -196,6 +200,9 @@ Public Class AccesosTests
                                       Elegir(f.lvPerfiles, "Planta", 1)
                                       Clic(f, "lvPerfiles_SelectedIndexChanged")
                                       Assert.Equal("Puerta 1,Manana,Tarde;Puerta 2,Tarde,", Lista(f.lvPerfil))
+                                      f.txtBuscar.Text = "Dep"
+                                      Clic(f, "btnBuscar_Click")
+                                      Assert.Equal("2,Deposito noche", Lista(f.lvPerfiles))
                                       Elegir(f.lvPerfiles, "Deposito noche", 1)
                                       Clic(f, "lvPerfiles_SelectedIndexChanged")
                                       Clic(f, "btnBorrar_Click")
@@ -241,6 +248,9 @@ Public Class AccesosTests
                                       f.cbPersonas.Text = "Gomez, Ana"
                                       f.cbEventos.Text = "S-Inhabilitada"
                                       Clic(f, "btnGrabar_Click")
+                                      f.txtBuscar.Text = "Puerta"
+                                      Clic(f, "btnBuscar_Click")
+                                      Assert.Equal("2,N2,Puerta forzada,S,S", Lista(f.lvNotificaciones))
                                       Elegir(f.lvNotificaciones, "N2", 1)
                                       Clic(f, "lvNotificaciones_SelectedIndexChanged")
                                       Clic(f, "btnBorrar_Click")
