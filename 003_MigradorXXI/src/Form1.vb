@@ -159,6 +159,12 @@ Partial Public Class Form1
                     Next
                     nFilas += oCmd.ExecuteNonQuery()
                 Next
+                ' PostgreSQL: each serial column's sequence goes past the largest id copied, so new rows get the next one.
+                If rbPGdestino.Checked Then
+                    oCmd = New OleDbCommand("select setval(s, max((to_jsonb(t) ->> attname)::bigint)) from " & sTabla & " t, pg_attribute, pg_get_serial_sequence(attrelid::regclass::text, attname) s where attrelid = ?::regclass and not attisdropped and s is not null group by s, attname", connDestino)
+                    oCmd.Parameters.AddWithValue("@tabla", sTabla)
+                    oCmd.ExecuteNonQuery()
+                End If
                 lvSalida.Items.Add(sTabla & ": " & nFilas & " registros copiados.")
             Catch ex1 As OleDbException
                 lvSalida.Items.Add(sTabla & ": error despues de " & nFilas & " registros: " & ex1.Message)

@@ -44,7 +44,7 @@ Public Class Form1Tests
             End Using
         End Using
         Dim base = Bases.NuevaBasePG("migrador_destino")
-        Bases.EjecutarPG(base, "create table personas (idpersona integer, per_nombre varchar(50), per_alta date, per_baja date);" &
+        Bases.EjecutarPG(base, "create table personas (idpersona serial, per_nombre varchar(50), per_alta date, per_baja date);" &
                          "create table fichadas (idfichada integer, fic_hora integer, fic_nota varchar(10) not null)")
 
         Using f As New Form1
@@ -59,6 +59,7 @@ Public Class Form1Tests
         End Using
         Assert.Equal("1 Ana 2024-01-02, 2 O'Hara -, 3 Luis 2023-12-31",
                      Bases.EjecutarPG(base, "select string_agg(idpersona || ' ' || per_nombre || ' ' || coalesce(per_alta::text, '-'), ', ' order by idpersona) from personas"))
+        Assert.Equal(4, Bases.EjecutarPG(base, "insert into personas (per_nombre) values ('Eva') returning idpersona"))
     End Sub
 
     ' Sets text boxes by name and value; a radio button is checked (its value is not used).
