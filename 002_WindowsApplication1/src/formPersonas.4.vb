@@ -132,7 +132,7 @@ Partial Public Class formPersonas
             txtCUIL.Text = oPersona.cuil
             ' The photo file is named after IDPersona with a .jpg extension in the configured
             ' photo folder. Without it, silueta.gif from the program folder is shown.
-            Dim dirFotos As String = oSistemaCFG.dirFotos & "\"
+            Dim dirFotos As String = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar
             If My.Computer.FileSystem.FileExists(dirFotos & oPersona.IDPersona & ".jpg") Then
                 pbCamara.ImageLocation = dirFotos & oPersona.IDPersona & ".jpg"
             Else

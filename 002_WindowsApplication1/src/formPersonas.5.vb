@@ -409,7 +409,7 @@ Partial Public Class formPersonas
         ' dirFotos. The old file is deleted first, and a failed delete is ignored since there may
         ' be none.
         If Not pbCamara.Image Is Nothing And oPersona.CambioFoto Then
-            sOrigen = oSistemaCFG.dirFotos & "\"
+            sOrigen = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar
             Try
                 My.Computer.FileSystem.DeleteFile(sOrigen & oPersonaNueva.IDPersona & ".jpg")
             Catch ex As Exception

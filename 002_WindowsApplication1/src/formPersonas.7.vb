@@ -668,7 +668,7 @@ Partial Public Class formPersonas
                                         Dim handle As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(400800)
                                         ' A photo file named after IDPersona takes priority. The
                                         ' VL face template is only used when no such file exists.
-                                        sRutaRostro = oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg"
+                                        sRutaRostro = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
                                         If File.Exists(sRutaRostro) Then
                                             ' Only files smaller than 90162 bytes are sent. Larger
                                             ' photos are logged as a size error and no template

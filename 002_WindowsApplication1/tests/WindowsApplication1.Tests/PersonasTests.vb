@@ -189,6 +189,52 @@ Public Class PersonasTests
         Assert.Equal("0010|Ruiz|Pedro|01/02/2025;0011|Sosa|Marta|03/02/2025", lista)
     End Sub
 
+    ' A photo chosen for a person is saved in the photos folder as <id>.jpg and shown when the
+    ' person is opened again.
+    <Fact>
+    Public Sub FotoDeLaPersona()
+        Dim base As String = NuevaBase("per_foto")
+        Ejecutar(base, "insert into personas (per_legajo, per_apellido, per_nombre, per_numero, per_tarjeta, per_agrupacion1, per_horario, per_categoria, per_idperfil, per_fecha_alta, per_fecha_baja) values ('1', 'Perez', 'Juan', 15, 0, -1, -1, -1, -1, '20250101', '')")
+        Preparar(base, General.pAsisXXI)
+        Dim foto As String = Path.Combine(General.oSistemaCFG.dirFotos, "1.jpg")
+        Directory.CreateDirectory(General.oSistemaCFG.dirFotos)
+        File.Delete(foto)
+        Dim elegida As String = Path.Combine(Path.GetTempPath(), "per_foto.jpg")
+        Using imagen As New Drawing.Bitmap(30, 40)
+            imagen.Save(elegida, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        ' Runs the action and waits until the picture box has loaded the image it was given.
+        Dim cargar = Sub(f As formPersonas, accion As Action)
+                         Dim listo As Boolean = False
+                         AddHandler f.pbCamara.LoadCompleted, Sub() listo = True
+                         accion()
+                         Dim hasta As Date = Now.AddSeconds(10)
+                         While Not listo AndAlso Now < hasta
+                             Application.DoEvents()
+                         End While
+                     End Sub
+        Dim abrir = Function() As formPersonas
+                        Dim f As New formPersonas
+                        f.Show()
+                        Application.DoEvents()
+                        Clic(f, "btnBuscar_Click_1")
+                        cargar(f, Sub() Elegir(f.lvPersonas, 0))
+                        Return f
+                    End Function
+        Dialogos(Sub()
+                     Dim f As formPersonas = abrir()
+                     Clic(f, "EditarPersonaToolStripMenuItem_Click")
+                     ElegirArchivo(elegida)
+                     cargar(f, Sub() Clic(f, "pbCamara_Click"))
+                     Clic(f, "ToolStripButton2_Click")
+                     f.Close()
+                 End Sub)
+        Assert.True(File.Exists(foto))
+        Dim otra As formPersonas = abrir()
+        Assert.Equal(New Drawing.Size(30, 40), otra.pbCamara.Image.Size)
+        otra.Close()
+    End Sub
+
     ' The sync screen runs the sync pass over a file: adds, a change and a removal are applied;
     ' an unknown operation, a short line and an empty surname are discarded and logged; the file
     ' is kept aside and the time of the sync saved.
