@@ -249,13 +249,13 @@ Partial Public Class FormAccesosGestionVisitas
                 Me.dtiVencimiento2.ForeColor = Color.Red
             End If
 
-            path = oSistemaCFG.dirFotos & "\"
+            path = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar
             ' Photos are stored as <IDPersona>.jpg in dirFotos; without one the placeholder
             ' silhouette is shown.
             If My.Computer.FileSystem.FileExists(path & oPersona.IDPersona & ".jpg") Then
                 Me.pbCamara.ImageLocation = path & oPersona.IDPersona & ".jpg"
             Else
-                Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & "\silueta.gif"
+                Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "silueta.gif"
             End If
             Me.lblHuellas.Text = "Cantidad de huellas: " & oPersona.Huellas.Count
 
@@ -375,7 +375,7 @@ Partial Public Class FormAccesosGestionVisitas
         Me.txtFechaAlta.Text = ""
         Me.cbAgrupacion1.Text = "Elija"
 
-        Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & "\silueta.gif"
+        Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "silueta.gif"
 
     End Sub
     '**********************************************************************************
@@ -391,7 +391,7 @@ Partial Public Class FormAccesosGestionVisitas
             If oSistemaCFG.WebCam Then
                 ' The camera starts automatically only when the placeholder is showing, meaning
                 ' the visitor has no photo yet; both possible placeholder paths are checked.
-                If Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & "\silueta.gif" Or Me.pbCamara.ImageLocation = oSistemaCFG.DirBaseDatos & "silueta.gif" Then
+                If Me.pbCamara.ImageLocation = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "silueta.gif" Or Me.pbCamara.ImageLocation = oSistemaCFG.DirBaseDatos & "silueta.gif" Then
                     '**************************Prendo camara para tomar foto
                     Try
                         Me.FUENTEFOTO.Start()

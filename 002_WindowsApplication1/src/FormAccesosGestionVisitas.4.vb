@@ -248,7 +248,7 @@ Partial Public Class FormAccesosGestionVisitas
         'TRATAMIENTO DE LA FOTO
         'BORRO UNA FOTO VIEJA SI EXISTE CON MISMO NOMBRE DE ARCHIVO
         If pbCamara.Image Is Nothing = False And General.oPersona.CambioFoto = True Then
-            sNombreArchivo = General.oSistemaCFG.dirFotos + "\"
+            sNombreArchivo = General.oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar
             Try
                 My.Computer.FileSystem.DeleteFile(sNombreArchivo + oPersona.IDPersona.ToString + ".jpg")
             Catch ex As Exception

@@ -164,12 +164,12 @@ Public Class FormAccesosMonitorEventos
             oPersona.IDPersona = fBuscarID("select idpersona as id  from personas where per_apellido = '" & Replace(oPersona.Apellido, "'", "''") & "' and per_nombre = '" & Replace(oPersona.Nombre, "'", "''") & "'", oCNX)
             oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
 
-            FormAccesosPopupPersona.Text = oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg"
+            FormAccesosPopupPersona.Text = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
 
-            If System.IO.File.Exists(oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg") Then
-                FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg"
+            If System.IO.File.Exists(oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg") Then
+                FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
             Else
-                FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & "\silueta.gif"
+                FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & "silueta.gif"
             End If
 
             If oPersona.IDPersona > 0 Then
@@ -267,12 +267,12 @@ Public Class FormAccesosMonitorEventos
         oPersona.IDPersona = fBuscarID("select idpersona as id  from personas where per_apellido = '" & Replace(oPersona.Apellido, "'", "''") & "' and per_nombre = '" & Replace(oPersona.Nombre, "'", "''") & "'", oCNX)
         oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
 
-        FormAccesosPopupPersona.Text = oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg"
+        FormAccesosPopupPersona.Text = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
 
-        If System.IO.File.Exists(oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg") Then
-            FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & "\" & oPersona.IDPersona & ".jpg"
+        If System.IO.File.Exists(oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg") Then
+            FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
         Else
-            FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & "\silueta.gif"
+            FormAccesosPopupPersona.PictureBox1.ImageLocation = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & "silueta.gif"
         End If
 
         If oPersona.IDPersona > 0 Then

@@ -970,7 +970,7 @@ Public Class FormDownload
                                 ' negative, so the file is named after that negative value. The
                                 ' alta step below looks for FOTOS\-1.jpg under the application
                                 ' folder to rename it to the new ID.
-                                File.WriteAllBytes(General.oSistemaCFG.dirFotos & "\" & oPersona2.IDPersona & ".jpg", bytes)
+                                File.WriteAllBytes(General.oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona2.IDPersona & ".jpg", bytes)
                                 oPersona.iFaceLenVL = iFaceLenVL
                                 oPersona.sFaceTmpVL = ""
 

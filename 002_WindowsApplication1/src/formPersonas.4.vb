@@ -136,7 +136,7 @@ Partial Public Class formPersonas
             If My.Computer.FileSystem.FileExists(dirFotos & oPersona.IDPersona & ".jpg") Then
                 pbCamara.ImageLocation = dirFotos & oPersona.IDPersona & ".jpg"
             Else
-                pbCamara.ImageLocation = My.Application.Info.DirectoryPath & "\silueta.gif"
+                pbCamara.ImageLocation = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & "silueta.gif"
             End If
             'panel de relojes de asistencia
             pCargarRegistradoresAsistencia(oPersona.IDPersona, lvRelojesAsistencia)

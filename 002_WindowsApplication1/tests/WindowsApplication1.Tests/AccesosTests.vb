@@ -262,7 +262,7 @@ Public Class AccesosTests
     End Sub
 
     ' The event monitor lists the panels' events newest first and, on each tick, the ones that came
-    ' in since; with the photo option the newest shows in the person popup.
+    ' in since; with the photo option the newest, with its photo, shows in the person popup.
     <Fact>
     Public Sub MonitorMuestraLosEventosQueLlegan()
         Dim base As String = NuevaBase("acc_monitor")
@@ -275,11 +275,14 @@ Public Class AccesosTests
             Assert.Equal("E-Habilitada,15/03/2025 08:00,100,Perez, Juan,Empleado,15,Puerta 1,Habiltado", Lista(f.lvEventos))
             Ejecutar(base, "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_evento, fichada_idpersona, fichada_idreloj) values ('20250315', 490, '16', '12', 2, 2)")
             f.chkFoto.Checked = True
+            IO.Directory.CreateDirectory(General.oSistemaCFG.dirFotos)
+            IO.File.WriteAllBytes(IO.Path.Combine(General.oSistemaCFG.dirFotos, "2.jpg"), {})
             Clic(f, "Timer1_Tick")
             Assert.Equal("E-Inhabilitada,15/03/2025 08:10,30111222,Gomez, Ana,Visita,16,Puerta 2,Por Acceso", Lista(f.lvEventos).Split(";"c)(0))
             Dim p = Application.OpenForms.OfType(Of FormAccesosPopupPersona).Single()
             Assert.Equal({"E-Inhabilitada - Visita", "Gomez, Ana", "Doc: 30111222", "Acceso: Puerta 2", "Fecha: 15/03/2025 08:10"},
                          {p.lblEvento.Text, p.lblPersona.Text, p.lblLegajo.Text, p.lblReloj.Text, p.lblFechaHora.Text})
+            Assert.EndsWith("2.jpg", p.PictureBox1.ImageLocation)
         End Using
     End Sub
 
