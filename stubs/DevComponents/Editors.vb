@@ -100,13 +100,16 @@ Namespace DevComponents.Editors.DateTimeAdv
         ' As the real input: a short date, and no date at all at first and after an empty text (it
         ' then shows blank, its text reads empty and its value is Date.MinValue) until a date is
         ' set or chosen.
+        ' Once shown, only its custom format changes (and is drawn again): Mono makes a new window
+        ' for a new Format, and the input loses the focus and the keys still being typed.
         Private Property vacio As Boolean
             Get
-                Return Format = DateTimePickerFormat.Custom
+                Return Format = DateTimePickerFormat.Custom AndAlso CustomFormat = " "
             End Get
             Set(value As Boolean)
-                CustomFormat = " "
-                Format = If(value, DateTimePickerFormat.Custom, DateTimePickerFormat.Short)
+                CustomFormat = If(value, " ", Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern)
+                If value Then Format = DateTimePickerFormat.Custom
+                Invalidate()
             End Set
         End Property
 

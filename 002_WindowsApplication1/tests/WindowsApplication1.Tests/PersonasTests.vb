@@ -343,13 +343,14 @@ Public Class PersonasTests
     End Sub
 
     ' A start date typed key by key (the keyboard's WM_CHAR messages) into a new person's box is
-    ' saved as typed.
+    ' saved as typed, and the box keeps the focus, which the keyboard's next keys go to.
     <Fact>
     Public Sub FechaAltaTecleada()
         Dim base As String = BaseConUnGrupo("per_fecha_alta_tecleada")
         Preparar(base, General.pAsisChekinXXI)
         Dim alta As Date = Today.AddDays(-1)
         Dim f As New formPersonas
+        Dim foco As Boolean
         Dialogos(Sub()
                      f.Show()
                      Clic(f, "ToolStripButton1_Click")
@@ -360,13 +361,16 @@ Public Class PersonasTests
                      f.cbAgrupacion1.Text = "Ventas"
                      f.cbHorario.Text = "Manana"
                      f.cbCategoria.Text = "Mensual"
+                     f.dtiFechaAlta.Focus()
                      For Each tecla As Char In alta.ToString("dd/MM/yyyy")
                          f.dtiFechaAlta.WindowTarget.OnMessage(Message.Create(f.dtiFechaAlta.Handle, &H102, New IntPtr(AscW(tecla)), IntPtr.Zero))
                      Next
+                     foco = f.dtiFechaAlta.Focused
                      Clic(f, "ToolStripButton2_Click")
                  End Sub)
         f.Close()
         Assert.Equal(alta.ToString("yyyyMMdd"), Ejecutar(base, "select per_fecha_alta from personas"))
+        Assert.True(foco)
     End Sub
 
 End Class
