@@ -63,10 +63,11 @@ Namespace DevComponents.Editors
 
         ' As the real input, typed text is the value (and raises ValueChanged) as soon as it is a
         ' number in range; Mono's NumericUpDown takes it only when Value is read, and loses the
-        ' first edit.
+        ' first edit. Other text is left to NumericUpDown's own validation when Value is read or
+        ' the input is left: a number out of range becomes the nearest bound, and is shown.
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             Dim numero As Integer
-            If Integer.TryParse(Text, numero) AndAlso numero >= MinValue AndAlso numero <= MaxValue Then Value = numero
+            If Integer.TryParse(Text, numero) AndAlso numero >= MinValue AndAlso numero <= MaxValue Then Value = numero Else UserEdit = True
             MyBase.OnTextChanged(e)
         End Sub
     End Class

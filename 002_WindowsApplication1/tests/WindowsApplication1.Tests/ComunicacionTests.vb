@@ -331,7 +331,8 @@ Public Class ComunicacionTests
     End Sub
     ' The communication panel saved and read back: its window, frequency, options, records file and
     ' formats, duplicates minutes and station into cfgComunicacion, agent mode and close into
-    ' info.cfg.
+    ' info.cfg. The duplicates minutes are typed past their bound (0 to 10): the bound is saved
+    ' and shown.
     <Fact>
     Public Sub ParametrosDeComunicacion()
         Dim base As String = NuevaBase("com_parametros")
@@ -352,15 +353,18 @@ Public Class ComunicacionTests
             f.txtArchivo.Text = "C:\relojes\regis.cro"
             f.cbFormato.Text = "Opcom 2000 2 dig añi = ttttt dd/mm/aa hh:mm rr ll"
             f.cbFormatoSalida.Text = "ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e"
-            f.iiMinutosDuplicado.Value = 5
+            Dim minutos As TextBox = f.iiMinutosDuplicado.Controls.OfType(Of TextBox).First()
+            minutos.Text = "2"
+            minutos.Text = "25"
             f.cbEstaciones.Text = "Planta"
             f.chkModoAgente.Checked = True
             f.chkCerrar.Checked = True
             Dialogos(Sub() f.bntComunicacionGrabar.PerformClick())
+            Assert.Equal("10", f.iiMinutosDuplicado.Text)
             General.pInicializarAplicacion()
             leido.pLeerCFG(General.oCNX, False, True, False, False, False, True)
 
-            Assert.Equal({"07:00", "20:00", "Horas", "2", "C:\relojes\regis.cro", "Opcom 2000 2 dig añi = ttttt dd/mm/aa hh:mm rr ll", "ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e", "5"},
+            Assert.Equal({"07:00", "20:00", "Horas", "2", "C:\relojes\regis.cro", "Opcom 2000 2 dig añi = ttttt dd/mm/aa hh:mm rr ll", "ADESA = rr;ttttt;zzzzzzzz;dd/mm/aaaa;HH:mm;e", "10"},
                          {leido.txtInicio.Text, leido.txtFin.Text, leido.cbFrecuenciaTipo.Text, leido.txtFrecuenciaCantidad.Text, leido.txtArchivo.Text, leido.cbFormato.Text, leido.cbFormatoSalida.Text, CStr(leido.iiMinutosDuplicado.Value)})
             Assert.True(leido.optIniciarAutomatico.Checked And leido.optBorrarRegistracionees.Checked And leido.optActualizarFechaHora.Checked)
             Assert.Equal({"O", "D", "4"}, {General.oComunicacionCFG.FormatoArchivoLectura, General.oComunicacionCFG.FormatoSalida, CStr(General.oComunicacionCFG.Estacion)})
