@@ -116,11 +116,11 @@ Public Class fr_Config
     ''' </summary>
     Function ValidarTexto(ByVal Control As TextBox, ByVal Parametro As String, ByVal ValMax As Integer, ByVal ValMin As Integer) As Boolean
         If Not IsNumeric(Control.Text) Then
-            MsgBox("El parámetro " & Parametro & " debe ser un número entero.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.SystemModal, "Error de validación")
+            MsgBox("El parámetro " & Parametro & " debe ser un número entero.", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Error de validación")
             Control.Focus()
             Return 0
-        ElseIf CInt(Control.Text) > ValMax Or CInt(Control.Text) < ValMin Then
-            MsgBox("El valor del parámetro " & Parametro & " debe estar entre " & ValMin & " y " & ValMax & ".", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.SystemModal, "Error de validación")
+        ElseIf CDbl(Control.Text) > ValMax Or CDbl(Control.Text) < ValMin Then
+            MsgBox("El valor del parámetro " & Parametro & " debe estar entre " & ValMin & " y " & ValMax & ".", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Error de validación")
             Control.Focus()
             Return 0
         Else
@@ -226,7 +226,7 @@ Public Class fr_Config
         Next
         'fin buscar estaciones'
 
-        cmb_Estacion.SelectedItem = cmb_Estacion.Items(pe)
+        If cmb_Estacion.Items.Count > 0 Then cmb_Estacion.SelectedItem = cmb_Estacion.Items(pe)
         ' The main window title is refreshed here so it shows the current station after a load, a
         ' cancel or a reconnection.
         fr_Principal.Text = AgTitulo & " - Estación: " & AgEstacion.Descripcion
@@ -241,7 +241,9 @@ Public Class fr_Config
         Dim errConex As String = ""
         If Not ConectarBD(AgEstacion, errConex) Then
             MsgBox("Se ha producido el siguiente error al intentar conectarse a " & txt_BD.Text & ": " & vbLf & vbLf & errConex, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Error conectando a la base de datos")
+            LeerIni()
             ConectarBD(AgEstacion, errConex)
+            CargarParametrosCfg()
         Else
             ' After a successful connection the typed path becomes the current database and its
             ' configuration is read. The station is reset to undefined so the user has to pick one
@@ -276,7 +278,7 @@ Public Class fr_Config
                     btn_Grabar.Enabled = False
                     pnl_Config.Enabled = False
                 Case 2
-                    MsgBox("No puede continuar conectado a la base de datos " & ArchBD & " sin identificarse!" & vbLf & vbLf & "El Agente volverá a conectarse con la base de datos anterior.", MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.SystemModal, "Fallo en la identiciación")
+                    MsgBox("No puede continuar conectado a la base de datos " & ArchBD & " sin identificarse!" & vbLf & vbLf & "El Agente volverá a conectarse con la base de datos anterior.", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Fallo en la identiciación")
                     LeerIni()
                     ConectarBD(AgEstacion, errConex)
                     LeerCfg()
