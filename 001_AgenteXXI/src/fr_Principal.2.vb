@@ -233,7 +233,7 @@ Partial Public Class fr_Principal
                             cmdGral.ExecuteNonQuery()
                         Catch ex As Exception
                             EdtMon("Error borrando comando - Error: " & ex.Message, 2)
-                            LogArc("Envío de Comandos: Enviando " & dstCmd.Rows(0).Item("cmd_Descripcion") & " | ASCII=" & Comando & " | HEX=" & StrToHex(Comando) & " | Resultado = Error Borrando comando de la BD - Error: " & ex.Message)
+                            LogArc("Envío de Comandos: Enviando " & dstSeteo.Rows(0).Item("cmd_Descripcion") & " | ASCII=" & Comando & " | HEX=" & StrToHex(Comando) & " | Resultado = Error Borrando comando de la BD - Error: " & ex.Message)
                             LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Procesar Comandos ", "Abortado", 0)
                             LogArc("Procesar Comandos: Abortado!")
                         End Try
@@ -259,6 +259,7 @@ Partial Public Class fr_Principal
                         LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
                         AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion, 0)
                     End If
+                    Call Desconectar()
                     GoTo NextReloj
                 End If
 
@@ -282,6 +283,7 @@ Partial Public Class fr_Principal
                         LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
                         AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion, 0)
                     End If
+                    Call Desconectar()
                     GoTo NextReloj
                 End If
 
@@ -306,6 +308,7 @@ Partial Public Class fr_Principal
                             LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
                             AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion, 0)
                         End If
+                        Call Desconectar()
                         Continue For
                     End If
                 End If
@@ -348,6 +351,7 @@ Partial Public Class fr_Principal
                             End If
                             ' A failed sync skips reading punches for this clock until the next
                             ' pass.
+                            Call Desconectar()
                             Continue For
                         End If
                     End If
@@ -369,6 +373,7 @@ Partial Public Class fr_Principal
                             LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
                             AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion, 0)
                         End If
+                        Call Desconectar()
                         Continue For
                     Else
                         LogArc("Leyendo Fichadas: " & ProgresoLectura)
@@ -422,14 +427,21 @@ Partial Public Class fr_Principal
                                 txnGral.Commit()
                             End If
                             cmdGral = Nothing
+                            LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Insertando en BD", "Confirmado", 0)
+                            LogArc("Insertando en BD: COMMIT")
                         Catch ex As Exception
-                            ' The dialog blocks the cycle. COMMIT is still logged below even when
-                            ' the commit threw.
+                            ' The dialog blocks the cycle. A failed commit is logged as an error
+                            ' and the pending transaction is rolled back.
                             MessageBox.Show(ex.Message)
                             LogArc(Now() & " error = " & ex.Message)
+                            LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Insertando en BD", "Error: " & ex.Message, 1)
+                            LogArc("Insertando en BD: Error en COMMIT")
+                            Try
+                                txnGral.Rollback()
+                            Catch
+                            End Try
+                            cmdGral = Nothing
                         End Try
-                        LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Insertando en BD", "Confirmado", 0)
-                        LogArc("Insertando en BD: COMMIT")
                     End If
                 End If
 
