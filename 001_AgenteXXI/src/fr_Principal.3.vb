@@ -355,6 +355,7 @@ Partial Public Class fr_Principal
             Catch ex As Exception
                 EdtMon("Error abriendo archivo: " & ex.Message, 2)
                 LogArc("Grabando en archivo " & RelAct.Archivo & ".err: Error - " & ex.Message)
+                CerrarArchivos(strmWriter, strmWriterErrores)
                 Return False
             End Try
         End If
@@ -372,6 +373,7 @@ Partial Public Class fr_Principal
                 Catch ex As Exception
                     EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
                     LogArc("Grabando en archivo (Fichadas OK): Error grabando fichada: " & i & "Error - " & ex.Message)
+                    CerrarArchivos(strmWriter, strmWriterErrores)
                     Return False
                 End Try
             Else
@@ -384,6 +386,7 @@ Partial Public Class fr_Principal
                 Catch ex As Exception
                     EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
                     LogArc("Grabando en archivo (Fichadas ERRONEAS): Error grabando fichada: " & i & "Error - " & ex.Message)
+                    CerrarArchivos(strmWriter, strmWriterErrores)
                     Return False
                 End Try
                 ' When faulty records exist, valid ones are also copied raw to the error file, so
@@ -395,6 +398,7 @@ Partial Public Class fr_Principal
                     Catch ex As Exception
                         EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
                         LogArc("Grabando en archivo (Fichadas ERRONEAS): Error grabando fichada: " & i & "Error - " & ex.Message)
+                        CerrarArchivos(strmWriter, strmWriterErrores)
                         Return False
                     End Try
                 End If
@@ -407,6 +411,17 @@ Partial Public Class fr_Principal
         LogArc("Grabación:  Total: " & Format(CantRegs, "00000") & " | OK: " & Format(TotFic, "00000") & " | Erróneas: " & Format(TotErr, "00000"))
         Return True
     End Function
+
+    Private Sub CerrarArchivos(ByVal w1 As StreamWriter, ByVal w2 As StreamWriter)
+        For Each w As StreamWriter In New StreamWriter() {w1, w2}
+            If w IsNot Nothing Then
+                Try
+                    w.Close()
+                Catch
+                End Try
+            End If
+        Next
+    End Sub
 
     Public Function GrabarBD() As Boolean
         Dim sFec, sHor, sNro, sReg, sEvt As String
