@@ -72,9 +72,9 @@ Partial Public Class fr_Principal
                 OleDBCmd.Parameters.AddWithValue("@idPersona", Fichadas(i, 2))
                 OleDBr1 = OleDBCmd.ExecuteReader()
 
+                l_IdPerfil = 0
                 While OleDBr1.Read
-                    ' Only the last row read is kept. If no row matches, l_IdPerfil keeps the
-                    ' value from an earlier record, or 0.
+                    ' Only the last row read is kept. If no row matches, l_IdPerfil stays 0.
                     l_IdPerfil = OleDBr1("per_idperfil")
                 End While
                 OleDBr1.Close()
@@ -83,46 +83,50 @@ Partial Public Class fr_Principal
                 OleDBCmd.CommandText = "select idreloj from accesosrelperfilregistradoreshorarios where idperfil = " & l_IdPerfil
                 OleDBr1 = OleDBCmd.ExecuteReader()
 
+                Dim l_Relojes As New List(Of Long)
                 While OleDBr1.Read
-                    l_IdReloj = OleDBr1("idreloj")
+                    l_Relojes.Add(OleDBr1("idreloj"))
                 End While
                 OleDBr1.Close()
 
-                OleDBCmd.CommandText = "select rel_numero from registradores where idreloj = " & l_IdReloj
-                OleDBr1 = OleDBCmd.ExecuteReader()
+                For Each l_IdReloj In l_Relojes
+                    OleDBCmd.CommandText = "select rel_numero from registradores where idreloj = " & l_IdReloj
+                    OleDBr1 = OleDBCmd.ExecuteReader()
 
-                While OleDBr1.Read
-                    n_NroRel = OleDBr1("rel_numero")
-                    Dim sTarjeta As String = ""
+                    While OleDBr1.Read
+                        n_NroRel = OleDBr1("rel_numero")
+                        Dim sTarjeta As String = ""
 
-                    If RelAct.Modelo = "6" Then
-                        sTarjeta = Fichadas(i, 0).Substring(0, 10)
-                    Else
-                        sTarjeta = Fichadas(i, 0).Substring(0, 5)
-                    End If
+                        If RelAct.Modelo = "6" Then
+                            sTarjeta = Fichadas(i, 0).Substring(0, 10)
+                        Else
+                            sTarjeta = Fichadas(i, 0).Substring(0, 5)
+                        End If
 
-                    ' One deactivation command is queued for each matching clock row. For clock
-                    ' "3" and card "12345" it stores "3412345". ProcesarComandos later reads the
-                    ' "4" as the command type and the card from position 3 onward.
-                    SQLQuery = "INSERT INTO Comandos " & _
-                                "(cmd_idReloj, cmd_comando, cmd_descripcion) " & _
-                                "VALUES (" & l_IdReloj & ", " & _
-                                "?, " & _
-                                "'Baja tarjeta')"
-                    cmdGral.CommandText = SQLQuery
-                    cmdGral.Parameters.Clear()
-                    cmdGral.Parameters.AddWithValue("@cmd_comando", Trim(n_NroRel) & "4" & sTarjeta)
+                        ' One deactivation command is queued for each matching clock row. For clock
+                        ' "3" and card "12345" it stores "3412345". ProcesarComandos later reads the
+                        ' "4" as the command type and the card from position 3 onward.
+                        SQLQuery = "INSERT INTO Comandos " & _
+                                    "(cmd_idReloj, cmd_comando, cmd_descripcion) " & _
+                                    "VALUES (" & l_IdReloj & ", " & _
+                                    "?, " & _
+                                    "'Baja tarjeta')"
+                        cmdGral.CommandText = SQLQuery
+                        cmdGral.Parameters.Clear()
+                        cmdGral.Parameters.AddWithValue("@cmd_comando", Trim(n_NroRel) & "4" & sTarjeta)
 
-                    Try
-                        cmdGral.ExecuteNonQuery()
-                    Catch ex1 As Exception
-                        EdtMon("Error insertando baja visita " & Fichadas(i, 0).Substring(0, 5) & ": " & ex1.Message, ErrCod.Alerta)
-                        LogArc("Baja de visita: Error en insert tabla Comandos: Tarjeta=" & Fichadas(i, 0).Substring(0, 5) & " - Error: " & ex1.Message)
-                        LogArc("                Query (INSERT): " & SQLQuery)
-                        Return False  ' Sale con error
-                    End Try
-                End While
-                OleDBr1.Close()
+                        Try
+                            cmdGral.ExecuteNonQuery()
+                        Catch ex1 As Exception
+                            EdtMon("Error insertando baja visita " & Fichadas(i, 0).Substring(0, 5) & ": " & ex1.Message, ErrCod.Alerta)
+                            LogArc("Baja de visita: Error en insert tabla Comandos: Tarjeta=" & Fichadas(i, 0).Substring(0, 5) & " - Error: " & ex1.Message)
+                            LogArc("                Query (INSERT): " & SQLQuery)
+                            OleDBr1.Close()
+                            Return False  ' Sale con error
+                        End Try
+                    End While
+                    OleDBr1.Close()
+                Next
             End If
         Next
 
@@ -302,7 +306,7 @@ Partial Public Class fr_Principal
                     tmp_SysTimeOut = SysTimeOut
                     ' Comando(3) is the command type, the second character of cmd_Comando after
                     ' STX and "R". Door openings ("C") get at least 5 as timeout, and the old
-                    ' value is put back after a successful send.
+                    ' value is put back after the send, whether it succeeded or not.
                     If Comando(3) = "C" And SysTimeOut < 5 Then SysTimeOut = 5   'Ampliar el Time Out para aperturas de puerta
 
                     If Comando(3) = "1" Then
@@ -347,6 +351,7 @@ Partial Public Class fr_Principal
                         End If
                         LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Procesar Comandos ", "Abortado", 0)
                         LogArc("Procesar Comandos: Abortado!")
+                        SysTimeOut = tmp_SysTimeOut 'Restaurar el Time Out
                         Return False
                     End If
 
@@ -456,6 +461,7 @@ Partial Public Class fr_Principal
                 LogDebug("Desconectado de " & RelAct.Ip & ":" & RelAct.PuertoTCP)
         End Select
 
+        Return True
     End Function
 
     ''' <summary>
