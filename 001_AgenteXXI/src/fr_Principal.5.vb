@@ -13,6 +13,8 @@ Partial Public Class fr_Principal
 
     '   Variables de fichadas a manejar
 
+    Private ReadOnly lockRsp As New Object
+
     Public Function Enviar(ByVal Cmd_Str As String, ByRef LongRsp As Int16, ByRef Rsp_Hex As String) As Boolean
         Dim cmd As String
         Select Case Cmd_Str
@@ -56,7 +58,9 @@ Partial Public Class fr_Principal
         End Select
 
         '   Espera hasta que haya finalizado la respuesta
-        Rsp_ASCII = ""
+        SyncLock lockRsp
+            Rsp_ASCII = ""
+        End SyncLock
 
         Select Case RelAct.TipoCom
             Case "0"    '   COM
@@ -490,6 +494,7 @@ Partial Public Class fr_Principal
                     End If
             End Select
         End If
+        Return (True)
     End Function
 
     Private Sub tmr_TimeOut_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr_TimeOut.Tick
@@ -503,7 +508,9 @@ Partial Public Class fr_Principal
 
     Private Sub SerialPort1_DataReceived(sender As Object, e As IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         ' Appends rather than replaces, because a response can arrive across several events.
-        Rsp_ASCII = Rsp_ASCII & SerialPort1.ReadExisting()
+        SyncLock lockRsp
+            Rsp_ASCII = Rsp_ASCII & SerialPort1.ReadExisting()
+        End SyncLock
     End Sub
 
 End Class
