@@ -27,7 +27,7 @@ Partial Public Class fr_Principal
 
     'buscar etx stx (function)
     Public Function BuscarEtxStx(ByVal RspReloj As String) As String
-        Dim A As Byte
+        Dim A As Integer
         Dim RspACK As String
 
         A = 0
@@ -52,10 +52,12 @@ Partial Public Class fr_Principal
                     RspACK = RspACK + RspReloj(A)
                     A = A + 1
                 Loop
-                ' Keeps the ETX and the one character after it, so the returned frame ends with
-                ' whatever trails the ETX.
+                ' Keeps the ETX and the one character after it, if there is one, so the returned
+                ' frame ends with whatever trails the ETX.
                 RspACK = RspACK + RspReloj(A)
-                RspACK = RspACK + RspReloj(A + 1)
+                If A + 1 < Len(RspReloj) Then
+                    RspACK = RspACK + RspReloj(A + 1)
+                End If
             End If
 
             BuscarEtxStx = RspACK
