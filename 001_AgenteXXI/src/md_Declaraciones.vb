@@ -191,6 +191,7 @@ Module md_Declaraciones
             End While
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
         End Try
 
         'Obtener antiguedad máxima de archivos de LOGs
@@ -205,6 +206,7 @@ Module md_Declaraciones
             End While
             reader.Close()
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             MessageBox.Show("error en cfgGeneral: " & ex.Message)
         End Try
 
@@ -327,34 +329,36 @@ Module md_Declaraciones
             AgEstacion.usuarioBD = ""
             AgEstacion.claveBD = ""
 
-            Do While Not Lector.EndOfStream
-                ' Only the text between the first and second "=" is kept, so a value must not
-                ' contain "=" ("claveBD=a=b" yields "a"). Keys are matched case-sensitively and
-                ' unknown keys are ignored. A known key with no "=" throws and makes the function
-                ' return 2.
-                Partes = Split(Lector.ReadLine, "=")
-                Select Case Partes(0)
-                    Case "BaseDatos"
-                        ArchBD = Partes(1)
-                        AgEstacion.directorioBD = Partes(1)
-                    Case "Estacion"
-                        AgEstacion.Id = CInt(Partes(1))
-                    Case "tipoBD"
-                        AgEstacion.tipoBD = Partes(1)
-                    Case "servidorBD"
-                        AgEstacion.servidorBD = Partes(1)
-                    Case "nombreBD"
-                        AgEstacion.nombreBD = Partes(1)
-                    Case "usuarioBD"
-                        AgEstacion.usuarioBD = Partes(1)
-                    Case "claveBD"
-                        AgEstacion.claveBD = Partes(1)
-                    Case "AnularINID"
-                        AgEstacion.anularINID = Partes(1)
-                End Select
+            Try
+                Do While Not Lector.EndOfStream
+                    ' The value is all the text after the first "=" ("claveBD=a=b" yields "a=b").
+                    ' Keys are matched case-sensitively and unknown keys are ignored. A known key
+                    ' with no "=" throws and makes the function return 2.
+                    Partes = Split(Lector.ReadLine, "=", 2)
+                    Select Case Partes(0)
+                        Case "BaseDatos"
+                            ArchBD = Partes(1)
+                            AgEstacion.directorioBD = Partes(1)
+                        Case "Estacion"
+                            AgEstacion.Id = CInt(Partes(1))
+                        Case "tipoBD"
+                            AgEstacion.tipoBD = Partes(1)
+                        Case "servidorBD"
+                            AgEstacion.servidorBD = Partes(1)
+                        Case "nombreBD"
+                            AgEstacion.nombreBD = Partes(1)
+                        Case "usuarioBD"
+                            AgEstacion.usuarioBD = Partes(1)
+                        Case "claveBD"
+                            AgEstacion.claveBD = Partes(1)
+                        Case "AnularINID"
+                            AgEstacion.anularINID = Partes(1)
+                    End Select
 
-            Loop
-            Lector.Close()
+                Loop
+            Finally
+                Lector.Close()
+            End Try
             ' Return codes: 0 means the file was read, 2 means it could not be read or parsed.
             Return 0 'Sin errores
 
@@ -506,12 +510,12 @@ Module md_Declaraciones
                 errBD = "No se ha establecido ninguna base de datos"
                 Return False
             Else
-                cnnGral = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & AgEstacion.directorioBD)
+                cnnGral = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & oEstacion.directorioBD)
                 'ACTUAL: Intentar abrir directorio de Base de Datos
                 Try
                     cnnGral.Open()
                     ' ArchBD is updated only after the Access file opens successfully.
-                    ArchBD = AgEstacion.directorioBD
+                    ArchBD = oEstacion.directorioBD
                     fr_Principal.txt_InfoBD.Text = "Base de datos Access: " & ArchBD
                     Return True
                 Catch ex As Exception
@@ -521,14 +525,14 @@ Module md_Declaraciones
 
             End If
         ElseIf oEstacion.tipoBD = bdSQL Then
-            cnnGral = New OleDb.OleDbConnection("Provider=SQLOLEDB;Server=" & AgEstacion.servidorBD & ";" & _
-                                              "Database=" & AgEstacion.nombreBD & ";" & _
-                                              "Uid=" & AgEstacion.usuarioBD & ";" & _
-                                              "Pwd=" & AgEstacion.claveBD & ";")
+            cnnGral = New OleDb.OleDbConnection("Provider=SQLOLEDB;Server=" & oEstacion.servidorBD & ";" & _
+                                              "Database=" & oEstacion.nombreBD & ";" & _
+                                              "Uid=" & oEstacion.usuarioBD & ";" & _
+                                              "Pwd=" & oEstacion.claveBD & ";")
             'ACTUAL: Intentar abrir directorio de Base de Datos
             Try
                 cnnGral.Open()
-                fr_Principal.txt_InfoBD.Text = "Base de datos MS-SQL:  Server: " & AgEstacion.servidorBD & " Base:" & AgEstacion.nombreBD
+                fr_Principal.txt_InfoBD.Text = "Base de datos MS-SQL:  Server: " & oEstacion.servidorBD & " Base:" & oEstacion.nombreBD
                 Return True
             Catch ex As Exception
                 errBD = ex.Message
@@ -536,14 +540,14 @@ Module md_Declaraciones
             End Try
 
         ElseIf oEstacion.tipoBD = bdPG Then
-            cnnGral = New OleDb.OleDbConnection("Provider=PostgreSQL OLE DB Provider;Data Source=" & AgEstacion.servidorBD & ";" & _
-                                              "LOcation=" & AgEstacion.nombreBD & ";" & _
-                                              "User ID=" & AgEstacion.usuarioBD & ";" & _
-                                              "password=" & AgEstacion.claveBD & ";")
+            cnnGral = New OleDb.OleDbConnection("Provider=PostgreSQL OLE DB Provider;Data Source=" & oEstacion.servidorBD & ";" & _
+                                              "LOcation=" & oEstacion.nombreBD & ";" & _
+                                              "User ID=" & oEstacion.usuarioBD & ";" & _
+                                              "password=" & oEstacion.claveBD & ";")
             'ACTUAL: Intentar abrir directorio de Base de Datos
             Try
                 cnnGral.Open()
-                fr_Principal.txt_InfoBD.Text = "Base de datos PostgreSQL:  Server: " & AgEstacion.servidorBD & " Base:" & AgEstacion.nombreBD
+                fr_Principal.txt_InfoBD.Text = "Base de datos PostgreSQL:  Server: " & oEstacion.servidorBD & " Base:" & oEstacion.nombreBD
                 Return True
             Catch ex As Exception
                 errBD = ex.Message
@@ -563,7 +567,8 @@ Module md_Declaraciones
         Try
             datEst = New OleDb.OleDbDataAdapter("SELECT * " & _
                                                 "FROM Estaciones " & _
-                                                "WHERE idEstacion = " & AgEstacion.Id, cnnGral)
+                                                "WHERE idEstacion = ?", cnnGral)
+            datEst.SelectCommand.Parameters.AddWithValue("@idEstacion", CInt(idEstacion))
 
             'Esto llena el objeto Dataset (prácticamente el mismo que un DataTable, conforme se necesite, posteriormente se modificará)
             dstEst = New DataTable
@@ -605,19 +610,22 @@ Module md_Declaraciones
         miComando.Parameters.AddWithValue("@descripcion", If(sDescripcion, ""))
         miComando.Connection = cnnGral
         reader = miComando.ExecuteReader
+        Try
 
-        While reader.Read
+            While reader.Read
 
-            ' CStr and CShort throw on NULL columns, so every field read here must hold a value.
-            ' idreloj must also fit Int16 (-32768 to 32767).
-            oReloj.Descripcion = CStr(reader("rel_descripcion")) : oReloj.Id = CShort(reader("idreloj"))
-            oReloj.Modelo = CStr(reader("rel_modelo")) : oReloj.Ip = Trim(CStr(reader("rel_ip")))
-            oReloj.Nro = Trim(CStr(reader("rel_numero"))) : oReloj.PuertoCom = CStr(reader("rel_serie"))
-            oReloj.PuertoTCP = CInt(reader("rel_tcp")) : oReloj.TipoCom = CShort(reader("rel_tipo_comunicacion"))
-            oReloj.Velocidad = CStr(reader("rel_velocidad"))
+                ' CStr and CShort throw on NULL columns, so every field read here must hold a value.
+                ' idreloj must also fit Int16 (-32768 to 32767).
+                oReloj.Descripcion = CStr(reader("rel_descripcion")) : oReloj.Id = CShort(reader("idreloj"))
+                oReloj.Modelo = CStr(reader("rel_modelo")) : oReloj.Ip = Trim(CStr(reader("rel_ip")))
+                oReloj.Nro = Trim(CStr(reader("rel_numero"))) : oReloj.PuertoCom = CStr(reader("rel_serie"))
+                oReloj.PuertoTCP = CInt(reader("rel_tcp")) : oReloj.TipoCom = CShort(reader("rel_tipo_comunicacion"))
+                oReloj.Velocidad = CStr(reader("rel_velocidad"))
 
-        End While
-        reader.Close()
+            End While
+        Finally
+            reader.Close()
+        End Try
         Return oReloj
 
     End Function
