@@ -95,6 +95,7 @@ Public Class FormAccesosAccesos
             cmBorrar.Enabled = True
             tsmNuevo.Enabled = True
             tsmEditar.Enabled = True
+            tsmBorrar.Enabled = True
         End If
         lvAccesos.Select()
     End Sub
@@ -102,7 +103,7 @@ Public Class FormAccesosAccesos
     Private Sub pHabilitarControlesEdicion()
         ' With a nonzero value the edit panel and save button stay disabled after
         ' pInhabilitarControles.
-        If oUsuarioLogueado.PermisoHorarios = 0 Then
+        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True
@@ -199,6 +200,9 @@ Public Class FormAccesosAccesos
         oAcceso.Descripcion = txtDescripcion.Text
         oAcceso.Codigo = txtCodigo.Text
         oAuditoria.Despues = "Des: " + oAcceso.Descripcion + ", Id: " + CStr(oAcceso.idAcceso) + "Cod: " + oAcceso.Codigo + " Regs: "
+        For iRow = 0 To lvSeleccionados.Items.Count - 1
+            oAuditoria.Despues += lvSeleccionados.Items(iRow).Text + ";"
+        Next
         If oAcceso.Operacion = 2 Then
             oAuditoria.Operacion = "Edicion"
             oCMD.CommandText = "update accesosaccesos set  acc_codigo = ?, acc_descripcion = ? where idacceso = " + CStr(oAcceso.idAcceso)
@@ -236,9 +240,9 @@ Public Class FormAccesosAccesos
                 If bMostrarResultado Then
                     MessageBox.Show("Se ha realizado con exito el alta del acceso.", "Alta de horario", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
-                ' The new id is looked up by code. If several rows share the code, the last row
-                ' read sets idAcceso.
-                oCMD.CommandText = "select idacceso from accesosaccesos where acc_codigo = ?"
+                ' The new id is looked up by code. Rows are read in id order, so if several rows
+                ' share the code the last one read, the highest id, sets idAcceso.
+                oCMD.CommandText = "select idacceso from accesosaccesos where acc_codigo = ? order by idacceso"
                 oCMD.Parameters.Clear()
                 oCMD.Parameters.AddWithValue("@acc_codigo", oAcceso.Codigo)
                 oRs = oCMD.ExecuteReader
@@ -254,10 +258,11 @@ Public Class FormAccesosAccesos
         ' The command is reused below for the registrador statements, which take no parameters.
         oCMD.Parameters.Clear()
         ' ahora los registradores que integran el acceso
+        If bGrabar Then
         Try
             ' The relation is rebuilt from scratch: all rows for this access are deleted, then one
             ' row is inserted per item in lvSeleccionados, with the item text used as idreloj. An
-            ' error in this block shows no message and the save still reloads the list.
+            ' error in this block shows a message and the save still reloads the list.
             oCMD.CommandText = "DELETE FROM rel_acceso_registradores WHERE idacceso = " + CStr(oAcceso.idAcceso)
             oCMD.ExecuteNonQuery()
             If lvSeleccionados.Items.Count > 0 Then
@@ -267,8 +272,10 @@ Public Class FormAccesosAccesos
                 Next
             End If
         Catch ex As Exception
-
+            MessageBox.Show("Error en rutina pGrabarAcceso (registradores). Error: " + ex.Message + ". Ultimo comando: " + oCMD.CommandText)
+            bGrabar = False
         End Try
+        End If
         If bGrabar And oAcceso.Cambio Then
             fGrabarAuditoria(oAuditoria, oCNX, "pGrabarAcceso")
             oAcceso.Cambio = False
