@@ -19,10 +19,11 @@ Partial Public Class FormAccesosGestionVisitas
         ' nothing to stop otherwise.
         If oSistemaCFG.WebCam = True Then
             Try
-                ' SignalToStop asks the capture thread to stop and does not wait for it to finish.
+                ' SignalToStop asks the capture thread to stop; WaitForStop then waits for it to finish.
                 ' If the camera was never created, FUENTEFOTO is Nothing and the resulting
                 ' exception is swallowed so closing still succeeds.
                 FUENTEFOTO.SignalToStop()
+                FUENTEFOTO.WaitForStop()
             Catch ex As Exception
             End Try
         End If
@@ -34,9 +35,19 @@ Partial Public Class FormAccesosGestionVisitas
     Private Sub video_nuevoFrame1(ByVal sender As Object, ByVal eventargs As AForge.Video.NewFrameEventArgs)
         ' AForge's frame bitmap is only valid during the NewFrame event, so it is cloned to keep a
         ' copy that outlives the handler.
-        IMAGENFOTO = CType(eventargs.Frame.Clone(), Bitmap)
-        ' The picture box shows the same bitmap instance held in IMAGENFOTO, not a separate copy.
-        pbCamara.Image = IMAGENFOTO
+        If Me.IsDisposed OrElse Me.Disposing Then Return
+        Dim nuevaImagen As Bitmap = CType(eventargs.Frame.Clone(), Bitmap)
+        Try
+            Me.BeginInvoke(New MethodInvoker(Sub()
+                                                 Dim anterior As Image = pbCamara.Image
+                                                 IMAGENFOTO = nuevaImagen
+                                                 ' The picture box shows the same bitmap instance held in IMAGENFOTO, not a separate copy.
+                                                 pbCamara.Image = IMAGENFOTO
+                                                 If anterior IsNot Nothing Then anterior.Dispose()
+                                             End Sub))
+        Catch ex As InvalidOperationException
+            nuevaImagen.Dispose()
+        End Try
     End Sub
 
 End Class
