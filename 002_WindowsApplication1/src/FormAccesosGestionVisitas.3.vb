@@ -225,15 +225,18 @@ Partial Public Class FormAccesosGestionVisitas
             Me.txtEmpresaVisita.Text = oPersona.EmpresaVisita
             Me.cbDestinoVisita.Text = fBuscarDescripcion("select per_apellido " & place & " per_nombre as descripcion from personas where idpersona = " & oPersona.Destino, oCNX)
 
-            ' A malformed expiry date is ignored, and an empty one leaves the picker's previous
-            ' value in place.
+            ' A malformed expiry date is ignored, and an empty one clears the picker.
             Try
                 If oPersona.VencimientoTarjeta <> "" Then
                     Me.dtiVencimiento1.Text = Mid(oPersona.VencimientoTarjeta, 7, 2) & "/" & Mid(oPersona.VencimientoTarjeta, 5, 2) & "/" & Mid(oPersona.VencimientoTarjeta, 1, 4)
+                Else
+                    Me.dtiVencimiento1.Text = ""
                 End If
 
                 If oPersona.VencimientoVarios <> "" Then
                     Me.dtiVencimiento2.Text = Mid(oPersona.VencimientoVarios, 7, 2) & "/" & Mid(oPersona.VencimientoVarios, 5, 2) & "/" & Mid(oPersona.VencimientoVarios, 1, 4)
+                Else
+                    Me.dtiVencimiento2.Text = ""
                 End If
             Catch ex As Exception
             End Try
