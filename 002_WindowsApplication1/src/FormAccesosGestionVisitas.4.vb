@@ -156,7 +156,7 @@ Partial Public Class FormAccesosGestionVisitas
 
         oPersona.PrivilegioReloj = 0
 
-        If cbDestinoVisita.Text.Length > 0 Then
+        If cbDestinoVisita.Text.Contains(",") Then
             ' The destination text must be "Surname, Name". Without a comma there is no second
             ' element. Mid from position 2 drops the space after the comma.
             PerfilesAccesos = cbDestinoVisita.Text.Split(",")
