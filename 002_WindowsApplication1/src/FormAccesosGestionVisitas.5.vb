@@ -27,7 +27,8 @@ Partial Public Class FormAccesosGestionVisitas
                 oCNX.Open()
             End If
         Catch ex As OleDbException
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         ' Only two or more checked rows take the bulk path. With zero or one checked, the branch
         ' below acts on whoever is already loaded in oPersona, not on the checked row.
@@ -104,6 +105,7 @@ Partial Public Class FormAccesosGestionVisitas
                                 End Try
                             End If
                         Catch ex As OleDbException
+                            If oResultadoBD IsNot Nothing AndAlso Not oResultadoBD.IsClosed Then oResultadoBD.Close()
                             MessageBox.Show(ex.Message)
                         End Try
                         ' A deleted row is removed from the list, so the next row moves into index
@@ -131,6 +133,10 @@ Partial Public Class FormAccesosGestionVisitas
                         fGrabarAuditoria(oAuditoria, oCNX, "pBorrarPersona (gestion de visitas)")
                         oComandoBD.CommandText = "delete from resultados where res_idpersona = " & oPersona.IDPersona
                         oComandoBD.ExecuteNonQuery()
+                        oComandoBD.CommandText = "delete from huellas where idpersona = ?"
+                        oComandoBD.Parameters.AddWithValue("@idpersona", oPersona.IDPersona)
+                        oComandoBD.ExecuteNonQuery()
+                        oComandoBD.Parameters.Clear()
 
 
                         'borramos las tarjetas en todos los relojes
@@ -152,6 +158,7 @@ Partial Public Class FormAccesosGestionVisitas
                         End Try
                     End If
                 Catch ex As OleDbException
+                    If oResultadoBD IsNot Nothing AndAlso Not oResultadoBD.IsClosed Then oResultadoBD.Close()
                     MessageBox.Show(ex.Message)
                 End Try
 
@@ -357,9 +364,10 @@ Partial Public Class FormAccesosGestionVisitas
                             conteoSalidas = conteoSalidas + 1
                         Catch ex As Exception
                             MessageBox.Show(ex.Message, "error al insertar salida manual")
+                            Continue For
                         End Try
-                        ' The inner Catch takes every exception, so this audit line is written
-                        ' whether or not the insert worked.
+                        ' The inner Catch takes every exception and moves on to the next person, so
+                        ' this audit line is written only when the insert worked.
                         oAuditoria.Despues = "Fec: " & Mid(Now, 7, 4) & Mid(Now, 4, 2) & Mid(Now, 1, 2) & "; Hor: " & Mid(Now, 12, 5) & "; Evto: 43" &
                             "; IdPer: " & oPersona.IDPersona & "; ApyNom: " & oPersona.Apellido & " " & oPersona.Nombre
                         fGrabarAuditoria(oAuditoria, oCNX, "bntSalidaManual (gestion de visitas)")
