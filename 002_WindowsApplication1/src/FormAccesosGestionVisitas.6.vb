@@ -78,6 +78,7 @@ Partial Public Class FormAccesosGestionVisitas
 
                     Catch ex As System.Exception
                         MessageBox.Show(ex.Message, "error al insertar emtrada manual" & comando.CommandText)
+                        Continue For
                     End Try
                     oAuditoria.Despues = "Fec: " & Mid(Now, 7, 4) & Mid(Now, 4, 2) & Mid(Now, 1, 2) & "; Hor: " & Mid(Now, 12, 5) & "; Evto: 43; IdPer: " & oPersona.IDPersona & "; ApyN: " & oPersona.Apellido & " " & oPersona.Nombre
                     fGrabarAuditoria(oAuditoria, oCNX, "btnEntradaManual (gestion de visitas)")
@@ -185,12 +186,14 @@ Partial Public Class FormAccesosGestionVisitas
         x = 80
         'imprimir titulo
         e.Graphics.DrawString("VISITA", titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'Imprime linea
         titleFont = New Font("System", 9, FontStyle.Regular)
         x = 0
         y = y + 14
         e.Graphics.DrawString("________________________________________", titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         ' Imprime nombre empleado
         titleFont = New Font("System", 12, FontStyle.Regular)
@@ -199,23 +202,27 @@ Partial Public Class FormAccesosGestionVisitas
         x = 800 / (oPersona.Apellido.Length + oPersona.Nombre.Length + 2)
         y = y + 20
         e.Graphics.DrawString(oPersona.Apellido & ", " & oPersona.Nombre, titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'Imprime linea
         titleFont = New Font("System", 9, FontStyle.Regular)
         x = 0
         y = y + 12
         e.Graphics.DrawString("________________________________________", titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'imprimir fecha y hora
         titleFont = New Font("System", 8, FontStyle.Regular)
         x = 10
         y = y + 50
         e.Graphics.DrawString("Fecha y hora: " & Now.ToString, titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'imprimir Empresa
         titleFont = New Font("System", 9, FontStyle.Regular)
         y = y + 15
         e.Graphics.DrawString("Empresa: " & oPersona.EmpresaVisita, titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'imprimir empleado
         titleFont = New Font("System", 9, FontStyle.Regular)
@@ -227,12 +234,14 @@ Partial Public Class FormAccesosGestionVisitas
         End If
 
         e.Graphics.DrawString("Visitado: " & EmpelVis.Apellido & ", " & EmpelVis.Nombre, titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
 
         'Imprime linea
         titleFont = New Font("System", 9, FontStyle.Regular)
         x = 0
         y = y + 12
         e.Graphics.DrawString("________________________________________", titleFont, Brushes.Black, x, y)
+        titleFont.Dispose()
         ' The badge always fits on one page.
         e.HasMorePages = False 'Indicas que la impresion logica solo contempla el uso de una pagina
     End Sub
