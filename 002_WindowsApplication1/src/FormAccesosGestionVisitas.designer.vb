@@ -331,7 +331,7 @@ Partial Class FormAccesosGestionVisitas
         'cmCancelar
         '
         Me.cmCancelar.Name = "cmCancelar"
-        Me.cmCancelar.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.cmCancelar.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
         Me.cmCancelar.Size = New System.Drawing.Size(206, 24)
         Me.cmCancelar.Text = "Cancelar"
         '
