@@ -302,7 +302,8 @@ Public Class FormAccesosHorarios
 
             End If
         Catch ex As OleDb.OleDbException
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
             If Me.lvHorarios.CheckedIndices.Count > 1 Then
                 Dim r As DialogResult
@@ -323,6 +324,13 @@ Public Class FormAccesosHorarios
                         oHorarioAccesos.idHorario = CLng(Me.lvHorarios.Items.Item(i).Text)
                         oHorarioAccesos.Codigo = Me.lvHorarios.Items.Item(i).SubItems.Item(1).Text
                         oHorarioAccesos.Descripcion = Me.lvHorarios.Items.Item(i).SubItems.Item(2).Text
+                        oHorarioAccesos.Lunes = (Me.lvHorarios.Items.Item(i).SubItems.Item(5).Text = "S")
+                        oHorarioAccesos.Martes = (Me.lvHorarios.Items.Item(i).SubItems.Item(6).Text = "S")
+                        oHorarioAccesos.Miercoles = (Me.lvHorarios.Items.Item(i).SubItems.Item(7).Text = "S")
+                        oHorarioAccesos.Jueves = (Me.lvHorarios.Items.Item(i).SubItems.Item(8).Text = "S")
+                        oHorarioAccesos.Viernes = (Me.lvHorarios.Items.Item(i).SubItems.Item(9).Text = "S")
+                        oHorarioAccesos.Sabado = (Me.lvHorarios.Items.Item(i).SubItems.Item(10).Text = "S")
+                        oHorarioAccesos.Domingo = (Me.lvHorarios.Items.Item(i).SubItems.Item(11).Text = "S")
                         Try
                             oCmd.CommandText = "delete from accesoshorarios  where idhorario  = " & General.oHorarioAccesos.idHorario
                             oCmd.ExecuteNonQuery()
@@ -360,7 +368,7 @@ Public Class FormAccesosHorarios
                     oAuditoria.Antes = "id: " & oHorarioAccesos.idHorario & ", Cod: " & oHorarioAccesos.Codigo & ", Des: " & oHorarioAccesos.Descripcion & ", Lu: " & oHorarioAccesos.Lunes & ", Ma: " & oHorarioAccesos.Martes & ", Mi: " & oHorarioAccesos.Miercoles & ", Ju: " & oHorarioAccesos.Jueves & ", Vi: " & oHorarioAccesos.Viernes & ", Sa: " & oHorarioAccesos.Sabado & ", Do: " & oHorarioAccesos.Domingo
                     fGrabarAuditoria(oAuditoria, oCNX, "pBorrarHorarioAcceso")
                 Catch ex As OleDb.OleDbException
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
