@@ -6,11 +6,11 @@ Public Class FormAccesosMonitorEventos
     Public iOrden As Integer
     Public ordEvento As Object = 0
     Public ordFecha As Object = 1
-    Public ordPersona As Object = 2
-    Public ordTipoPersona As Object = 3
-    Public ordTarjeta As Object = 4
-    Public ordRegistrador As Object = 5
-    Public ordEstado As Object = 6
+    Public ordPersona As Object = 3
+    Public ordTipoPersona As Object = 4
+    Public ordTarjeta As Object = 5
+    Public ordRegistrador As Object = 6
+    Public ordEstado As Object = 7
 
 
     Private Sub FormAccesosMonitorEventos_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
