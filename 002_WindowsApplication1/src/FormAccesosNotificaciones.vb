@@ -364,7 +364,7 @@ Public Class FormAccesosNotificaciones
             ' form and reloading the list, even when the answer is No.
             If MessageBox.Show("Esta seguro que desea borrar la Notificacion" & oNotificacion.Descripcion & "?", "Confirmacion de borrado", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 Try
-                    logAuditoria.Antes = "Des: " & oNotificacion.Descripcion & ", Cod: " & oNotificacion.Codigo & ", Cod: " & oNotificacion.idNotificacion
+                    logAuditoria.Antes = "Des: " & oNotificacion.Descripcion & ", Cod: " & oNotificacion.Codigo & ", Id: " & oNotificacion.idNotificacion
                     cmd.CommandText = "delete from  accesosnotificaciones where idnotificacion = " & oNotificacion.idNotificacion
                     cmd.Connection = oCNX
                     If oCNX.State = ConnectionState.Closed Then
@@ -477,7 +477,7 @@ Public Class FormAccesosNotificaciones
             ' into "Perez" and "Juan", which are then matched against the separate columns.
             Dim sDatos() As String = Split(cbPersonas.Text, ", ")
             sApellido = sDatos(0)
-            sNombre = sDatos(1)
+            If UBound(sDatos) > 0 Then sNombre = sDatos(1)
         End If
         oNotificacion.Persona = fBuscarID("Select idpersona as id from personas where per_apellido = '" & fSqlTexto(sApellido) & "' and per_nombre = '" & fSqlTexto(sNombre) & "'", oCNX)
         oNotificacion.Registrador = fBuscarID("Select idreloj as id  from registradores where rel_descripcion  = '" & fSqlTexto(cbRegistradores.Text) & "'", oCNX)
@@ -555,7 +555,7 @@ Public Class FormAccesosNotificaciones
         ' since editing began.
         If bGraboBien And oNotificacion.Cambio Then
             fGrabarAuditoria(logAuditoria, oCNX, "pGrabarNotificacion")
-            oAcceso.Cambio = False
+            oNotificacion.Cambio = False
         End If
 
         pCargarListaNotificaciones("select * from accesosnotificaciones order by not_descripcion", lvNotificaciones)
