@@ -2,10 +2,10 @@ Imports System.Data.OleDb
 Public Class FormAccesosOperaciones
 
     ''' <summary>
-    ''' Activated fires every time the form regains focus, not only on first show, so the result
-    ''' list is emptied whenever the user comes back to this screen.
+    ''' Shown fires each time the screen is opened, not every time the form regains focus (as
+    ''' after a message box), so the result list is emptied only when the screen opens.
     ''' </summary>
-    Private Sub FormAccesosOperaciones_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub FormAccesosOperaciones_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         lvEstado.Items.Clear()
     End Sub
 
@@ -299,6 +299,9 @@ Public Class FormAccesosOperaciones
                 lvEstado.Items.Add("cmd ALTA Perfiles " & comando)
 
             Catch ex As Exception
+                If drHorarios IsNot Nothing AndAlso Not drHorarios.IsClosed Then
+                    drHorarios.Close()
+                End If
                 MessageBox.Show("Problemas al enviar cmd ALTA PERFILES. Error: " & ex.Message, "Futina Reset registradores", MessageBoxButtons.OK, MessageBoxIcon.Stop)
             End Try
             '-----------------------------------------------------------------------------------------------------------------------------------------------------------
@@ -359,6 +362,12 @@ Public Class FormAccesosOperaciones
             Catch ex As Exception
                 ' Any error in this block skips the remaining cards for this controller. The error
                 ' is also added to the result list so it stays visible after the message.
+                If drRelPerfiles IsNot Nothing AndAlso Not drRelPerfiles.IsClosed Then
+                    drRelPerfiles.Close()
+                End If
+                If drHorarios IsNot Nothing AndAlso Not drHorarios.IsClosed Then
+                    drHorarios.Close()
+                End If
                 MessageBox.Show("Problemas al realizar alta masiva de tarjeta. Error: " & ex.Message, "Futina Reset registradores", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 lvEstado.Items.Add("error " & ex.Message)
             End Try
