@@ -92,15 +92,16 @@ Public Class FormAccesosPerfiles
 
             tsmNuevo.Enabled = True
             tsmEditar.Enabled = True
+            tsmBorrar.Enabled = True
         End If
 
         lvPerfiles.Select()
     End Sub
 
     Private Sub pHabilitarControlesEdicion()
-        ' Editing requires PermisoHorarios to be 0. Otherwise the edit panel and the save and
-        ' cancel actions stay disabled.
-        If oUsuarioLogueado.PermisoHorarios = 0 Then
+        ' Editing requires the same permission as pHabilitarControles. Otherwise the edit panel
+        ' and the save and cancel actions stay disabled.
+        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True
@@ -339,9 +340,9 @@ Public Class FormAccesosPerfiles
                     MessageBox.Show("Se ha realizado con exito el alta del Perfil de Acceso.", "Alta de Perfil Acceso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
 
-                ' The new profile's id is read back by its description. If several profiles share
-                ' that description, the loop keeps the id of the last row read.
-                oCMD.CommandText = "select idperfil from accesosperfiles where per_descripcion = '" & Replace(oPerfilAcceso.Descripcion, "'", "''") & "'"
+                ' The new profile's id is read back by its description. Rows are read in id order,
+                ' so if several profiles share that description the loop keeps the highest id.
+                oCMD.CommandText = "select idperfil from accesosperfiles where per_descripcion = '" & Replace(oPerfilAcceso.Descripcion, "'", "''") & "' order by idperfil"
                 oLector = oCMD.ExecuteReader
 
                 While oLector.Read
@@ -372,20 +373,20 @@ Public Class FormAccesosPerfiles
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error en rutina pGrabarPerfil (detalle). Error: " & ex.Message & ". Ultimo comando: " & oCMD.CommandText)
         End Try
 
         ' The audit row is written only when the profile statement succeeded and Cambio is set.
         If bResult And oPerfilAcceso.Cambio Then
             fGrabarAuditoria(auditoria, oCNX, "pGrabarPerfil")
-            oAcceso.Cambio = False
+            oPerfilAcceso.Cambio = False
         End If
 
         pCargarListaPerfilesAccesos("select * from accesosperfiles order by per_descripcion", lvPerfiles)
         ' Passing False selects the row whose id matches the saved idPerfil, so the saved profile
         ' stays selected after the list is reloaded.
         pSeleccionarPerfil(False)
-        If lvPerfil.Items.Count > 0 Then
+        If lvPerfiles.Items.Count > 0 Then
             pMostrarPerfil()
 
         End If
@@ -510,6 +511,7 @@ Public Class FormAccesosPerfiles
                     Catch ex As Exception
                         MessageBox.Show("Error al eliminar el perfil de acceso = " & ex.Message, "Rutina pBorrarPerfil al borrar varios perfiles")
                         MessageBox.Show(oAcc.CommandText)
+                        iIndice = iIndice + 1
                     End Try
                 Else 'si el item no esta seleccionado
                     iIndice = iIndice + 1
@@ -540,8 +542,8 @@ Public Class FormAccesosPerfiles
         End If
         pCargarListaPerfilesAccesos("select * from accesosperfiles order by per_descripcion", lvPerfiles)
         pSeleccionarPerfil(True)
-        If lvPerfil.Items.Count > 0 Then pMostrarPerfil()
-        oAcceso.Operacion = 0
+        If lvPerfiles.Items.Count > 0 Then pMostrarPerfil()
+        oPerfilAcceso.Operacion = 0
     End Sub
 
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
@@ -614,7 +616,7 @@ Public Class FormAccesosPerfiles
 
     Private Sub lvHorarios_DragEnter(sender As Object, e As DragEventArgs) Handles lvHorarios.DragEnter
         Try
-            auxID = General.fBuscarID("select idhorario as id from accesoshorarios where horacc_descripcion = '" & Replace(lvHorarios.SelectedItems.Item(0).Text, "'", "''") & "'", General.oCNX)
+            auxID = General.fBuscarID("select idhorario as id from accesoshorarios where horacc_descripcion = '" & Replace(lvHorarios.SelectedItems.Item(0).SubItems(1).Text, "'", "''") & "'", General.oCNX)
             e.Effect = DragDropEffects.Copy
             MessageBox.Show("   enter")
         Catch ex As Exception
@@ -624,7 +626,7 @@ Public Class FormAccesosPerfiles
 
     Private Sub lvHorarios_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvHorarios.SelectedIndexChanged
         Try
-            auxID = General.fBuscarID("select idhorario as id from accesoshorarios where horacc_descripcion = '" & Replace(lvHorarios.SelectedItems.Item(0).Text, "'", "''") & "'", General.oCNX)
+            auxID = General.fBuscarID("select idhorario as id from accesoshorarios where horacc_descripcion = '" & Replace(lvHorarios.SelectedItems.Item(0).SubItems(1).Text, "'", "''") & "'", General.oCNX)
         Catch ex As Exception
 
         End Try
@@ -652,6 +654,7 @@ Public Class FormAccesosPerfiles
             sHorario = lvHorarios.SelectedItems.Item(0).SubItems(1).Text
         Catch ex As Exception
             MessageBox.Show("No selecciono el horario que quiere asignar.", "Seleccione.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
         End Try
 
         Try
@@ -682,6 +685,7 @@ Public Class FormAccesosPerfiles
     End Sub
 
     Private Sub AsignarHorarioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsignarHorarioToolStripMenuItem.Click
+        oPerfilAcceso.Cambio = True
         pAsignarHorario()
     End Sub
 
