@@ -163,11 +163,10 @@ Public Class FormAccesosReportes
             oFiltro.Agrupacion3 = cbAgrupacion3.Text
         End If
 
-        If cbPersonas.Text.Length > 0 Then
+        If cbPersonas.Text.Contains(",") Then
             sPersona = cbPersonas.Text.Split(",")
             ' The selected text must hold a comma. The part before it is matched to per_apellido
-            ' and the trimmed part after it to per_nombre, and with no comma sPersona(1) is out of
-            ' range.
+            ' and the trimmed part after it to per_nombre; text with no comma sets no person.
             oFiltro.Persona = fBuscarID("select idpersona as id from personas where per_apellido = '" & Replace(sPersona(0), "'", "''") & "' and per_nombre = '" & Replace(Trim(sPersona(1)), "'", "''") & "'", oCNX)
         End If
 
@@ -178,7 +177,7 @@ Public Class FormAccesosReportes
         oFiltro.AgrupadoPor = cbAgrupadoPor.Text
         oFiltro.TipoPersona = cbTipoPersona.Text
 
-        If cbDestinoVisitas.Text.Length > 0 Then
+        If cbDestinoVisitas.Text.Contains(",") Then
             sPersona = cbDestinoVisitas.Text.Split(",")
             oFiltro.Visitado = fBuscarID("select idpersona as id from personas where per_apellido = '" & Replace(sPersona(0), "'", "''") & "' and per_nombre = '" & Replace(Trim(sPersona(1)), "'", "''") & "'", oCNX)
         End If
@@ -278,7 +277,7 @@ Public Class FormAccesosReportes
         ElseIf oFiltro.Orden = "Empresa visita" Then
             sOrden = " ORDER BY per_empresa_visita, fichada_fecha, fichada_hora, per_apellido, per_nombre"
         ElseIf oFiltro.Orden = "idFichada" Then
-            sOrden = " ORDER BY per_numero, fichada_fecha, fichada_hora"
+            sOrden = " ORDER BY fichada_numero, fichada_fecha, fichada_hora"
         ElseIf oFiltro.Orden = "Legajo" Then
             sOrden = " ORDER BY per_legajo, fichada_fecha, fichada_hora"
         ElseIf oFiltro.Orden = "Registrador" Then
@@ -515,7 +514,7 @@ Public Class FormAccesosReportes
                     sNumero = ""
                 End If
                 ' The event number is zero-padded to eight digits, e.g. 42 becomes "00000042".
-                sNumero = Format(CLng(sNumero), "00000000")
+                If sNumero.Length > 0 Then sNumero = Format(CLng(sNumero), "00000000")
 
                 If oFiltro.ExpoPantalla Then
                     cmdRPT.CommandText = "INSERT into rptacceventos " &
@@ -532,7 +531,7 @@ Public Class FormAccesosReportes
             dr.Close()
             ' The reader is closed before the alarm query, which reuses cmd on the same
             ' connection.
-            archivo.Close()
+            If archivo IsNot Nothing Then archivo.Close()
 
             If oFiltro.ExpoArchivo Then
                 MessageBox.Show("Se ha exportado con exito el archivo " & My.Application.Info.DirectoryPath & "\ExpoFichadas.txt", "Exportacion fichadas", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -547,9 +546,9 @@ Public Class FormAccesosReportes
 
             bEsTecnico = False
             ' Technical alarms have no person attached, so they are added only when no person,
-            ' grouping, category, visited or person-type filter is set. Any event filter must also
-            ' be empty or an alarm type.
-            If oFiltro.Persona <= 0 And oFiltro.Agrupacion1.Length <= 0 And oFiltro.Agrupacion2.Length <= 0 And oFiltro.Agrupacion3.Length <= 0 And oFiltro.Categoria.Length <= 0 And oFiltro.Visitado <= 0 And oFiltro.TipoPersona.Length <= 0 Then
+            ' grouping, category, visited, visiting-company or person-type filter is set. Any event
+            ' filter must also be empty or an alarm type.
+            If oFiltro.Persona <= 0 And oFiltro.Agrupacion1.Length <= 0 And oFiltro.Agrupacion2.Length <= 0 And oFiltro.Agrupacion3.Length <= 0 And oFiltro.Categoria.Length <= 0 And oFiltro.Visitado <= 0 And oFiltro.EmpresaVisita.Length <= 0 And oFiltro.TipoPersona.Length <= 0 Then
                 If oFiltro.TipoEvento.Length = 0 Or (oFiltro.TipoEvento.Length > 0 _
                                          And (oFiltro.TipoEvento = "Eventos de Alarmas" _
                                              Or oFiltro.TipoEvento = "AT-Sin Comunicacion" _
@@ -606,10 +605,11 @@ Public Class FormAccesosReportes
         Catch ex As Exception
 
             ' The export file is closed on failure too, so it is not left open and locked.
-            archivo.Close()
+            If archivo IsNot Nothing Then archivo.Close()
             MessageBox.Show(ex.Message & "oCMD: " & cmd.CommandText & " cmdRPT: " & cmdRPT.CommandText, "Rutina pRptAccesosEventos", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
+        cnxRPT.Close()
 
 
     End Sub
