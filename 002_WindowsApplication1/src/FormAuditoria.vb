@@ -89,8 +89,8 @@ Partial Public Class FormAuditoria
         If oSistemaCFG.tipoBD = "SQL-Server" Then
             ' Style 103 reads dd/mm/yyyy, so the picker dates must turn into text in day-first
             ' order. AddDays(1) brings the Hasta day into the range.
-            SQL = "select * from auditoria where aud_fecha >= convert(datetime,'" & Me.dtiDesde.Value & "', 103) and " & _
-            "aud_fecha <= convert(datetime,'" & Me.dtiHasta.Value.AddDays(1) & "', 103) "
+            SQL = "select * from auditoria where aud_fecha >= convert(datetime,'" & Me.dtiDesde.Value.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "', 103) and " & _
+            "aud_fecha < convert(datetime,'" & Me.dtiHasta.Value.AddDays(1).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture) & "', 103) "
         Else
             If oSistemaCFG.tipoBD = "PostgreSQL" Then
                 SQL = "select * from auditoria where aud_fecha >= '" & Format(dtiDesde.Value, "dd/MM/yyyy") & " 00:00:00'  and " & _
