@@ -234,6 +234,7 @@ Public Class FormDownload
         ' An ID of 0 or less means no device has been picked in lvRegistradores.
         If General.oRegistrador.IDRegistrador <= 0 Then
             MessageBox.Show("Debe seleccionar un registrador")
+            oStreamWriter.Close()
             Exit Sub
         End If
 
@@ -287,6 +288,9 @@ Public Class FormDownload
             ' browse stops here.
             If Not Me.oRegZK.SetCommPassword(iPassword) Then
                 MsgBox("Error de datos, no se puede establecer la clave de comunicacion")
+                oStreamWriter.Close()
+                pHabilitarControles()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
@@ -604,7 +608,7 @@ Public Class FormDownload
 
             End If
 
-            General.oPersona.IDPersona = Me.lvPersonasNuevas.Items(iPersona).Text
+            General.oPersona.IDEnroll = Me.lvPersonasNuevas.Items(iPersona).Text
             General.oPersona = General.fBuscarPersonaIdEnroll(General.oPersona.IDEnroll, General.oCNX)
 
         End If
@@ -715,17 +719,20 @@ Public Class FormDownload
         ' A browse or a pen drive read must have filled the list first.
         If Me.lvPersonasNuevas.Items.Count = 0 Then
             MessageBox.Show("No hay personas para descargar. Tal vez no ha navegado el registrador.", "Descarga desde el registrador", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            hFaceTmp.Free()
             Exit Sub
         End If
 
         If Me.lvPersonasNuevas.CheckedItems.Count = 0 Then
             MessageBox.Show("Debe seleccinar las personas que desea descargar.", "Descarga desde el registrador", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            hFaceTmp.Free()
             Exit Sub
         End If
 
         ' The download does not run while ComunicacionEnEjecucion is set.
         If General.oComunicacionCFG.ComunicacionEnEjecucion Then
             MessageBox.Show("Esta activa la comunicacion, debe detenerla para poder realizar la descarga de huellas.", "Descarga de huellas", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            hFaceTmp.Free()
             Exit Sub
         End If
 
@@ -813,6 +820,8 @@ Public Class FormDownload
                 For i = 0 To Me.lvPersonasNuevas.CheckedItems.Count - 1
 
 
+                    oPersona.iFaceLen = 0 : oPersona.iFaceLenFC = 0 : oPersona.iFaceLenVL = 0
+                    oPersona.sFaceTmp = "" : oPersona.sFaceTmpFC = "" : oPersona.sFaceTmpVL = ""
                     oPersona.NombreCorto = ""
                     If Trim(Me.lvPersonasNuevas.CheckedItems(i).SubItems(1).Text).Length > 0 Then
                         oPersona.NombreCorto = fSacarApostrofe(Trim(Me.lvPersonasNuevas.CheckedItems(i).SubItems(1).Text))
@@ -995,6 +1004,7 @@ Public Class FormDownload
                                 iRostrosLeidos = iRostrosLeidos + 1
 
                             End If
+                            Marshal.FreeHGlobal(bytePtr)
 
                         End If
 
@@ -1212,7 +1222,7 @@ Public Class FormDownload
 
 
                                 Else
-                                    If General.oRegistrador.Modelo = "2" Or General.oRegistrador.modoTarjeta = "1" Then
+                                    If General.oRegistrador.Modelo = "1" Or General.oRegistrador.Modelo = "2" Then
                                         oRegZK.GetLastError(iError)
                                     ElseIf General.oRegistrador.Modelo = "7" Then
                                         Me.dwnSBXPC.GetLastError(iError)
@@ -1310,7 +1320,7 @@ Public Class FormDownload
                         oStreamWriter.WriteLine(" ")
                         streamLog.WriteLine()
 
-                        Me.pbProgreso.Value += iPasoPbProgreso
+                        Me.pbProgreso.Value = Math.Min(Me.pbProgreso.Maximum, Me.pbProgreso.Value + iPasoPbProgreso)
                     End If
 
                 Next
@@ -1353,6 +1363,7 @@ Public Class FormDownload
 
         oStreamWriter.Close()
         streamLog.Close()
+        If hFaceTmp.IsAllocated Then hFaceTmp.Free()
         Me.pbProgreso.Value = 100
         pHabilitarControles()
 
@@ -1420,6 +1431,7 @@ Public Class FormDownload
             ' multiple. 7200 bytes give 100 users, and 7201 is rejected.
             If Readlen Mod 72 <> 0 Then
                 MsgBox("Data Error!Please check whether you have chosen the right file!", MsgBoxStyle.Exclamation, "Error")
+                FS.Close()
                 Exit Sub
             End If
             ReadUserNumber = Readlen \ 72
@@ -1598,7 +1610,7 @@ Public Class FormDownload
                         oStreamWriter.WriteLine(" >>> Borrado de huella: ERROR")
                     End If
                 End If
-                Me.pbProgreso.Value += porcentaje
+                Me.pbProgreso.Value = Math.Min(Me.pbProgreso.Maximum, Me.pbProgreso.Value + porcentaje)
                 Me.pbProgreso.Refresh()
             Next
 
