@@ -104,7 +104,7 @@ Public Class FormEstaciones
     End Sub
     Public Sub pCargarRegistradoresEstacion(ByVal sComando As String, ByVal ocnx As OleDb.OleDbConnection, ByVal oLista As ListView)
         Dim i As Integer
-        Dim oReader As OleDbDataReader
+        Dim oReader As OleDbDataReader = Nothing
         Dim oCommand As New OleDbCommand
         oLista.Items.Clear()
         oLista.Columns.Clear()
@@ -135,6 +135,7 @@ Public Class FormEstaciones
             End While
             oReader.Close()
         Catch ex As Exception
+            If oReader IsNot Nothing Then oReader.Close()
             MessageBox.Show("Error = " & ex.Message & ". comando = " & sComando, "Rutina pCargarRegistradoresEStacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -209,8 +210,6 @@ Public Class FormEstaciones
         ' Antes is taken before Descripcion is overwritten from the textbox; swapping these lines
         ' would log the new text twice.
         oAudit.Antes = "id: " & oEstacion.IDEstacion & "; Desc: " & oEstacion.Descripcion
-        oEstacion.Descripcion = txtDescripcion.Text
-        oAudit.Despues = "id: " & oEstacion.IDEstacion & "; Desc: " & oEstacion.Descripcion
 
         'Verificamos si lo ingresado es correcto
         If txtDescripcion.Text.Length <= 0 Then
@@ -218,6 +217,8 @@ Public Class FormEstaciones
             txtDescripcion.Select()
             Exit Sub
         End If
+        oEstacion.Descripcion = txtDescripcion.Text
+        oAudit.Despues = "id: " & oEstacion.IDEstacion & "; Desc: " & oEstacion.Descripcion
 
         If oEstacion.Operacion = 1 Then    'alta
             oAudit.Operacion = "Alta"
@@ -319,9 +320,11 @@ Public Class FormEstaciones
 
         Try
             oComm.Connection = oCNX
-            ' A failure to open is swallowed; the deletes below then raise their own errors.
+            ' A failure to open is reported and nothing is deleted.
             If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         Catch ex As OleDb.OleDbException
+            MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Estaciones", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         ' With zero or one station ticked, the else branch deletes the current oEstacion, not the
@@ -342,11 +345,13 @@ Public Class FormEstaciones
                     oComm.ExecuteNonQuery()
                     oAudit.Antes = "id: " & oEstacion.IDEstacion & ", Des: " & oEstacion.Descripcion
                     General.fGrabarAuditoria(oAudit, oCNX, "pBorrarEstacion")
-                    ' If the delete throws, this line is skipped and the row stays ticked, so the
-                    ' next pass meets the same station again.
+                    ' If the delete throws, this line is skipped; the row is unticked instead so
+                    ' the next pass meets the next station, and it is not counted as deleted.
                     lvEstaciones.CheckedItems(0).Remove()   'lo quito de la lista
                 Catch ex As OleDbException
                     MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Estaciones", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    lvEstaciones.CheckedItems(0).Checked = False
+                    NroItmsABorrar -= 1
                 End Try
             Next i
         Else
@@ -354,11 +359,12 @@ Public Class FormEstaciones
                 Try
                     oComm.CommandText = "delete from estaciones where idestacion  = " & oEstacion.IDEstacion
                     oComm.ExecuteNonQuery()
-                    ' The count drives the message and reload below. A failed delete is swallowed
-                    ' and leaves it at 0, so nothing happens.
+                    ' The count drives the message and reload below. A failed delete is reported
+                    ' and leaves it at 0, so nothing else happens.
                     NroItmsABorrar += 1
                     General.fGrabarAuditoria(oAudit, oCNX, "pBorrarEstacion")
                 Catch ex As OleDbException
+                    MessageBox.Show("Error = " & ex.Message, "Rutina Borrar Estaciones", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If
