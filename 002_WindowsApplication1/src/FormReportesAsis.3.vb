@@ -10,8 +10,8 @@ Partial Public Class FormReportesAsis
         Dim cmd1 As New OleDb.OleDbCommand
         Dim cmdRpt As New OleDb.OleDbCommand
         Dim cnxRpt As New OleDb.OleDbConnection
-        Dim dr As OleDb.OleDbDataReader
-        Dim dr1 As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
+        Dim dr1 As OleDb.OleDbDataReader = Nothing
         Dim aDate As String
         Dim apeynom As String
         Dim agrupacion1 As String
@@ -199,12 +199,12 @@ Partial Public Class FormReportesAsis
                 End If
 
                 ' For schedule types 1 and 4, punches are assigned by position: the second becomes
-                ' Salida1, the third Salida2, and the fourth Entrada2. Missing punches leave those
+                ' Salida1, the third Entrada2, and the fourth Salida2. Missing punches leave those
                 ' fields as the reset left them.
                 If resultado.TipoHorario = "1" Or resultado.TipoHorario = "4" Then
                     If resultado.Fichadas.Count > 1 Then resultado.Salida1 = resultado.Fichadas(1).Hora
-                    If resultado.Fichadas.Count > 2 Then resultado.Salida2 = resultado.Fichadas(2).Hora
-                    If resultado.Fichadas.Count > 3 Then resultado.Entrada2 = resultado.Fichadas(3).Hora
+                    If resultado.Fichadas.Count > 2 Then resultado.Entrada2 = resultado.Fichadas(2).Hora
+                    If resultado.Fichadas.Count > 3 Then resultado.Salida2 = resultado.Fichadas(3).Hora
 
                 ElseIf resultado.TipoHorario = "2" Or resultado.TipoHorario = "5" Then
                     ' For schedule types 2 and 5, Salida1 is set only when the punch count is even
@@ -220,10 +220,10 @@ Partial Public Class FormReportesAsis
                 resultado = fCalcularAnormalidades(resultado, oPersona, oCategoria, CNX)
                 resultado = fCalcularConceptos(resultado, CNX)
 
-                ' res_fecha is read as yyyymmdd text and rearranged to dd/mm/yyyy before CDate.
-                ' The result therefore depends on the current culture reading day first.
+                ' res_fecha is read as yyyymmdd text and split into year, month and day to build
+                ' the date.
                 aDate = dr("res_fecha")
-                fechadt = CDate(Mid(aDate, 7, 2) & "/" & Mid(aDate, 5, 2) & "/" & Mid(aDate, 1, 4))
+                fechadt = New Date(CInt(Mid(aDate, 1, 4)), CInt(Mid(aDate, 5, 2)), CInt(Mid(aDate, 7, 2)))
 
                 ' Each of the four anomaly slots (E1, S1, E2, S2) writes its own row, so one day
                 ' can produce up to four report rows.
@@ -401,6 +401,10 @@ Partial Public Class FormReportesAsis
             ' Errors are shown rather than rethrown. The three command texts identify which
             ' statement failed. Rows already inserted before the failure stay in rptanorminf.
             MessageBox.Show("error: " & ex.Message & ". cmd: " & cmd.CommandText & ". cmd1: " & cmd1.CommandText & ". cmdRPT: " & cmdRpt.CommandText, "Error en la generacion del reporte de Anormalidades", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            If dr1 IsNot Nothing AndAlso Not dr1.IsClosed Then dr1.Close()
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            cnxRpt.Dispose()
         End Try
     End Sub
 End Class
