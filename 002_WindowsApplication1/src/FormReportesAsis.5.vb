@@ -51,7 +51,8 @@ Partial Public Class FormReportesAsis
             ' 7, 4, 1, 12 and 15 give year, month, day, hour and minute, producing a name like
             ' expoSSJJyyyyMMddHHmm.txt. Under another date layout the slices pick other
             ' characters.
-            txtSSJJArchivoDestino.Text = System.Windows.Forms.Application.StartupPath + "\expoSSJJ" + Mid(CStr(Now), 7, 4) + Mid(CStr(Now), 4, 2) + Mid(CStr(Now), 1, 2) + Mid(CStr(Now), 12, 2) + Mid(CStr(Now), 15, 2) + ".txt"
+            Dim sAhora As String = CStr(Now)
+            txtSSJJArchivoDestino.Text = System.Windows.Forms.Application.StartupPath + "\expoSSJJ" + Mid(sAhora, 7, 4) + Mid(sAhora, 4, 2) + Mid(sAhora, 1, 2) + Mid(sAhora, 12, 2) + Mid(sAhora, 15, 2) + ".txt"
         End If
 
         chkLetter.Visible = True
