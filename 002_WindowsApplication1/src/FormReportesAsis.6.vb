@@ -171,11 +171,11 @@ Partial Public Class FormReportesAsis
                 If oResultado.Fichadas.Count > 0 Then oResultado.Entrada1 = oResultado.Fichadas(0).Hora
 
                 ' For types 1 and 4 the sorted punches map by position: second to Salida1, third
-                ' to Salida2, fourth to Entrada2.
+                ' to Entrada2, fourth to Salida2.
                 If oResultado.TipoHorario = "1" Or oResultado.TipoHorario = "4" Then
                     If oResultado.Fichadas.Count > 1 Then oResultado.Salida1 = oResultado.Fichadas(1).Hora
-                    If oResultado.Fichadas.Count > 2 Then oResultado.Salida2 = oResultado.Fichadas(2).Hora
-                    If oResultado.Fichadas.Count > 3 Then oResultado.Entrada2 = oResultado.Fichadas(3).Hora
+                    If oResultado.Fichadas.Count > 2 Then oResultado.Entrada2 = oResultado.Fichadas(2).Hora
+                    If oResultado.Fichadas.Count > 3 Then oResultado.Salida2 = oResultado.Fichadas(3).Hora
 
                 ElseIf oResultado.TipoHorario = "2" Or oResultado.TipoHorario = "5" Then
                     ' For types 2 and 5 only the last punch counts as the exit, and only with an
@@ -223,11 +223,11 @@ Partial Public Class FormReportesAsis
 
                         If oResultadoAux.idPersona = -1 Then
                             oResultadoAux.Inicializar()
-                            ' res_fecha is an 8-character YYYYMMDD literal. The Mid calls rebuild
-                            ' it as DD/MM/YYYY, and CDate parses that with the current culture, so
-                            ' day and month land correctly only under a day-first locale.
+                            ' res_fecha is an 8-character YYYYMMDD literal. The Mid calls split it
+                            ' into year, month and day, and DateSerial builds the date the same way
+                            ' under any locale.
                             sFechaLiteral = rs("res_fecha")
-                            Dim dFechaResultado As Date = CDate(Mid(sFechaLiteral, 7, 2) & "/" & Mid(sFechaLiteral, 5, 2) & "/" & Mid(sFechaLiteral, 1, 4))
+                            Dim dFechaResultado As Date = DateSerial(CInt(Mid(sFechaLiteral, 1, 4)), CInt(Mid(sFechaLiteral, 5, 2)), CInt(Mid(sFechaLiteral, 7, 2)))
 
                             sPersona = oPersona.Apellido & ", " & oPersona.Nombre
                             sLegajo = oPersona.Legajo
@@ -285,7 +285,7 @@ Partial Public Class FormReportesAsis
                             oResultadoAux.Inicializar()
                             oResultadoAux.idPersona = oResultado.idPersona
                             sFechaLiteral = rs("res_fecha")
-                            Dim dFechaRes As Date = CDate(Mid(sFechaLiteral, 7, 2) & "/" & Mid(sFechaLiteral, 5, 2) & "/" & Mid(sFechaLiteral, 1, 4))
+                            Dim dFechaRes As Date = DateSerial(CInt(Mid(sFechaLiteral, 1, 4)), CInt(Mid(sFechaLiteral, 5, 2)), CInt(Mid(sFechaLiteral, 7, 2)))
 
                             sPersona = oPersona.Apellido & ", " & oPersona.Nombre
                             sLegajo = oPersona.Legajo
@@ -303,7 +303,7 @@ Partial Public Class FormReportesAsis
                     Else
                         'es por dia:
                         sFechaLiteral = rs("res_fecha")
-                        Dim dFechaDetalle As Date = CDate(Mid(sFechaLiteral, 7, 2) & "/" & Mid(sFechaLiteral, 5, 2) & "/" & Mid(sFechaLiteral, 1, 4))
+                        Dim dFechaDetalle As Date = DateSerial(CInt(Mid(sFechaLiteral, 1, 4)), CInt(Mid(sFechaLiteral, 5, 2)), CInt(Mid(sFechaLiteral, 7, 2)))
 
                         sPersona = oPersona.Apellido & ", " & oPersona.Nombre
                         sLegajo = oPersona.Legajo
@@ -399,6 +399,13 @@ Partial Public Class FormReportesAsis
             ' The command texts are included so the failing query can be identified from the
             ' message.
             MessageBox.Show("Rutina pExpoSSJJ. Se ha producido el error: " & ex.Message & ". Cmd1: " & cmdFichadas.CommandText & ". Cmd2 " & cmd.CommandText & ". cmdRTP: " & cmdRTP.CommandText, "Error en la generacion de Exportacion a SSJJ", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If oFiltro.ExpoArchivo Then swExpoArchivo.Close()
+            Exit Sub
+        Finally
+            If rsFichadas IsNot Nothing AndAlso Not rsFichadas.IsClosed Then rsFichadas.Close()
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
+            cnxRTP.Close()
+            cnxRTP.Dispose()
         End Try
 
 
