@@ -15,8 +15,8 @@ Partial Public Class FormReportesAsis
     ''' </summary>
     Private Sub pRptEstadisticaDetallePersona(ByVal sComando As String, ByVal oFiltro As cFiltroReporte, ByVal CNX As System.Data.OleDb.OleDbConnection)
 
-        Dim dtrReader As OleDbDataReader
-        Dim dtrFichada As OleDbDataReader
+        Dim dtrReader As OleDbDataReader = Nothing
+        Dim dtrFichada As OleDbDataReader = Nothing
         Dim cmdFichada As OleDbCommand = New OleDbCommand
         Dim cmdRPT As OleDbCommand = New OleDbCommand
         Dim cmdGeneral As OleDbCommand = New OleDbCommand
@@ -348,10 +348,10 @@ Partial Public Class FormReportesAsis
                         oResultado.Salida1 = oResultado.Fichadas.Item(1).Hora
                     End If
                     If oResultado.Fichadas.Count > 2 Then
-                        oResultado.Salida2 = oResultado.Fichadas.Item(2).Hora
+                        oResultado.Entrada2 = oResultado.Fichadas.Item(2).Hora
                     End If
                     If oResultado.Fichadas.Count > 3 Then
-                        oResultado.Entrada2 = oResultado.Fichadas.Item(3).Hora
+                        oResultado.Salida2 = oResultado.Fichadas.Item(3).Hora
                     End If
                 ElseIf oResultado.TipoHorario = "2" Or oResultado.TipoHorario = "5" Then
                     ' For types 2 and 5, Salida1 is the last punch only when the count is even and
@@ -448,6 +448,8 @@ Partial Public Class FormReportesAsis
                         lAusentismo = 0
                         lNormales = 0
                         lTotal = 0
+                        iPorcNormales = 0
+                        iPorcAusentismo = 0
 
                         bAusenciaJustificada = False
                     End If
@@ -516,6 +518,11 @@ Partial Public Class FormReportesAsis
             ' The message shows the last commands sent, to identify the failing step. Any error
             ' stops the whole loop, so the table keeps only the rows inserted before it.
             MessageBox.Show("Se ha producido el error: " & ex.Message & ". Cmd1: " & cmdFichada.CommandText & ". Cmd2 " & cmdGeneral.CommandText & ". cmdRPT: " & sCommand, "Rutina pRptEstadisticaDetallada.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            If dtrFichada IsNot Nothing AndAlso Not dtrFichada.IsClosed Then dtrFichada.Close()
+            If dtrReader IsNot Nothing AndAlso Not dtrReader.IsClosed Then dtrReader.Close()
+            cnxRPT.Close()
+            cnxRPT.Dispose()
         End Try
 
 
