@@ -487,9 +487,9 @@ Partial Public Class FormReportesAsis
         If chkResHoInfReducido.Checked = True Then
             ' The reduced summary is PDF only, with decimal hours and no grouping. The format
             ' combo stays locked until this box is unchecked.
-            cbFormatoHoras.Text = "Decimal"
             cbFormatoExpo.Enabled = False
             cbFormatoExpo.Text = "PDF"
+            cbFormatoHoras.Text = "Decimal"
             cbAgrupadoPor.Enabled = False
             cbAgrupadoPor.Text = "Sin Agrupar"
             chkLetter.Enabled = False
@@ -509,7 +509,7 @@ Partial Public Class FormReportesAsis
 
 #Region "Horas entre fichadas"
     Function fBuscarFechasJustificacionNovedad(fResultado As cResultado, fFiltro As cFiltroReporte, oCNX As OleDbConnection) As cResultado
-        Dim rs As OleDbDataReader
+        Dim rs As OleDbDataReader = Nothing
         Dim cm As New OleDbCommand
         Dim fFechaDesde, fFechaHasta As String
 
@@ -563,6 +563,7 @@ Partial Public Class FormReportesAsis
         Catch ex As Exception
             ' On error the message is shown and the partly updated fResultado is still returned.
             ' It is the same object that was passed in, changed in place.
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
             MessageBox.Show("Error en rutina fBuscarFechasJustificacionNovedad. Error: " & ex.Message)
         End Try
 
