@@ -30,6 +30,7 @@ Partial Public Class FormReportesAsis
             cbJustificacion.Enabled = True
         Else
             cbJustificacion.Enabled = False
+            cbJustificacion.Text = ""
         End If
 
         lblJustificacion.Visible = True
@@ -102,6 +103,8 @@ Partial Public Class FormReportesAsis
     ''' </summary>
     Private Sub chkFichaInfPausas_CheckedChanged(sender As Object, e As EventArgs) Handles chkFichaInfPausas.CheckedChanged
         If chkFichaInfPausas.Checked = True Then
+            ' Unchecked first: its handler enables Letter and partial totals again.
+            chkFichaInfNoc.Checked = False
             chkLetter.Enabled = False
             chkLetter.Checked = False
             chkTotalParcial.Enabled = False
