@@ -24,6 +24,7 @@ Public Class FormURU
         Catch ex As Exception
             MessageBox.Show("Error al inicializar el dispositivo URU. Error: " & ex.Message & ". Es posible que falte instalar el driver", "Inicializando URU", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.Close()
+            Exit Sub
         End Try
 
         ' Per the messages shown, 0 means success, 1 means a driver problem, and 2 means no reader
@@ -117,17 +118,20 @@ Public Class FormURU
     Private Sub uru_OnImageReceived(sender As Object, e As AxZKFPEngXControl.IZKFPEngXEvents_OnImageReceivedEvent) Handles uru.OnImageReceived
         Dim x As Long = &H1
         Dim y As Long = &H1
-        Dim dc As Long = lblImage.CreateGraphics.GetHdc.ToInt64
+        Dim g As System.Drawing.Graphics = lblImage.CreateGraphics
+        Dim dc As Long = g.GetHdc.ToInt64
         If Me.bEnrolando Then
             ' Draws a 120 by 150 ellipse at (1,1), inside the 168 by 191 image label.
-            uru.PrintImageEllipseAt(dc, x, y, 120, 150, CUInt(System.Drawing.Color.White.ToKnownColor))
+            uru.PrintImageEllipseAt(dc, x, y, 120, 150, CUInt(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White)))
             Me.lblStatus.Text = "Levante el dedo."
             ' Counts down from 3, one per image received while enrolling; after the third image it
             ' reaches 0.
             iVeces -= 1
         Else
-            uru.PrintImageEllipseAt(dc, x, y, 120, 150, CUInt(System.Drawing.Color.White.ToKnownColor))
+            uru.PrintImageEllipseAt(dc, x, y, 120, 150, CUInt(System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.White)))
         End If
+        g.ReleaseHdc()
+        g.Dispose()
     End Sub
 
     Private Sub uru_OnEnroll(sender As Object, e As AxZKFPEngXControl.IZKFPEngXEvents_OnEnrollEvent) Handles uru.OnEnroll
