@@ -70,7 +70,7 @@ Module Funciones
     Public Function fHoraIntStrAvz(ByVal iMinutos As Integer, ByVal fDecimal As Boolean, ByVal fHoraMinuto As Boolean) As String
 
         Dim sAuxHora, sHora, sDecimales As String
-        Dim iHoras, iPos As Integer
+        Dim iHoras As Double, iPos As Integer
         fHoraIntStrAvz = ""
         If fDecimal = True Then
             If iMinutos = 0 Then
@@ -371,6 +371,9 @@ L0:
             ElseIf sHora.Length = 1 And IsNumeric(sHora) Then
                 fMascaraHora = "0" & Mid(sHora, 1, 1) & ":" & "00"
                 Exit Do
+            ElseIf sHora.Length = 4 And (Mid(sHora, 2, 1) = ":" Or Mid(sHora, 2, 1) = "+" Or Mid(sHora, 2, 1) = "-") Then
+                fMascaraHora = "0" & sHora
+                Exit Do
             ElseIf sHora.Length = 4 And (Mid(sHora, 3, 1) <> ":" And Mid(sHora, 3, 1) <> "+" And Mid(sHora, 3, 1) <> "-") Then
                 fMascaraHora = Mid(sHora, 1, 2) & ":" & Mid(sHora, 3, 2)
                 Exit Do
@@ -381,7 +384,7 @@ L0:
                 fMascaraHora = sHora
                 Exit Do
             ElseIf sHora.Length = 5 And IsNumeric(Mid(sHora, 1, 1)) And IsNumeric(Mid(sHora, 2, 1)) And IsNumeric(Mid(sHora, 3, 1)) And IsNumeric(Mid(sHora, 4, 1)) And IsNumeric(Mid(sHora, 5, 1)) Then
-                sHora = Mid(sHora, 1, 2) & ":" & Mid(sHora, 3, 2)
+                fMascaraHora = Mid(sHora, 1, 2) & ":" & Mid(sHora, 3, 2)
                 Exit Do
             ElseIf sHora.Length > 5 Then
                 sHora = Mid(sHora, 1, 5)
@@ -721,9 +724,12 @@ L0:
             ' file fails here, and its message is returned as the error text.
             Dim fileContents() As Byte = IO.File.ReadAllBytes(OrigenArchivo)
             Dim requestStream As IO.Stream = request.GetRequestStream()
-            requestStream.Write(fileContents, 0, fileContents.Length)
-            requestStream.Close()
-            requestStream.Dispose()
+            Try
+                requestStream.Write(fileContents, 0, fileContents.Length)
+            Finally
+                requestStream.Close()
+                requestStream.Dispose()
+            End Try
             EnviarArchivoFTP = "OK"
 
         Catch ex As Exception
@@ -1535,8 +1541,12 @@ L0:
     ''' </summary>
     Public Function GETIP()
         Try
-            Dim BOXSTREAM As System.IO.Stream = CType(System.Net.HttpWebRequest.Create("http://automation.whatismyip.com/n09230945.asp").GetResponse(), System.Net.HttpWebResponse).GetResponseStream
-            Return New System.IO.StreamReader(BOXSTREAM).ReadToEnd
+            Using oRespuesta As System.Net.HttpWebResponse = CType(System.Net.HttpWebRequest.Create("http://automation.whatismyip.com/n09230945.asp").GetResponse(), System.Net.HttpWebResponse)
+                Dim BOXSTREAM As System.IO.Stream = oRespuesta.GetResponseStream
+                Using oLector As New System.IO.StreamReader(BOXSTREAM)
+                    Return oLector.ReadToEnd
+                End Using
+            End Using
         Catch ex As Exception
             Return ex.Message
         End Try
