@@ -269,6 +269,8 @@ siguiente:
                     oRegistrador.Descripcion)
                 End If
 
+                bConexion = False
+
                 If oRegistrador.Modelo = "1" Or oRegistrador.Modelo = "2" Then
                     If oRegistrador.TipoComunicacion = 0 Then
                         bConexion = oZK.Connect_Com(iPort, iMachNumber, iBaudRate)
@@ -342,17 +344,16 @@ siguiente:
                     If reiniciarRelooj Then
                         If oRegistrador.Modelo = "1" Or oRegistrador.Modelo = "2" Then
                             If oZK.RestartDevice(iMachNumber) Then
-                                ' This assigns rather than appends, so the summary loses all text
-                                ' built so far, including the lines for clocks handled earlier in
-                                ' the loop.
-                                AuxStr = " Reiniciando reloj " & oRegistrador.Descripcion & ": OK"
+                                ' This appends, so the summary keeps all text built so far,
+                                ' including the lines for clocks handled earlier in the loop.
+                                AuxStr = AuxStr & " Reiniciando reloj " & oRegistrador.Descripcion & ": OK"
                             Else
                                 bResultadoOK = False
                             End If
 
                         ElseIf oRegistrador.Modelo = "7" Or oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
-                            ' This also replaces the whole summary text instead of adding to it.
-                            AuxStr = " Reiniciando reloj " & oRegistrador.Descripcion & ": No soporta este comando"
+                            ' This also adds to the summary text.
+                            AuxStr = AuxStr & " Reiniciando reloj " & oRegistrador.Descripcion & ": No soporta este comando"
                             bResultadoOK = False
                         End If
                     End If
