@@ -73,7 +73,7 @@ Partial Module General
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error en funcion Buscar Registrador", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-
+            If r IsNot Nothing Then r.Close()
         End Try
         ' When no row matches, or an error was already reported in a message box, the caller still
         ' gets a cRegistrador, either empty or partly filled. No error is raised to the caller.
@@ -129,7 +129,7 @@ Partial Module General
         Catch ex As Exception
             MessageBox.Show(ex.Message & " " & oCmd.CommandText, "Error en funcion Buscar Registrador por descripcion.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-
+            If r IsNot Nothing Then r.Close()
         End Try
         Return cRegistrador
     End Function
@@ -208,6 +208,7 @@ Partial Module General
         If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         lvRegistraciones.Items.Clear()
         r = cmd.ExecuteReader()
+        Try
 
         Dim item As Integer = 0
         While r.Read
@@ -236,7 +237,9 @@ Partial Module General
             lvRegistraciones.Items.Add(x)
             item = item + 1
         End While
-        r.Close()
+        Finally
+            r.Close()
+        End Try
 
     End Sub
     ''' <summary>
@@ -278,6 +281,8 @@ Partial Module General
         Catch ex As Exception
             ' The command text is shown with the error so the failing query can be seen.
             MessageBox.Show(ex.Message & " cmd: " & sSeleccion, "Rutina Cargar Estaciones", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If r IsNot Nothing Then r.Close()
         End Try
     End Sub
 
