@@ -38,7 +38,7 @@ Partial Module General
                 cF.FechaSTR = Mid(sFichada, 7, 2) + "/" + Mid(sFichada, 10, 2) + "/" + Mid(sFichada, 13, 4)
                 cF.Numero = Mid(sFichada, 1, 5)
                 cF.Hora = fHoraStrInt(Mid(sFichada, 18, 5))
-                cF.HoraSTR = fHoraStrInt(Mid(sFichada, 18, 5))
+                cF.HoraSTR = Mid(sFichada, 18, 5)
                 cF.Registrador = Mid(sFichada, 24, 2)
                 cF.Estado = "N"
                 cF.Evento = Mid(sFichada, 27, 2)
@@ -58,7 +58,7 @@ Partial Module General
                 cF.FechaSTR = Mid(sFichada, 7, 2) + "/" + Mid(sFichada, 10, 2) + "/" + Mid(sFichada, 13, 4)
                 cF.Numero = Mid(sFichada, 1, 5)
                 cF.Hora = fHoraStrInt(Mid(sFichada, 18, 5))
-                cF.HoraSTR = fHoraStrInt(Mid(sFichada, 18, 5))
+                cF.HoraSTR = Mid(sFichada, 18, 5)
                 cF.Registrador = Mid(sFichada, 24, 2)
                 cF.Estado = "N"
                 cF.Evento = Mid(sFichada, 27, 2)
@@ -381,6 +381,8 @@ Partial Module General
 salir:
             Return cF
         Catch ex As Exception
+            cF.id = -1
+            cF.Fecha = ex.Message
             MessageBox.Show("Error al dar formato a la registracion. Error: " & ex.Message, "Rutina fFormatearFichada", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return cF
         End Try
@@ -409,7 +411,7 @@ salir:
     Public Function fBuscarJustificacion(iID As Long, sDescripcion As String, CNX As OleDbConnection) As cJustificacion
         Dim j As New cJustificacion
         Dim Cmd1 As New OleDbCommand()
-        Dim DR As OleDbDataReader
+        Dim DR As OleDbDataReader = Nothing
         Try
             Cmd1.Connection = CNX
             ' Opens the connection only if it is closed and leaves it open afterwards. The caller
@@ -437,6 +439,7 @@ salir:
             End While
             DR.Close()
         Catch ex As Exception
+            If DR IsNot Nothing AndAlso Not DR.IsClosed Then DR.Close()
             MessageBox.Show("Error: " & ex.Message, "Error en la funcion fBuscarJustificacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return j
@@ -450,7 +453,7 @@ salir:
     Public Function fBuscarNotificacion(iID As Long, sDescripcion As String, CNX As OleDbConnection) As cNotificacion
         Dim n As New cNotificacion
         Dim Cmd1 As New OleDbCommand()
-        Dim DR As OleDbDataReader
+        Dim DR As OleDbDataReader = Nothing
         Try
             Cmd1.Connection = CNX
             ' Opens CNX only if it is closed and never closes it.
@@ -479,6 +482,7 @@ salir:
             End While
             DR.Close()
         Catch ex As Exception
+            If DR IsNot Nothing AndAlso Not DR.IsClosed Then DR.Close()
             MessageBox.Show("Error: " & ex.Message, "Error en la funcion fBuscarNotificacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return n
