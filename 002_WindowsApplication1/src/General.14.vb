@@ -1315,6 +1315,7 @@ Partial Module General
                     fCNX.Open()
                 End If
                 oCmd.CommandText = "ALTER TABLE auditoria ALTER COLUMN aud_antes MEMO"
+                oCmd.ExecuteNonQuery()
             Catch ex As Exception
             End Try
         End If
@@ -1325,6 +1326,7 @@ Partial Module General
                     fCNX.Open()
                 End If
                 oCmd.CommandText = "ALTER TABLE auditoria ALTER COLUMN aud_despues MEMO"
+                oCmd.ExecuteNonQuery()
             Catch ex As Exception
             End Try
         End If
