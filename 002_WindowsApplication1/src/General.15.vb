@@ -129,6 +129,7 @@ Partial Module General
             cmd.Parameters.AddWithValue("@operacion", If(auxAuditor.Operacion, ""))
 
             cmd.ExecuteNonQuery()
+            fGrabarAuditoria = True
 
         Catch ex As Exception
             MessageBox.Show("Error al grabar auditoria: " & ex.Message, "Rutina fGrabarAuditoria llamada desde " & sRutina, MessageBoxButtons.OK, MessageBoxIcon.Warning)
