@@ -105,7 +105,7 @@ Partial Module General
         If pfiltro.ResHoInfHelio Then sResHoInfHelio = "S"
         If pfiltro.personasConHorario Then sPerHor = "S"
         If pfiltro.personasConFichadas Then sPerFic = "S"
-        If pfiltro.TotalParcial Then sEXPOARC = "S"
+        If pfiltro.TotalParcial Then sTotPar = "S"
 
         Try
             If pCNX.State = ConnectionState.Closed Then pCNX.Open()
@@ -184,6 +184,7 @@ Partial Module General
                 ' failure below is only shown.
                 MessageBox.Show("Error al insertar la planitlla. Error: " & ex.Message & " - CMD: " & oCmd.CommandText, "Grabar reporte.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Call fEscribirLog(My.Application.Info.DirectoryPath & "\excepcion-grabarPlantilla.log.", "Error: " & ex.Message & ". CMD: " & oCmd.CommandText)
+                Return False
             End Try
         Else
             Try
@@ -321,11 +322,12 @@ Partial Module General
                 oCmd.ExecuteNonQuery()
             Catch ex As Exception
                 MessageBox.Show("Error al actualizar la planitlla. Error: " & ex.Message & " - CMD: " & oCmd.CommandText, "Grabar reporte.", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return False
             End Try
         End If
 
-        ' Returns True on every path. Failures are reported only through the message boxes and the
-        ' log.
+        ' Returns True when the insert or update succeeds. Failures are reported through the
+        ' message boxes and the log and return False.
         Return True
 
     End Function
@@ -336,7 +338,7 @@ Partial Module General
     ''' </summary>
     Public Sub pCargarEnvios(ByVal sSeleccion As String, ByVal lvEnvios As System.Windows.Forms.ListView)
         Dim oCMD As New OleDbCommand
-        Dim objADORs As OleDbDataReader
+        Dim objADORs As OleDbDataReader = Nothing
         Dim ListItem As System.Windows.Forms.ListViewItem
 
         Try
@@ -372,6 +374,7 @@ Partial Module General
             Loop
             objADORs.Close()
         Catch ex As Exception
+            If objADORs IsNot Nothing AndAlso Not objADORs.IsClosed Then objADORs.Close()
             MessageBox.Show(ex.Message & " cmd: " & sSeleccion, "Rutina Cargar Envios", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -415,9 +418,9 @@ Partial Module General
                                     lunes, martes, miercoles, jueves, viernes, sabado, domingo, diasDesde, 
                                     diasHasta, horaEnvio, mail) " &
                                     " values " &
-                                    "(?," & oEnvioReporte.plantilla & "," & oEnvioReporte.diaEnvio1 & "," & oEnvioReporte.mesAnterior & "," & oEnvioReporte.lunes &
-                                    "," & oEnvioReporte.martes & "," & oEnvioReporte.miercoles & "," & oEnvioReporte.jueves & "," & oEnvioReporte.viernes & "," & oEnvioReporte.sabado &
-                                    "," & oEnvioReporte.domingo & "," & oEnvioReporte.diasDesde & "," & oEnvioReporte.diasHasta & "," & oEnvioReporte.horaEnvio & ",?)"
+                                    "(?," & pEnvioReporte.plantilla & "," & pEnvioReporte.diaEnvio1 & "," & pEnvioReporte.mesAnterior & "," & pEnvioReporte.lunes &
+                                    "," & pEnvioReporte.martes & "," & pEnvioReporte.miercoles & "," & pEnvioReporte.jueves & "," & pEnvioReporte.viernes & "," & pEnvioReporte.sabado &
+                                    "," & pEnvioReporte.domingo & "," & pEnvioReporte.diasDesde & "," & pEnvioReporte.diasHasta & "," & pEnvioReporte.horaEnvio & ",?)"
             Else
                 ' Only descripcion and mail are parameters; all other values are concatenated into
                 ' the text.
@@ -425,16 +428,16 @@ Partial Module General
                                     lunes, martes, miercoles, jueves, viernes, sabado, domingo, diasDesde, 
                                     diasHasta, horaEnvio, mail) " &
                                     " values " &
-                                    "(?," & oEnvioReporte.plantilla & "," & oEnvioReporte.diaEnvio1 & ",'" & oEnvioReporte.mesAnterior & "','" & oEnvioReporte.lunes &
-                                    "','" & oEnvioReporte.martes & "','" & oEnvioReporte.miercoles & "','" & oEnvioReporte.jueves & "','" & oEnvioReporte.viernes & "','" & oEnvioReporte.sabado &
-                                    "','" & oEnvioReporte.domingo & "'," & oEnvioReporte.diasDesde & "," & oEnvioReporte.diasHasta & "," & oEnvioReporte.horaEnvio & ",?)"
+                                    "(?," & pEnvioReporte.plantilla & "," & pEnvioReporte.diaEnvio1 & ",'" & pEnvioReporte.mesAnterior & "','" & pEnvioReporte.lunes &
+                                    "','" & pEnvioReporte.martes & "','" & pEnvioReporte.miercoles & "','" & pEnvioReporte.jueves & "','" & pEnvioReporte.viernes & "','" & pEnvioReporte.sabado &
+                                    "','" & pEnvioReporte.domingo & "'," & pEnvioReporte.diasDesde & "," & pEnvioReporte.diasHasta & "," & pEnvioReporte.horaEnvio & ",?)"
             End If
 
             ' The parameters must stay in this order, description first and mail last, matching
             ' the two "?" positions.
             oCmd.Parameters.Clear()
-            pAgregarParametro(oCmd, oEnvioReporte.Descripcion)
-            pAgregarParametro(oCmd, oEnvioReporte.email)
+            pAgregarParametro(oCmd, pEnvioReporte.Descripcion)
+            pAgregarParametro(oCmd, pEnvioReporte.email)
 
             ' ExecuteNonQuery returns the number of affected rows, not the new id.
             IdExistente = oCmd.ExecuteNonQuery()
@@ -451,7 +454,7 @@ Partial Module General
                 ' last row read supplies idenvio.
                 oCmd.CommandText = "select * from reportesEnvios where descripcion =  ?"
                 oCmd.Parameters.Clear()
-                pAgregarParametro(oCmd, oEnvioReporte.Descripcion)
+                pAgregarParametro(oCmd, pEnvioReporte.Descripcion)
                 MiDR = oCmd.ExecuteReader
                 Do While MiDR.Read
                     IdExistente = MiDR.Item("idenvio")
