@@ -28,7 +28,7 @@ Partial Module General
             ' OLE DB binds parameters by position, not by name, so they must be added in the order
             ' of the question marks.
             oCMD.Parameters.AddWithValue("@descripcion", If(pEnvioReporte.Descripcion, String.Empty))
-            oCMD.Parameters.AddWithValue("@idenvio", oEnvioReporte.idEnvio)
+            oCMD.Parameters.AddWithValue("@idenvio", pEnvioReporte.idEnvio)
             Dim dr As OleDbDataReader = oCMD.ExecuteReader
             ' Any single matching row is enough to block the update.
             While dr.Read
@@ -53,24 +53,24 @@ Partial Module General
                 End If
                 ' This order must match the placeholders of the update exactly, with idenvio last
                 ' for the where clause.
-                oCMD.Parameters.AddWithValue("@descripcion", If(oEnvioReporte.Descripcion, String.Empty))
-                oCMD.Parameters.AddWithValue("@idPlantilla", oEnvioReporte.plantilla)
-                oCMD.Parameters.AddWithValue("@diaEnvio", oEnvioReporte.diaEnvio1)
-                oCMD.Parameters.AddWithValue("@mesanterior", oEnvioReporte.mesAnterior)
-                oCMD.Parameters.AddWithValue("@lunes", oEnvioReporte.lunes)
-                oCMD.Parameters.AddWithValue("@martes", oEnvioReporte.martes)
-                oCMD.Parameters.AddWithValue("@miercoles", oEnvioReporte.miercoles)
-                oCMD.Parameters.AddWithValue("@jueves", oEnvioReporte.jueves)
-                oCMD.Parameters.AddWithValue("@viernes", oEnvioReporte.viernes)
-                oCMD.Parameters.AddWithValue("@sabado", oEnvioReporte.sabado)
-                oCMD.Parameters.AddWithValue("@domingo", oEnvioReporte.domingo)
-                oCMD.Parameters.AddWithValue("@diasDesde", oEnvioReporte.diasDesde)
-                oCMD.Parameters.AddWithValue("@diasHasta", oEnvioReporte.diasHasta)
-                oCMD.Parameters.AddWithValue("@horaEnvio", oEnvioReporte.horaEnvio)
-                oCMD.Parameters.AddWithValue("@mail", If(oEnvioReporte.email, String.Empty))
+                oCMD.Parameters.AddWithValue("@descripcion", If(pEnvioReporte.Descripcion, String.Empty))
+                oCMD.Parameters.AddWithValue("@idPlantilla", pEnvioReporte.plantilla)
+                oCMD.Parameters.AddWithValue("@diaEnvio", pEnvioReporte.diaEnvio1)
+                oCMD.Parameters.AddWithValue("@mesanterior", pEnvioReporte.mesAnterior)
+                oCMD.Parameters.AddWithValue("@lunes", pEnvioReporte.lunes)
+                oCMD.Parameters.AddWithValue("@martes", pEnvioReporte.martes)
+                oCMD.Parameters.AddWithValue("@miercoles", pEnvioReporte.miercoles)
+                oCMD.Parameters.AddWithValue("@jueves", pEnvioReporte.jueves)
+                oCMD.Parameters.AddWithValue("@viernes", pEnvioReporte.viernes)
+                oCMD.Parameters.AddWithValue("@sabado", pEnvioReporte.sabado)
+                oCMD.Parameters.AddWithValue("@domingo", pEnvioReporte.domingo)
+                oCMD.Parameters.AddWithValue("@diasDesde", pEnvioReporte.diasDesde)
+                oCMD.Parameters.AddWithValue("@diasHasta", pEnvioReporte.diasHasta)
+                oCMD.Parameters.AddWithValue("@horaEnvio", pEnvioReporte.horaEnvio)
+                oCMD.Parameters.AddWithValue("@mail", If(pEnvioReporte.email, String.Empty))
                 ' A null last send date is stored as an empty string.
-                oCMD.Parameters.AddWithValue("@ultimoEnvio", fValorParametro(oEnvioReporte.ultimoEnvio))
-                oCMD.Parameters.AddWithValue("@idenvio", oEnvioReporte.idEnvio)
+                oCMD.Parameters.AddWithValue("@ultimoEnvio", fValorParametro(pEnvioReporte.ultimoEnvio))
+                oCMD.Parameters.AddWithValue("@idenvio", pEnvioReporte.idEnvio)
                 oCMD.ExecuteNonQuery()
                 ret = 0
             End If
