@@ -280,7 +280,11 @@ Partial Module General
 
             If iRetorno = 0 Then
                 Dim dr As OleDbDataReader
-                oCmdEq.CommandText = "select max(idpersona) as ultimoID from personas"
+                If oSistemaCFG.tipoBD = bdPG Then
+                    oCmdEq.CommandText = "select lastval() as ultimoID"
+                Else
+                    oCmdEq.CommandText = "select @@identity as ultimoID"
+                End If
                 pAsignarParametros(oCmdEq)
                 dr = oCmdEq.ExecuteReader
                 Do While dr.Read
