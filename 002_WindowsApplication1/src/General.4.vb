@@ -8,7 +8,7 @@ Partial Module General
     Public Function fBuscarDatosUsuario(ByVal CNX As OleDbConnection, ByVal ID As Integer, ByVal sLogin As String) As cUsuario
         Dim oUsuario As New cUsuario
         Dim cmd As OleDbCommand
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Dim sSQL As String
 
         cmd = New OleDbCommand
@@ -161,17 +161,22 @@ Partial Module General
                 If Not reader.HasRows Then
                     oUsuario.id = -2
                 End If
+                reader.Close()
             End If
 
         Catch ex As Exception
             MessageBox.Show("Se ha producidor el error: " & ex.Message, "Rutina fBuscarDatosUsuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then
+                reader.Close()
+            End If
         End Try
         Return oUsuario
     End Function
 
     Public Function fAltaUsuario(ByVal CNX As OleDbConnection, ByVal Usuario As cUsuario) As Integer
         Dim cmd As OleDbCommand
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Dim sSQL As String
 
         Dim iResu As Integer = 0
@@ -272,6 +277,10 @@ Partial Module General
         Catch ex As Exception
             iResu = eDESCONOCIDO
             MessageBox.Show("Se ha producido el error: " & ex.Message & ". CMD: " & cmd.CommandText, "Rutina fAltaUsuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then
+                reader.Close()
+            End If
         End Try
 
         Return iResu
@@ -282,6 +291,7 @@ Partial Module General
 
         Dim cmd As OleDbCommand
         Dim sSQL As String
+        Dim reader As OleDbDataReader = Nothing
 
         cmd = New OleDbCommand
 
@@ -294,7 +304,6 @@ Partial Module General
             End If
             cmd.CommandText = "select * from usuarios where usuario_login = ? and not usuario_id = " & Usuario.id
             cmd.Parameters.AddWithValue("@login", If(Usuario.Login, ""))
-            Dim reader As OleDbDataReader
             reader = cmd.ExecuteReader()
             Do While reader.Read()
                 iResu = -8
@@ -365,6 +374,10 @@ Partial Module General
             iResu = eDESCONOCIDO
             MessageBox.Show(ex.Message)
             MessageBox.Show(cmd.CommandText)
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then
+                reader.Close()
+            End If
         End Try
 
         Return iResu
@@ -385,7 +398,7 @@ Partial Module General
         comm.CommandText = sSeleccion
         comm.Connection = oCNX
 
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Dim itmX As ListViewItem
         Dim iCant As Integer
 
@@ -423,6 +436,10 @@ Partial Module General
             reader.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+        Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then
+                reader.Close()
+            End If
         End Try
 
     End Sub
