@@ -379,8 +379,12 @@ Partial Module General
                 ocmd.ExecuteNonQuery()
                 ocmd.Parameters.Clear()
                 fAltaNovedad = 0
-                ' The new row's id is read back as the largest idnovedad in the table.
-                ocmd.CommandText = "select max(idnovedad) as ID from novedades "
+                ' The new row's id is read back as the last id generated on this connection.
+                If (oSistemaCFG.tipoBD = bdPG) Then
+                    ocmd.CommandText = "select lastval() as ID"
+                Else
+                    ocmd.CommandText = "select @@IDENTITY as ID"
+                End If
                 nReg = ocmd.ExecuteReader
                 While (nReg.Read)
                     oNovedad.IDNovedad = nReg("ID")
@@ -465,8 +469,12 @@ Partial Module General
                 If (fAltaEstacion < 0 And oSistemaCFG.tipoBD = bdPG) Then fAltaEstacion = 0
                 If (fAltaEstacion >= 0) Then
                     fAltaEstacion = 0
-                    ' The new row's id is read back as the largest idestacion in the table.
-                    ocmd.CommandText = "select max(idestacion) as ID from estaciones"
+                    ' The new row's id is read back as the last id generated on this connection.
+                    If (oSistemaCFG.tipoBD = bdPG) Then
+                        ocmd.CommandText = "select lastval() as ID"
+                    Else
+                        ocmd.CommandText = "select @@IDENTITY as ID"
+                    End If
                     nReg = ocmd.ExecuteReader
                     While (nReg.Read)
                         oEstacion.IDEstacion = nReg("ID")
