@@ -5,7 +5,7 @@ Partial Module General
 	''' linked to iIdPersona.
 	''' </summary>
 	Public Sub pCargarRegistradoresAsistencia(ByVal iIdPersona As Long, ByVal oLista As ListView)
-		Dim registrador As OleDb.OleDbDataReader
+		Dim registrador As OleDb.OleDbDataReader = Nothing
 		Dim cmd As New OleDb.OleDbCommand
 		oLista.Items.Clear()
 		oLista.Columns.Clear()
@@ -61,6 +61,8 @@ Partial Module General
 			' On an error the rows already added stay in the list.
 			MessageBox.Show(ex.Message, "Error en rutina pCargarRegistradoresAsistencia",
 			  MessageBoxButtons.OK, MessageBoxIcon.Error)
+		Finally
+			If registrador IsNot Nothing AndAlso Not registrador.IsClosed Then registrador.Close()
 		End Try
 
 	End Sub
@@ -69,6 +71,7 @@ Partial Module General
 	''' hor_calculo. Only OleDbException is caught, so any other error reaches the caller.
 	''' </summary>
 	Public Sub pCargarHorarios(ByVal sComando As String, ByRef lvHorarios As ListView)
+		Dim lista As OleDb.OleDbDataReader = Nothing
 		Try
 
 			If oCNX.State = ConnectionState.Closed Then
@@ -84,7 +87,7 @@ Partial Module General
 			lvHorarios.Columns.Add("Calculo", 70, HorizontalAlignment.Center)
 			lvHorarios.View = View.Details
 			Dim cmd As New OleDb.OleDbCommand(sComando, oCNX)
-			Dim lista As OleDb.OleDbDataReader = cmd.ExecuteReader
+			lista = cmd.ExecuteReader
 			Dim i As Integer = 0
 			While lista.Read
 				Dim lvItem As New ListViewItem
@@ -127,6 +130,8 @@ Partial Module General
 			lista.Close()
 		Catch ex As OleDb.OleDbException
 			MessageBox.Show("error " & ex.Message)
+		Finally
+			If lista IsNot Nothing AndAlso Not lista.IsClosed Then lista.Close()
 		End Try
 	End Sub
 
@@ -136,7 +141,7 @@ Partial Module General
 	''' </summary>
 	Public Function fBuscarDatosHorario(ByVal id As Long, ByVal oCNX As OleDb.OleDbConnection) As cHorario
 		Dim cmd As New OleDb.OleDbCommand
-		Dim cmd1 As OleDb.OleDbDataReader
+		Dim cmd1 As OleDb.OleDbDataReader = Nothing
 		Dim oTemp As New cHorario
 		' -1 tells the caller that no horarios row matched the id.
 		oTemp.idHorario = -1
@@ -339,13 +344,15 @@ Partial Module General
 
 		Catch ex As Exception
 			MessageBox.Show("buscar datos horario  " & ex.Message)
+		Finally
+			If cmd1 IsNot Nothing AndAlso Not cmd1.IsClosed Then cmd1.Close()
 		End Try
 		Return oTemp
 	End Function
 
 	Public Function fBuscarEnvios(ByVal id As Long, ByVal oCNX As OleDb.OleDbConnection) As cEnvioReporte
 		Dim cmd As New OleDb.OleDbCommand
-		Dim cmd1 As OleDb.OleDbDataReader
+		Dim cmd1 As OleDb.OleDbDataReader = Nothing
 		Dim oTemp As New cEnvioReporte
 		oTemp.idEnvio = -1
 		' An id of -1 skips the query, so the result keeps idEnvio -1 and operacion is not copied.
@@ -387,6 +394,8 @@ Partial Module General
 				oTemp.operacion = oEnvioReporte.operacion
 			Catch ex As Exception
 				MessageBox.Show("buscar datos de envio reporte  " & ex.Message)
+			Finally
+				If cmd1 IsNot Nothing AndAlso Not cmd1.IsClosed Then cmd1.Close()
 			End Try
 		End If
 		'devolver oObjeto con los datos
