@@ -18,7 +18,7 @@ Partial Module General
     ''' </summary>
     Public Function fBuscarPlantilla(ByVal id As Long, ByVal oCNX As OleDbConnection) As cFiltroReporte
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim oFiltro As New cFiltroReporte
 
         oFiltro.Inicializar()
@@ -150,7 +150,9 @@ Partial Module General
 
             Catch ex As Exception
                 ' Errors are only shown to the user. The filter is still returned, possibly half
-                ' filled, with idPlantilla already equal to id if a row was read.
+                ' filled, with idPlantilla set back to -1.
+                If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+                oFiltro.idPlantilla = -1
                 MessageBox.Show("buscar datos de plantilla reporte  " & ex.Message)
             End Try
         End If
@@ -220,7 +222,7 @@ Partial Module General
                                             ByVal oCNX As OleDbConnection) As cAcceso
         '
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim oAcceso As New cAcceso
 
         oAcceso.Inicializar()
@@ -275,6 +277,7 @@ Partial Module General
             End If
 
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MessageBox.Show("Error en rutina pBuscarDatosAcceso  " & ex.Message)
         End Try
         Return oAcceso
@@ -289,7 +292,7 @@ Partial Module General
                                             ByVal oCNX As OleDbConnection) As cPerfilAcceso
 
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim oPerfil As New cPerfilAcceso
 
         oPerfil.Inicializar()
@@ -330,6 +333,7 @@ Partial Module General
             ' is returned without Operacion.
             oPerfil.Operacion = oPerfilAcceso.Operacion
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             ' Including CommandText shows which of the two queries failed. The partly filled
             ' profile is still returned.
             MessageBox.Show("Se ha producido error: " & ex.Message & _
@@ -354,7 +358,7 @@ Partial Module General
 
         Dim oPersona As New persona
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
 
         oPersona.Inicializar()
         ' The command is bound before the Try, but the connection is opened inside it, so a failed
@@ -538,6 +542,7 @@ Partial Module General
             End While
             dr.Close()
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MessageBox.Show(ex.Message, "Error en funcion BuscarPersona", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         ' The persona is returned even after an error, so a failed lookup yields a partly filled
