@@ -26,8 +26,7 @@ Partial Module General
                 cnx.Open()
             End If
 
-            Dim reader As OleDbDataReader
-            reader = Cmd.ExecuteReader
+            Using reader As OleDbDataReader = Cmd.ExecuteReader
             ' If several rows match, each overwrites the previous one, so the last row read wins.
             While reader.Read()
                 ' IDEnroll is set only when a row is found. Otherwise it keeps the value from
@@ -68,7 +67,7 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_vencimiento2")) Then fBuscarPersonaIdEnroll.VencimientoVarios = reader.Item("per_vencimiento2")
                 If Not IsDBNull(reader.Item("per_fechanacimiento")) Then fBuscarPersonaIdEnroll.FechaNacimiento = reader.Item("per_fechanacimiento")
                 If Not IsDBNull(reader.Item("per_direccion")) Then fBuscarPersonaIdEnroll.Direccion = reader.Item("per_direccion")
-                If Not IsDBNull(reader.Item("per_telefono")) Then fBuscarPersonaIdEnroll.Direccion = reader.Item("per_telefono")
+                If Not IsDBNull(reader.Item("per_telefono")) Then fBuscarPersonaIdEnroll.Telefono = reader.Item("per_telefono")
                 If Not IsDBNull(reader.Item("per_horasfijas")) Then fBuscarPersonaIdEnroll.HorasFijas = reader.Item("per_horasfijas")
                 If Not IsDBNull(reader.Item("per_clave_reloj")) Then fBuscarPersonaIdEnroll.ClaveReloj = reader.Item("per_clave_reloj")
                 If Not IsDBNull(reader.Item("per_mail")) Then fBuscarPersonaIdEnroll.Mail = reader.Item("per_mail")
@@ -85,6 +84,7 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_cuil")) Then fBuscarPersonaIdEnroll.cuil = reader.Item("per_cuil") Else fBuscarPersonaIdEnroll.cuil = ""
             End While
             reader.Close()
+            End Using
         Catch ex As Exception
             ' The exception is swallowed after the message, so the persona returned may be only
             ' partly filled.
@@ -129,8 +129,7 @@ Partial Module General
                 cnx.Open()
             End If
 
-            Dim reader As OleDbDataReader
-            reader = Cmd.ExecuteReader
+            Using reader As OleDbDataReader = Cmd.ExecuteReader
             ' Same last-row-wins rule as the enrolment lookup. With no match, every field keeps
             ' its Inicializar value and IDPersona stays -1.
             While reader.Read()
@@ -165,7 +164,7 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_vencimiento2")) Then fBuscarPersonaLegajo.VencimientoVarios = reader.Item("per_vencimiento2")
                 If Not IsDBNull(reader.Item("per_fechanacimiento")) Then fBuscarPersonaLegajo.FechaNacimiento = reader.Item("per_fechanacimiento")
                 If Not IsDBNull(reader.Item("per_direccion")) Then fBuscarPersonaLegajo.Direccion = reader.Item("per_direccion")
-                If Not IsDBNull(reader.Item("per_telefono")) Then fBuscarPersonaLegajo.Direccion = reader.Item("per_telefono")
+                If Not IsDBNull(reader.Item("per_telefono")) Then fBuscarPersonaLegajo.Telefono = reader.Item("per_telefono")
                 If Not IsDBNull(reader.Item("per_horasfijas")) Then fBuscarPersonaLegajo.HorasFijas = reader.Item("per_horasfijas")
                 If Not IsDBNull(reader.Item("per_clave_reloj")) Then fBuscarPersonaLegajo.ClaveReloj = reader.Item("per_clave_reloj")
                 If Not IsDBNull(reader.Item("per_mail")) Then fBuscarPersonaLegajo.Mail = reader.Item("per_mail")
@@ -182,6 +181,7 @@ Partial Module General
                 If Not IsDBNull(reader.Item("per_cuil")) Then fBuscarPersonaLegajo.cuil = reader.Item("per_cuil") Else fBuscarPersonaLegajo.cuil = ""
             End While
             reader.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error en funcion fBuscarPersonaIdEnroll", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
