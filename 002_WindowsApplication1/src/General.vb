@@ -485,12 +485,13 @@ Partial Module General
         ' line that is moved or removed shifts every later value onto the wrong setting, and a
         ' fallback's key text, such as "MantimientoBD", has no effect.
         Dim miFichero As New System.IO.StreamReader(Ruta)
+        Try
         Dim linea, Dato() As String
 
         ' Past the end of the file ReadLine returns Nothing, and Nothing = "" is True in VB, so a
         ' short file gets the fallbacks for its missing lines. A non-empty line without "=" makes
-        ' Dato(1) throw IndexOutOfRangeException. Only the text between the first and second "="
-        ' is kept, so "claveBD=a=b" yields "a".
+        ' Dato(1) throw IndexOutOfRangeException. Except for passCC and claveBD, which keep all
+        ' text after the first "=", only the text between the first and second "=" is kept.
         linea = miFichero.ReadLine
         ' Each empty-line fallback is defined here on its own and is not the value the new-file
         ' block writes. Here it is AsisXXI.mdb in the application folder; there it is
@@ -516,7 +517,7 @@ Partial Module General
 
         linea = miFichero.ReadLine
         If linea = "" Then linea = "passCC=masterkey"
-        Dato = Split(linea, "=")
+        Dato = Split(linea, "=", 2)
         oSistemaCFG.passCC = Dato(1)
 
         linea = miFichero.ReadLine
@@ -561,7 +562,7 @@ Partial Module General
 
         linea = miFichero.ReadLine
         If linea = "" Then linea = "ClaveBD="
-        Dato = Split(linea, "=")
+        Dato = Split(linea, "=", 2)
         oSistemaCFG.claveBD = Dato(1)
 
         linea = miFichero.ReadLine
@@ -609,7 +610,9 @@ Partial Module General
         Dato = Split(linea, "=")
         oSistemaCFG.dirFotos = Dato(1)
 
+        Finally
         miFichero.Close()
+        End Try
     End Sub
 
 End Module
