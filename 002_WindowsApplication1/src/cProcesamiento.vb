@@ -20,7 +20,7 @@ Public Class cProcesamiento
     Public Sub CargarListaPersonas(ByVal CNX As OleDbConnection)
         Dim CMD As OleDbCommand = New OleDbCommand
 
-        Dim dtr As OleDbDataReader
+        Dim dtr As OleDbDataReader = Nothing
         Dim sNumeracionFecha As String
 
         ListaPersonas = New List(Of persona)
@@ -93,6 +93,8 @@ Public Class cProcesamiento
             dtr.Close()
         Catch ex As Exception
             MessageBox.Show("Error metodo CargarListaPersona de la clase Procesamiento = " & ex.Message)
+        Finally
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then dtr.Close()
         End Try
 
 
@@ -107,7 +109,7 @@ Public Class cProcesamiento
         ListaFichadas = New List(Of cFichada)
 
         ListaFichadas.Clear()
-        Dim dtr As OleDbDataReader
+        Dim dtr As OleDbDataReader = Nothing
         Dim sSQL As String
         Dim sFiltroE As String
         Dim sEventos As String
@@ -154,7 +156,7 @@ Public Class cProcesamiento
                 Application.DoEvents()
                 Dim oFich As New cFichada
                 ' No DBNull checks are made here. A NULL in any column raises inside the loop,
-                ' which ends the load with only the earlier rows in the list.
+                ' which ends the load; the error is shown and raised to the caller.
                 oFich.id = dtr.Item("idfichada")
                 oFich.Estado = dtr.Item("fichada_estado")
                 oFich.Evento = dtr.Item("fichada_evento")
@@ -171,6 +173,9 @@ Public Class cProcesamiento
         Catch ex As Exception
             ' The message includes the full SQL text so the failing filter can be seen.
             MessageBox.Show("Error: " & ex.Message & " CMD: " & CMD.CommandText, "Rutina CargarListaFichadas de la clase cProceso", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Throw
+        Finally
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then dtr.Close()
         End Try
 
     End Sub
@@ -442,6 +447,7 @@ Public Class cReproceso
             Justificaciones = False
             Fichadas = False
             ProcesoOriginal = False
+            Feriado = False
             Personas = New List(Of Long)
         End Sub
     End Class
