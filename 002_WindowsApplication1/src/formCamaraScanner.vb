@@ -52,8 +52,15 @@ Public Class formCamaraScanner
     Private Sub video_nuevoFrame1(ByVal sender As System.Object, ByVal eventargs As NewFrameEventArgs)
         ' The frame is cloned because AForge reuses or disposes its frame bitmap after the
         ' NewFrame handler returns.
-        IMAGEN = CType(eventargs.Frame.Clone, Bitmap)
+        Dim cuadro As Bitmap = CType(eventargs.Frame.Clone, Bitmap)
+        Me.BeginInvoke(New Action(Of Bitmap)(AddressOf pMostrarFrame), cuadro)
+    End Sub
+
+    Private Sub pMostrarFrame(ByVal cuadro As Bitmap)
+        Dim anterior As Bitmap = IMAGEN
+        IMAGEN = cuadro
         pbScanner.Image = CType(IMAGEN, Image)
+        If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
     Private Sub timerBegin_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerBegin.Tick
@@ -94,9 +101,9 @@ Public Class formCamaraScanner
                 lblEmision.Text = lineas(9)
                 lblVencimiento.Text = lineas(12)
                 lblNacionalidad.Text = lineas(6)
-                ' This implicit String to Date conversion follows the current culture and throws
-                ' if the text does not parse.
-                fechaActual = lineas(12)
+                ' This String to Date conversion follows the current culture; text that does not
+                ' parse leaves the earliest date.
+                Date.TryParse(lineas(12), fechaActual)
             ElseIf lineas.Count > 7 Then
                 lblTramite.Text = lineas(0)
                 lblApellido.Text = lineas(1)
@@ -107,7 +114,7 @@ Public Class formCamaraScanner
                 lblNacimiento.Text = lineas(6)
                 lblEmision.Text = lineas(7)
                 fechaActual = Now
-                fechaActual.AddDays(1)
+                fechaActual = fechaActual.AddDays(1)
             End If
             ' Only three cases act: a visitor (IDPersona > 0, TipoPersona 2), an employee or
             ' permanent (TipoPersona 0 or 1), and not found (IDPersona < 0). An IDPersona of 0 or
@@ -137,7 +144,7 @@ Public Class formCamaraScanner
                 FormAccesosGestionVisitas.txtNombre.Text = lblNombre.Text
                 FormAccesosGestionVisitas.txtLegajo.Text = lblDoc.Text
             End If
-            If fechaActual <= Now Then
+            If fechaActual > Now Then
                 lblVencido.Visible = False
             Else
                 lblDoc.ForeColor = Color.Red
@@ -163,7 +170,9 @@ Public Class formCamaraScanner
     Private Sub formCamaraScanner_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Try
             ' This has its own Try because scnFUENTE is Nothing when no camera was opened.
+            RemoveHandler scnFUENTE.NewFrame, AddressOf video_nuevoFrame1
             scnFUENTE.SignalToStop()
+            scnFUENTE.WaitForStop()
         Catch ex As Exception
         End Try
         Try
