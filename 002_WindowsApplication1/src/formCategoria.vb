@@ -216,6 +216,7 @@ Public Class formCategoria
         oCategoria.ControlPausa = ""
         oCategoria.ControlFeriado = ""
         oCategoria.ControlFranco = ""
+        oCategoria.ControlPausaHorario = ""
         pMostrarCategoria()
         ' Blanked after the display call, which would otherwise show the -1 placeholder.
         txtID.Text = ""
@@ -236,7 +237,8 @@ Public Class formCategoria
                 oCNX.Open()
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         ' With more than one checked row, every checked row is deleted. With one or none, the
@@ -483,7 +485,6 @@ Public Class formCategoria
         If oCategoria.Operacion = 1 Then
             Retorno = fAltaCategoria(oCNX, oCategoria)
             If Retorno = 0 Then
-                oCategoria.IDCategoria = Retorno
                 MessageBox.Show("Se realizo el alta con exito", "Alta de categoria", MessageBoxButtons.OK, MessageBoxIcon.Information)
             ElseIf Retorno = -6 Then
                 ' Per the messages, -6 from fAltaCategoria and fEditarCategoria means the
