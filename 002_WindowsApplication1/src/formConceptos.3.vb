@@ -6,7 +6,7 @@ Partial Public Class formConceptos
     ''' this method serves.
     ''' </summary>
     Private Sub TextBoxX3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtEtiquetaHsNocturnas.TextChanged
-
+        oConceptos(0).Cambio = True
     End Sub
 
     ''' <summary>
