@@ -142,7 +142,6 @@ Public Class formFeriados
             Auditoria.Antes = ""
             iReturn = fAltaFeriado(oCNX, oFeriado)
             If iReturn = 0 Then
-                oFeriado.IDFeriado = iReturn
                 MessageBox.Show("Alta exitosa")
             Else
                 If iReturn = -9 Then
@@ -256,6 +255,7 @@ Public Class formFeriados
         Me.txtDescripcion.Text = ""
         Me.chkHsNormales.Checked = False
         Me.chkHsFeriado.Checked = False
+        Me.chkCruceDia.Checked = False
     End Sub
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs)
         pBorrarFeriado()
@@ -277,6 +277,8 @@ Public Class formFeriados
                 oCNX.Open()
             End If
         Catch ex As OleDb.OleDbException
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
         If lvFeriados.CheckedIndices.Count > 1 Then
             If MessageBox.Show("Hay mas de un feriado seleccionado. Realmente desdea eliminarlos a todos?", "Baja de feriados", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
@@ -322,6 +324,7 @@ Public Class formFeriados
                     Auditoria.Antes = "Des: " & oFeriado.Descripcion & ", Fec: " & oFeriado.Fecha
                     fGrabarAuditoria(Auditoria, oCNX, "pBorrarFeriado")
                 Catch ex As OleDb.OleDbException
+                    MessageBox.Show(ex.Message)
                 End Try
             End If
         End If
@@ -417,7 +420,7 @@ Public Class formFeriados
             Me.lvFeriados.Items.Item(I).Checked = False
         Next
     End Sub
-    Private Sub dtpFecha_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub dtpFecha_ValueChanged(sender As Object, e As EventArgs) Handles dtpFecha.ValueChanged
         oFeriado.Cambio = True
     End Sub
 
