@@ -41,8 +41,8 @@ Public Class formGrupos
             txtAgrupacion2.Select()
             Exit Sub
         End If
-        ' Level 2 is compared with level 1 here and with level 3 below. The comparisons ignore
-        ' case.
+        ' Level 2 is compared with level 1 here, and level 3 with levels 2 and 1 below. The
+        ' comparisons ignore case.
         If txtAgrupacion2.Text.ToUpper = txtAgrupacion1.Text.ToUpper Then
             MessageBox.Show("No puede repetir descripcion de agruapaciones.", "Verifique", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtAgrupacion2.Select()
@@ -54,6 +54,11 @@ Public Class formGrupos
             Exit Sub
         End If
         If txtAgrupacion2.Text.ToUpper = txtAgrupacion3.Text.ToUpper Then
+            MessageBox.Show("No puede repetir descripcion de agruapaciones.", "Verifique", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            txtAgrupacion3.Select()
+            Exit Sub
+        End If
+        If txtAgrupacion1.Text.ToUpper = txtAgrupacion3.Text.ToUpper Then
             MessageBox.Show("No puede repetir descripcion de agruapaciones.", "Verifique", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtAgrupacion3.Select()
             Exit Sub
@@ -124,10 +129,10 @@ Public Class formGrupos
 
     Private Sub formGrupos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         pDimensionarTextosTS(Me)
-        General.oSistemaCFG.CambioAgr = False
         txtAgrupacion1.Text = General.oSistemaCFG.Agrupacion1
         txtAgrupacion2.Text = General.oSistemaCFG.Agrupacion2
         txtAgrupacion3.Text = General.oSistemaCFG.Agrupacion3
+        General.oSistemaCFG.CambioAgr = False
         cbAgrupaciones.Items.Clear()
         cbAgrupaciones.Items.Add(General.oSistemaCFG.Agrupacion1)
         cbAgrupaciones.Items.Add(General.oSistemaCFG.Agrupacion2)
@@ -307,7 +312,7 @@ Public Class formGrupos
     ''' <summary>
     ''' With True, takes the focused row, or row 0 when nothing is focused. With False, looks for
     ''' the row whose id equals oGrupo.IDGrupo, to find a group again after the list is reloaded.
-    ''' The False branch reads row 0 before any count check, so it needs a non-empty list.
+    ''' The False branch checks the count before reading row 0.
     ''' </summary>
     Private Sub pSeleccionarGrupo(ByVal bItmFocused As Boolean)
         Dim i As Integer
@@ -319,7 +324,7 @@ Public Class formGrupos
                 ItmIndex = 0
             End Try
         Else
-            If ItmIndex = 0 And lvGrupos.Items.Item(ItmIndex).Text <> oGrupo.IDGrupo Then
+            If lvGrupos.Items.Count > 0 AndAlso ItmIndex = 0 AndAlso lvGrupos.Items.Item(ItmIndex).Text <> oGrupo.IDGrupo Then
                 For i = 0 To lvGrupos.Items.Count - 1
                     If lvGrupos.Items.Item(i).Text = oGrupo.IDGrupo Then
                         ItmIndex = lvGrupos.Items.Item(i).Index
@@ -630,7 +635,7 @@ Public Class formGrupos
                         dbReader.Close()
                     End If
                 End If
-                oGrupo.Operacion = 0
+                If bGraba Then oGrupo.Operacion = 0
             End If
         Else 'Edicion de grupo
             oAuditoria.Operacion = "Edicion"
@@ -756,6 +761,8 @@ Public Class formGrupos
 
                 Catch ex As Exception
                     MessageBox.Show("Se ha producido un error al conectarse a la base de datos ATT: " & oSistemaCFG.DirbaseDatosAtt & ". Error: " & ex.Message & ". CMD: " & cmdBaseATT.CommandText, "Error de conexion base ATT", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Finally
+                    cnxBaseATT.Close()
                 End Try
             End If
         End If
@@ -867,6 +874,7 @@ Public Class formGrupos
                             iReg = iReg + 1
                         End If
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                         iReg = iReg + 1
                     End Try
                 Else
@@ -917,6 +925,7 @@ Public Class formGrupos
                 MessageBox.Show(ex.Message)
             End Try
         End If
+        cnxBaseATT.Close()
         oGrupo.Operacion = 0
         Call General.pCargarListaGrupos(Me.fComandoBusqueda(), lvGrupos)
         Call pInHabilitarControles()
@@ -991,11 +1000,13 @@ Public Class formGrupos
                     iReg = iReg + 1
                 Catch ex As Exception
                     MessageBox.Show("Archivo invalido. Error: " & ex.Message, "Rutina Importar Sectores", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    lector.Close()
                     ' Skips the count message but still re-enables the controls. The controls are
                     ' re-enabled also when the dialog is cancelled.
                     GoTo FinProc
                 End Try
             End While
+            lector.Close()
             MessageBox.Show("Se importaron " & iReg & " registros", "Fin de la importacion", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
 
@@ -1082,7 +1093,7 @@ FinProc:
         Dim cnxBaseAtt As New OleDbConnection
         Dim cmdBaseATT As New OleDbCommand
         Dim cmdXXI As New OleDbCommand
-        Dim dbReader As OleDbDataReader
+        Dim dbReader As OleDbDataReader = Nothing
         Dim dept As String
         Dim inserts As Integer
         inserts = 0
@@ -1124,6 +1135,9 @@ FinProc:
             dbReader.Close()
         Catch ex As Exception
             MessageBox.Show("Se ha producido un error al sincronizar con las bases ATT. Error: " & ex.Message & ". cmdXXI: " & cmdXXI.CommandText & ". cmdATT: " & cmdBaseATT.CommandText, "Rutina Sincronizar grupos con  ATT", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If dbReader IsNot Nothing AndAlso Not dbReader.IsClosed Then dbReader.Close()
+            cnxBaseAtt.Close()
         End Try
         ' Shown even after an error; inserts then holds only the rows added before the failure.
         MessageBox.Show("Se han insertado " & inserts & " grupos a la base de datos ATT. Si ya tiene personas cargadas, es aconsejable que realice la sincronizacion de personas ATT para reasignar los nuevos ID de los grupos", "Runina Sincronizar grupos con ATT", MessageBoxButtons.OK, MessageBoxIcon.Warning)
