@@ -38,7 +38,7 @@ Partial Public Class formHorarios
             cbTipo.Text = "R.Flexible"
         End If
         txtHorasFijas.Text = fHoraIntStr(oHorario.HorasFijas)
-        If oHorario.PausaPagaExtras = "S" Then chkPausaPagaExtras.Checked = True
+        chkPausaPagaExtras.Checked = (oHorario.PausaPagaExtras = "S")
         intTolE1.Value = oHorario.TolE1
         intTolE2.Value = oHorario.TolE2
         intTolS1.Value = oHorario.TolS1
@@ -99,7 +99,7 @@ Partial Public Class formHorarios
                 End If
                 If fBuscarID("select idhorario as id from horarios where hor_descripcion  = '" & Replace(txtDescripcion.Text, "'", "''") & "' and not idhorario = " & oHorario.idHorario, oCNX) > -1 Then
                     MessageBox.Show("La descripcion ya esta asignada a otro horario. Reingrese", "pGrabarHorario - validacion descripcion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    txtCodigo.Select()
+                    txtDescripcion.Select()
                     Exit Sub
                 End If
             ElseIf oHorario.Operacion = 1 Then ' solo valido si alta 
@@ -111,7 +111,7 @@ Partial Public Class formHorarios
                 End If
                 If fBuscarID("select idhorario as id from horarios where hor_descripcion  = '" & Replace(txtDescripcion.Text, "'", "''") & "'", oCNX) > -1 Then
                     MessageBox.Show("La descripcion ya esta asignada a otro horario. Reingrese", "pGrabarHorario - validacion descripcion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    txtCodigo.Select()
+                    txtDescripcion.Select()
                     Exit Sub
                 End If
             End If
@@ -143,6 +143,7 @@ Partial Public Class formHorarios
                 Catch ex As Exception
                     MessageBox.Show("Error en la actualizacion de horario = " & ex.Message)
                     MessageBox.Show(oCmd.CommandText)
+                    Exit Sub
                 End Try
             Else 'Alta
                 oAuditoria.Operacion = "Alta"
@@ -189,7 +190,7 @@ Partial Public Class formHorarios
                     drH.Close()
                 Catch ex As Exception
                     MessageBox.Show("No se ha podido realizar el alta del horario. Error:" & ex.Message & ". cmd= " & oCmd.CommandText, "Alta de horario", MessageBoxButtons.OK, MessageBoxIcon.Information)
-
+                    Exit Sub
                 End Try
             End If
             ' The audit is written only when a save succeeded and Cambio is set. In this form,
