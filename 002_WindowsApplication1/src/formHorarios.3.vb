@@ -306,7 +306,8 @@ Partial Public Class formHorarios
         cmBorrarH.Enabled = False
 
         'cmListadoJ
-        cmNuevoH.Enabled = False
+        cmAgregar.Enabled = False
+        cmEditarJ.Enabled = False
     End Sub
 
     Private Sub pHabilitarControles()
@@ -336,6 +337,8 @@ Partial Public Class formHorarios
             tsmAgregar.Enabled = True
             tsmEditarJ.Enabled = True
             tsmEliminar.Enabled = True
+            cmAgregar.Enabled = True
+            cmEditarJ.Enabled = True
         End If
 
     End Sub
