@@ -286,6 +286,7 @@ Partial Public Class formHorarios
                 CNX3.Open()
             End If
         Catch ex As Exception
+            CNX3.Close()
             MessageBox.Show("Error con la conexion de datos: " & ex.Message, "Rutina pListadoHorarios", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -297,7 +298,8 @@ Partial Public Class formHorarios
             CMD3.CommandText = "delete from rptlsthorariosasistencia"
             CMD3.ExecuteNonQuery()
         Catch ex As Exception
-            MessageBox.Show("Error limpiando tabla del listado: " & ex.Message & ". CMD: " & CMD.CommandText, "Rutina pListadoHorarios", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            CNX3.Close()
+            MessageBox.Show("Error limpiando tabla del listado: " & ex.Message & ". CMD: " & CMD3.CommandText, "Rutina pListadoHorarios", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
 
@@ -402,9 +404,12 @@ Partial Public Class formHorarios
             End While
             RD.Close()
         Catch ex As Exception
+            If RD IsNot Nothing Then RD.Close()
+            CNX3.Close()
             MessageBox.Show(sR5 & " - Error leyendo datos de horarios o escribiendo en en la tabla del listado: " & ex.Message & ". CMD: " & CMD.CommandText & ". CMD-2: " & CMD2.CommandText, "Rutina pListadoHorarios", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
+        CNX3.Close()
 
         ' The report is pointed at the file just filled, in the application folder, so it reads
         ' these rows wherever the program is installed.
