@@ -140,6 +140,8 @@ Partial Public Class formJornada
         Me.txtJFCantidad2.Text = "00:00"
         Me.txtJFCantidad3.Text = "00:00"
         Me.txtJFEntradaTope.Text = "__:__"
+        Me.txtJFEntradaMinima.Text = "__:__"
+        Me.txtCambioDia.Text = "__:__"
 
         ' Day-number types hide the weekday boxes and the all/none labels and show intDias; the
         ' other types do the reverse.
