@@ -129,6 +129,14 @@ Partial Public Class formJornada
                         Return False
                     End If
                 End If
+                If txtJPS2.Text <> "__:__" Then
+                    If CDbl(Mid(txtJPS2.Text, 1, 2)) > 23 Or CDbl(Mid(txtJPS2.Text, 4, 2)) > 59 Then
+                        MessageBox.Show("Error en la hora de salida 2.", "Error en la carga de datos. Verifique", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        txtJPS2.Select()
+                        txtJPS2.SelectAll()
+                        Return False
+                    End If
+                End If
 
                 If txtJPExE.Text <> "__:__" Then
                     If CDbl(Mid(txtJPExE.Text, 1, 2)) > 23 Or CDbl(Mid(txtJPExE.Text, 4, 2)) > 59 Then
@@ -302,7 +310,7 @@ Partial Public Class formJornada
         oJornada.Cambio = True
     End Sub
     Private Sub cbJPExtA_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbJPExtA.SelectedIndexChanged
-
+        oJornada.Cambio = True
     End Sub
     Private Sub cbJPExtI_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbJPExtI.SelectedIndexChanged
         oJornada.Cambio = True
@@ -347,7 +355,8 @@ Partial Public Class formJornada
     Private Sub txtJFEntradaMinima_LostFocus(sender As Object, e As EventArgs) Handles txtJFEntradaMinima.LostFocus
         ' Pads a short typed time into hh:mm. A third character that is already ":", "+" or "-"
         ' leaves the text alone. Examples: "083" becomes "08:30", because the single minute digit
-        ' is taken as tens; "08" becomes "08:00"; "8" becomes "08:00"; "0830" becomes "08:30".
+        ' is taken as tens; "08" becomes "08:00"; "8" becomes "08:00"; "0830" and "8:30" become
+        ' "08:30".
         ' Text of length 5 or more is never changed.
         If txtJFEntradaMinima.Text.Length = 3 And
             Not Mid(txtJFEntradaMinima.Text, 3, 1) = ":" And
@@ -358,6 +367,8 @@ Partial Public Class formJornada
             txtJFEntradaMinima.Text = Mid(txtJFEntradaMinima.Text, 1, 2) + ":00"
         ElseIf txtJFEntradaMinima.Text.Length = 1 Then
             txtJFEntradaMinima.Text = "0" + Mid(txtJFEntradaMinima.Text, 1, 1) + ":00"
+        ElseIf txtJFEntradaMinima.Text.Length = 4 And Mid(txtJFEntradaMinima.Text, 2, 1) = ":" Then
+            txtJFEntradaMinima.Text = "0" + txtJFEntradaMinima.Text
         ElseIf txtJFEntradaMinima.Text.Length = 4 And
             Not Mid(txtJFEntradaMinima.Text, 3, 1) = ":" And
             Not Mid(txtJFEntradaMinima.Text, 3, 1) = "+" And
