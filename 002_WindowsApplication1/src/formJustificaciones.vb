@@ -152,6 +152,8 @@ Public Class formJustificaciones
             End If
 
         Catch ex As OleDbException
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         ' More than one checked box switches to bulk delete of the checked rows and asks one
@@ -211,7 +213,7 @@ Public Class formJustificaciones
                     oAuditoria.Antes = "id: " & oJustificacion.IDJustificacion & ", Cod: " & oJustificacion.Codigo & ", Des: " & oJustificacion.Descripcion
                     fGrabarAuditoria(oAuditoria, oCNX, "pBorrarJustificacion")
                 Catch ex As OleDbException
-
+                    MessageBox.Show(ex.Message)
                 End Try
 
             End If
@@ -612,9 +614,9 @@ Public Class formJustificaciones
                     ' and is caught below.
                     aTexto = oArchivo.ReadLine.Split(";")
                     If aTexto(2) = "Falso" Or aTexto(2) = "False" Then
-                        sPagaHoras = "S"
-                    Else
                         sPagaHoras = "N"
+                    Else
+                        sPagaHoras = "S"
                     End If
                     ' OleDb binds "?" placeholders by position, not by name, so the Add calls
                     ' below must follow the column order of this statement.
@@ -634,10 +636,12 @@ Public Class formJustificaciones
                     ' The import stops at the first bad line. Rows inserted before it stay in the
                     ' table, and no audit entry is written for any imported row.
                     MessageBox.Show("Archivo invalido. Verifique que tenga las 6 columnas necesarias. Error: " & ex.Message & ". Comando en conflicto: " & cmTrabajo.CommandText, "Rutina Importar Justificaciones", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    oArchivo.Close()
                     pHabilitarControles()
                     Exit Sub
                 End Try
             Loop
+            oArchivo.Close()
 
             MessageBox.Show("Se importaron " & iLinea & " registros", "Fin de la importacion", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
