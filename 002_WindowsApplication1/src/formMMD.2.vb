@@ -162,7 +162,7 @@ Partial Public Class formMMD
             oLista.View = View.Details
 
             Dim oComando As New OleDb.OleDbCommand(sComando, cnx)
-            Dim oReader As OleDb.OleDbDataReader = oComando.ExecuteReader
+            Using oReader As OleDb.OleDbDataReader = oComando.ExecuteReader
             Dim sFecha, sApellido, sNombre, sLegajo As String
             Dim i As Integer = 0
 
@@ -198,6 +198,7 @@ Partial Public Class formMMD
             End While
 
             oReader.Close()
+            End Using
 
         Catch ex As OleDb.OleDbException
             MessageBox.Show("Error " & ex.Message)
