@@ -285,6 +285,10 @@ Partial Public Class formMMD
                 txtCambioDia.Visible = False
                 lblDescontarPausa.Visible = True
                 cbDescontarPausa.Visible = True
+                intTolE1.Enabled = (oUsuarioLogueado.PermisoMMDHorario = pABM)
+                intTolE2.Enabled = (oUsuarioLogueado.PermisoMMDHorario = pABM)
+                intTolS1.Enabled = (oUsuarioLogueado.PermisoMMDHorario = pABM)
+                intTolS2.Enabled = (oUsuarioLogueado.PermisoMMDHorario = pABM)
             End If
             If pResultado.Calculo = "T" Then
                 cbCalculo.Text = "Total"
