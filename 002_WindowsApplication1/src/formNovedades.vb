@@ -233,7 +233,8 @@ Public Class formNovedades
                 oCNX.Open()
             End If
         Catch exp As OleDbException
-
+            MessageBox.Show(exp.Message)
+            Exit Sub
         End Try
 
         ' More than one checked row deletes every checked row. With one or no checked rows, the
@@ -304,7 +305,7 @@ Public Class formNovedades
                     oCmd.ExecuteNonQuery()
 
                 Catch exp As OleDbException
-
+                    MessageBox.Show(exp.Message)
                 End Try
             End If
         End If
@@ -1193,10 +1194,11 @@ Public Class formNovedades
     End Sub
 
     ''' <summary>
-    ''' Unlike pCancelarNovedad, this does not enable the browse controls again afterwards.
+    ''' Like pCancelarNovedad, this enables the browse controls again afterwards.
     ''' </summary>
     Private Sub SeleccionarNingunaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles cmCancelar.Click
         pInhabilitarControles()
+        pHabilitarControles()
         oNovedad.Operacion = 0
     End Sub
 
