@@ -173,7 +173,7 @@ Partial Public Class formPersonas
         'y si llego hasta aqui entonces hay al menos un dato en el COMMAndtext y hay dos o mas cosas en el WHERE
         'entonces armo el comando. Sino aviso que no seleccionaron nada, cancelo la carga del comando y dejo salir.
         'Si hubiera algo que cambiar, entonces armo la cadena de personas seleccionadas
-        If Me.chkExtrasMO.Checked = True Or Me.chkSIMO.Checked = True Or chkPyUMO.Checked = True Or cbAg1MO.Text.Length > 0 _
+        If ((optActivar.Checked = True Or optDesactivar.Checked = True) And (Me.chkExtrasMO.Checked = True Or Me.chkSIMO.Checked = True Or chkPyUMO.Checked = True)) Or cbAg1MO.Text.Length > 0 _
                                    Or cbAg2MO.Text.Length > 0 Or cbAg3MO.Text.Length > 0 Or cbCategoriaMO.Text.Length > 0 _
                                    Or cbHorarioMO.Text.Length > 0 Or dtiFechaAltaMO.Text.Length > 0 _
                                    Or dtiInicioRotacionMO.Text.Length > 0 Then
