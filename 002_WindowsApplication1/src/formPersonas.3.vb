@@ -337,7 +337,7 @@ Partial Public Class formPersonas
             End If
 
             If chkEmpleados.Checked = True Then
-                If txtBuscar.Text.Length = 0 Then
+                If consulta.IndexOf(" where ", StringComparison.OrdinalIgnoreCase) < 0 Then
                     consulta = consulta & " WHERE per_tipo_persona = " & CStr(0)
                 Else
                     consulta = consulta & " AND per_tipo_persona = " & CStr(0)
@@ -369,7 +369,7 @@ Partial Public Class formPersonas
         End If
     End Sub
     Private Sub lvPersonas_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvPersonas.DoubleClick
-        pEditarPersona()
+        If oUsuarioLogueado.PermisoPersonas = 0 Then pEditarPersona()
     End Sub
     Private Sub MarcarTodasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarcarTodasToolStripMenuItem.Click
         For i As Integer = 0 To lvPersonas.Items.Count - 1
