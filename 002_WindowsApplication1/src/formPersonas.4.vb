@@ -144,7 +144,7 @@ Partial Public Class formPersonas
             ' text it had reached.
             Try
                 'Huellas y rostros
-                lblHuellas.Text = "Sin huellas, ni rostros"
+                lblHuellas.Text = ""
                 If oPersona.Huellas.Count > 0 Then
                     lblHuellas.Text = "Huellas ZK: " & oPersona.Huellas.Count
                 End If
@@ -165,6 +165,9 @@ Partial Public Class formPersonas
             Catch ex As Exception
 
             End Try
+            If lblHuellas.Text.Length = 0 Then
+                lblHuellas.Text = "Sin huellas, ni rostros"
+            End If
             ' Face tags are appended after the fingerprint text, so this must run after the block
             ' above. The result reads like ". Rostro ZK FC VL".
             If oPersona.iFaceLen > 0 Or oPersona.iFaceLenFC > 0 Or oPersona.iFaceLenVL > 0 Then
