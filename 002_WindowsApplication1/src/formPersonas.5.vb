@@ -28,7 +28,6 @@ Partial Public Class formPersonas
         Dim sOrigen As String
         Dim bRecalcular As Boolean
         Dim fechaAlta As String
-        Dim fechaHoy As String
         Dim sComando As String
         Dim oHorario2 As New cHorario
 
@@ -45,20 +44,17 @@ Partial Public Class formPersonas
         ' 4-5, year 7-10. An empty field yields "" because Mid past the end returns an empty
         ' string, so the check below still runs.
         fechaAlta = Mid(dtiFechaAlta.Text, 7, 4) & Mid(dtiFechaAlta.Text, 4, 2) & Mid(dtiFechaAlta.Text, 1, 2)
-        ' Slicing CStr(Now) the same way requires the current culture to print dates as
-        ' dd/mm/yyyy.
-        fechaHoy = Mid(CStr(Now), 7, 4) & Mid(CStr(Now), 4, 2) & Mid(CStr(Now), 1, 2)
 
         If dtiFechaAlta.Text = "" Then
             MessageBox.Show("No puede dejar vacio el campo Fecha Alta", "Edicion de persona", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             dtiFechaAlta.Select()
             Return
         End If
-        If Val(fechaHoy) - Val(fechaAlta) > 90 And oPersona.Operacion = 1 Then
+        If Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = 1 Then
             If MessageBox.Show("El campo 'Fecha de alta' tiene una antiguedad mayor a 3 meses. Esto quiere decir que el sistema va a procesar mas de 3 meses y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
-        ElseIf (Val(oPersona.FechaAlta) - Val(fechaAlta) > 0) And Val(fechaHoy) - Val(fechaAlta) > 301 And oPersona.Operacion = 2 Then
+        ElseIf (Val(oPersona.FechaAlta) - Val(fechaAlta) > 0) And Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = 2 Then
             If MessageBox.Show("El campo 'Fecha de alta' es mas antigua que la fecha de alta original y es mas de 3 meses antigua que la fecha actual. Esto quiere decir que el sistema va a procesar mas de 3 meses de informacion y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -135,7 +131,7 @@ Partial Public Class formPersonas
         End If
 
         ' 4294967295 equals UInt32.MaxValue.
-        If CLng(txtTarjeta.Text) > 4294967295L Then
+        If txtTarjeta.Text <> "" AndAlso CLng(txtTarjeta.Text) > 4294967295L Then
             MessageBox.Show("El valor ingresado excede el valor maximo permitido (4294967295)", "Edicion de persona", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -162,11 +158,11 @@ Partial Public Class formPersonas
             End If
         End If
 
-        If Not IsNumeric(txtTarjeta.Text) Then
+        If txtTarjeta.Text = "" Then
+            txtTarjeta.Text = CStr(0)
+        ElseIf Not IsNumeric(txtTarjeta.Text) Then
             MessageBox.Show("El valor ingresado en el campo Tarjeta ZK no es invalido", "Edicion de persona", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
-        ElseIf txtTarjeta.Text = "" Then
-            txtTarjeta.Text = CStr(0)
         End If
 
         ' Categoria is only required when a horario is chosen, and never for F22 Net, F22net /
@@ -291,6 +287,7 @@ Partial Public Class formPersonas
 
         Catch ex As Exception
             MessageBox.Show("Error capturando datos de la persona", "Rutina pGrabarPErsona", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
         End Try
 
         bRecalcular = False
