@@ -50,7 +50,7 @@ Partial Public Class formPersonas
         Dim blnSalir As Boolean
         Dim lngElementoBorrado As Integer
         Dim oAuditoria As New cAuditoria
-        Dim rdrRegistradores As OleDbDataReader
+        Dim rdrRegistradores As OleDbDataReader = Nothing
         Dim strComando As String
         Dim strSQL As String = ""
         oAuditoria.Usuario = oUsuarioLogueado.id
@@ -135,6 +135,9 @@ Partial Public Class formPersonas
                         rdrRegistradores.Close()
                     Catch objError As OleDbException
                         MessageBox.Show(objError.Message)
+                        blnSalir = True
+                    Finally
+                        If rdrRegistradores IsNot Nothing AndAlso Not rdrRegistradores.IsClosed Then rdrRegistradores.Close()
                     End Try
                 Else
                     lngContador += 1
@@ -186,6 +189,8 @@ Partial Public Class formPersonas
                     rdrRegistradores.Close()
                 Catch objError As OleDbException
                     MessageBox.Show(objError.Message)
+                Finally
+                    If rdrRegistradores IsNot Nothing AndAlso Not rdrRegistradores.IsClosed Then rdrRegistradores.Close()
                 End Try
             End If
         End If
@@ -458,7 +463,7 @@ Partial Public Class formPersonas
     End Sub
 
     Private Sub lvPersonas_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvPersonas.MouseDoubleClick
-        pEditarPersona()
+        If oUsuarioLogueado.PermisoPersonas = 0 Then pEditarPersona()
     End Sub
 
 
@@ -576,12 +581,14 @@ Partial Public Class formPersonas
 
                 Catch objError As Exception
                     MessageBox.Show("Arhivo invalido. Error: " & objError.Message, "Rutina Importar Personas", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    objStream.Close()
                     pHabilitarControles()
                     Exit Sub
                 End Try
 
 
             End While
+            objStream.Close()
 
             MessageBox.Show("Se importaron " & lngContador & " registros", "Fin de la importacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
