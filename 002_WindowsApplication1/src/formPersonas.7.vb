@@ -100,7 +100,7 @@ Partial Public Class formPersonas
         Try
 
             ' The LOGS folder is created next to the executable if it is missing. If opening the
-            ' logs fails, only a message is shown.
+            ' logs fails, a message is shown and the upload does not start.
             If IO.Directory.Exists(My.Application.Info.DirectoryPath & "\LOGS") = False Then IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\LOGS")
             sw = New StreamWriter(My.Application.Info.DirectoryPath & "\LOGS\upload.log", False)
             ' The month is zero-padded, so month 3 gives "upload-<year>.03.log". This file is
@@ -110,6 +110,11 @@ Partial Public Class formPersonas
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
+            If sw IsNot Nothing Then sw.Close()
+            If swinfo IsNot Nothing Then swinfo.Close()
+            foo_handle.Free()
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
 
         ' With BASE64 set to 1, the string-based template and face calls on axCZKEM1 exchange
@@ -122,9 +127,9 @@ Partial Public Class formPersonas
         msg = ""
         bResult = True
 
-        If lvPersonas.CheckedItems.Count = 0 Then MessageBox.Show("No ha seleccionado ninguna persona para subir huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        If lvPersonas.CheckedItems.Count = 0 Then MessageBox.Show("No ha seleccionado ninguna persona para subir huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : foo_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
         ' Clocks are only required when the pen-drive option is off.
-        If lvRegistradores.CheckedItems.Count = 0 And chkPenDrive.Checked = False Then MessageBox.Show("No ha seleccionado ningun registrador a donde subir las huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        If lvRegistradores.CheckedItems.Count = 0 And chkPenDrive.Checked = False Then MessageBox.Show("No ha seleccionado ningun registrador a donde subir las huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : foo_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
 
         If chkPenDrive.Checked = False Then
             ' This is the progress share for each person on each clock, rounded to a whole number.
@@ -284,7 +289,7 @@ Partial Public Class formPersonas
                             iPorcentajeHuella = iPorcentajePersona / oPersona.Huellas.Count
                         End If
 
-                        If iPorcentajeHuella = 0 Then pgProgreso.Value += iPorcentajePersona : pgProgreso.Refresh()
+                        If iPorcentajeHuella = 0 Then pgProgreso.Value = Math.Min(pgProgreso.Maximum, pgProgreso.Value + iPorcentajePersona) : pgProgreso.Refresh()
                     Next
 
                     ' This trims the buffer to the bytes actually used. When no record was added,
@@ -383,7 +388,9 @@ Partial Public Class formPersonas
                 iHuellasNO = 0
                 iHuellasOk = 0
 
-                If oRegistrador.Modelo <> "7" Then
+                If oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
+                    upFPClock.EnableDevice(IdEnroll, 0)
+                ElseIf oRegistrador.Modelo <> "7" Then
                     ' The clock is disabled during the upload and enabled again after the person
                     ' loop.
                     axCZKEM1.EnableDevice(IdEnroll, False)
@@ -661,11 +668,12 @@ Partial Public Class formPersonas
                                         End If
                                     End If
                                 ElseIf oRegistrador.Modelo() = "A" Then
+                                    Dim handle As IntPtr = IntPtr.Zero
                                     Try
                                         ' This is a 400800-byte unmanaged buffer. The photo or
                                         ' template bytes are copied into it and passed to
                                         ' SetEnrollPhotoCS by address.
-                                        Dim handle As IntPtr = Runtime.InteropServices.Marshal.AllocHGlobal(400800)
+                                        handle = Runtime.InteropServices.Marshal.AllocHGlobal(400800)
                                         ' A photo file named after IDPersona takes priority. The
                                         ' VL face template is only used when no such file exists.
                                         sRutaRostro = oSistemaCFG.dirFotos & IO.Path.DirectorySeparatorChar & oPersona.IDPersona & ".jpg"
@@ -723,6 +731,8 @@ Partial Public Class formPersonas
                                         End If
                                     Catch ex As Exception
                                         MessageBox.Show(ex.Message)
+                                    Finally
+                                        If handle <> IntPtr.Zero Then Runtime.InteropServices.Marshal.FreeHGlobal(handle)
                                     End Try
                                 End If
                             End If
@@ -779,7 +789,7 @@ Partial Public Class formPersonas
                                         End If
                                     End If
 
-                                    pgProgreso.Value += iPorcentajeHuella
+                                    pgProgreso.Value = Math.Min(pgProgreso.Maximum, pgProgreso.Value + iPorcentajeHuella)
                                     pgProgreso.Refresh()
                                 Next
 
@@ -831,7 +841,7 @@ Partial Public Class formPersonas
                                         swinfo.WriteLine(valTrans & " " & fDescripcionErrorCode(valTrans))
                                     End If
 
-                                    pgProgreso.Value += iPorcentajeHuella
+                                    pgProgreso.Value = Math.Min(pgProgreso.Maximum, pgProgreso.Value + iPorcentajeHuella)
                                     pgProgreso.Refresh()
                                 Next
                             ElseIf oRegistrador.Modelo() = "7" Then
@@ -939,7 +949,7 @@ Partial Public Class formPersonas
                                                         oPersona.IDEnroll, _
                                                         oPersona.NombreCorto, _
                                                         psPassword1, _
-                                                        Privilege, _
+                                                        oPersona.PrivilegioReloj, _
                                                         True) = True Then
                                     lblInfo.Text = oRegistrador.Descripcion & " .. " & oPersona.NombreCorto & _
                                         ", idenroll " & oPersona.IDEnroll & ", Tarjeta: " & lCardNumber & " OK"
@@ -987,9 +997,9 @@ Partial Public Class formPersonas
                             ElseIf oRegistrador.Modelo() = "7" Then
                                 ' Assigning the Long card number to the Integer AdminV is a
                                 ' checked conversion, so on this model a card above 2147483647
-                                ' raises an OverflowException.
-                                AdminV = lCardNumber
-                                If upSBXPC.SetEnrollData1(IdEnroll, _
+                                ' is not sent and is logged as an error.
+                                If lCardNumber <= Integer.MaxValue Then AdminV = lCardNumber
+                                If lCardNumber <= Integer.MaxValue AndAlso upSBXPC.SetEnrollData1(IdEnroll, _
                                                             Direccion, _
                                                             11, _
                                                             Privilege, _
@@ -1047,7 +1057,7 @@ Partial Public Class formPersonas
                         End If
                     End If
                     'actualizo el progreso
-                    If iPorcentajeHuella = 0 Then pgProgreso.Value += iPorcentajePersona : pgProgreso.Refresh()
+                    If iPorcentajeHuella = 0 Then pgProgreso.Value = Math.Min(pgProgreso.Maximum, pgProgreso.Value + iPorcentajePersona) : pgProgreso.Refresh()
                 Next
                 If oRegistrador.Modelo() = "2" Or oRegistrador.Modelo() = "1" Then
                     axCZKEM1.EnableDevice(IdEnroll, True)
@@ -1091,6 +1101,7 @@ fin:
         ' Closing flushes both log files so they can be opened as soon as lblLog is shown.
         sw.Close()
         swinfo.Close()
+        foo_handle.Free()
         lblLog.Visible = True
         pgProgreso.Value = 100
         Me.Cursor = Cursors.Default
