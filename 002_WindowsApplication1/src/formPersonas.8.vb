@@ -82,146 +82,148 @@ Partial Public Class formPersonas
         ' False overwrites the file, so upload.log holds only the latest run. lblLog opens this
         ' file, and it stays hidden until the writer is closed below.
         log = New StreamWriter(My.Application.Info.DirectoryPath & "\LOGS\upload.log", False)
-        log.WriteLine(Now & " - Comienzo del borrado de personas en registradores.")
-        log.WriteLine()
+        Try
+            log.WriteLine(Now & " - Comienzo del borrado de personas en registradores.")
+            log.WriteLine()
 
-        ' oRegistrador is a form member and keeps the last clock after the loop.
-        For i = 0 To lvRegistradores.CheckedItems.Count - 1  'RECORRO REGISTRADORES
-            oRegistrador = fBuscarRegistrador(lvRegistradores.CheckedItems(i).Text, oCNX)
-            log.WriteLine(" > Registrador " & oRegistrador.Descripcion)
+            ' oRegistrador is a form member and keeps the last clock after the loop.
+            For i = 0 To lvRegistradores.CheckedItems.Count - 1  'RECORRO REGISTRADORES
+                oRegistrador = fBuscarRegistrador(lvRegistradores.CheckedItems(i).Text, oCNX)
+                log.WriteLine(" > Registrador " & oRegistrador.Descripcion)
 
-            mNum = oRegistrador.Numero
-            puerto = fNumeroPuerto(oRegistrador.serie)
-            babel = oRegistrador.Velocidad
-            TCP = oRegistrador.TCP
-            clave = oRegistrador.Clave
-
-            If oRegistrador.Modelo = "2" Or oRegistrador.Modelo = "1" Then
-                ' A failed password setup is only logged. The connection is still attempted with
-                ' whatever password the library holds.
-                If objZK.SetCommPassword(clave) = False Then
-                    log.WriteLine(" >> Error al establecer la clave de comunicacion del registrador.")
-                End If
-
+                mNum = oRegistrador.Numero
+                puerto = fNumeroPuerto(oRegistrador.serie)
+                babel = oRegistrador.Velocidad
+                TCP = oRegistrador.TCP
+                clave = oRegistrador.Clave
                 conexion = False
-                If oRegistrador.TipoComunicacion = tSERIE Then
-                    conexion = objZK.Connect_Com(puerto, mNum, babel)    'conecto por puerto serie
-                ElseIf oRegistrador.TipoComunicacion = tETH Then
-                    conexion = objZK.Connect_Net(oRegistrador.IP, TCP)   'conecto por red
-                Else
-                    conexion = objZK.Connect_USB(mNum)   'conecto usb
-                End If
 
-            ElseIf oRegistrador.Modelo = "7" Then
-                ' IP and password are trimmed only for model 7.
-                conexion = upSBXPC.ConnectTcpip(mNum, Trim(oRegistrador.IP), oRegistrador.TCP, Trim(oRegistrador.Clave))
-            ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
-                ' For models 8 and A, the port is opened only when the address and password are
-                ' accepted.
-                If upFPClock.SetIPAddress(oRegistrador.IP, oRegistrador.TCP, oRegistrador.Clave) Then conexion = upFPClock.OpenCommPort(mNum)
-            End If
-
-            ' The OK and failed counters restart for each clock, so each FIN line reports that
-            ' clock alone.
-            If conexion Then
-                x = 0 : u = 0
-                For per = 0 To lvPersonas.CheckedItems.Count - 1  'RECORRO PERSONAS
-                    ' Keeps the form repainting during long clock operations. Other controls can
-                    ' still raise events meanwhile.
-                    Application.DoEvents()
-                    oPersona = fBuscarPersona(lvPersonas.CheckedItems(per).Text, oCNX)
-                    ' All three fingerprint sets are loaded, but only the ZK count goes into the
-                    ' log line.
-                    oPersona.Huellas = fBuscarHuellas(oPersona.IDPersona, "ZK", oCNX)
-                    oPersona.huellasFPVL = fBuscarHuellas(oPersona.IDPersona, "FPVL", oCNX)
-                    oPersona.huellasFC = fBuscarHuellas(oPersona.IDPersona, "FC", oCNX)
-
-                    ' Models 1, 7, 8 and A delete by the numeric enroll id. Model 2's SSR call
-                    ' takes the same id as a string.
-                    idapp = oPersona.IDEnroll
-                    Legajo = oPersona.IDEnroll
-
-                    log.WriteLine(" >> IdEnroll " & oPersona.IDEnroll & ". Persona (" & oPersona.IDPersona & "): " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & ". Cant. de huellas: " & oPersona.Huellas.Count)
-
-                    If oRegistrador.Modelo = "1" Then
-                        If objZK.DeleteEnrollData(mNum, idapp, mNum, 12) Then
-                            ' Only ZK models refresh the clock's data after a successful delete.
-                            objZK.RefreshData(mNum)
-                            lblInfo.Text = "Procesando a " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & " = OK"
-                            lblInfo.Refresh()
-                            log.WriteLine(" >>> Borrado de huella " & Numero & " OK")
-                            x += 1
-                        Else
-                            lblInfo.Text = "Procesando a " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & " = ERROR"
-                            lblInfo.Refresh()
-                            u += 1
-                            log.WriteLine(" >>> Borrado de huella " & Numero & " ERROR")
-                        End If
-                    ElseIf oRegistrador.Modelo = "2" Then
-                        If objZK.SSR_DeleteEnrollData(mNum, Legajo, 12) Then
-                            objZK.RefreshData(mNum)
-                            lblInfo.Text = "Procesando a " & oPersona.NombreCorto & " = OK"
-                            lblInfo.Refresh()
-                            log.WriteLine(" >>> Borrado de huella " & Numero & " OK")
-                            x += 1
-                        Else
-                            lblInfo.Text = "Procesando a " & oPersona.NombreCorto & " = ERR"
-                            lblInfo.Refresh()
-                            u += 1
-                            log.WriteLine(" >>> Borrado de huella " & Numero & " ERROR")
-                        End If
-                    ElseIf oRegistrador.Modelo = "7" Then
-                        If upSBXPC.DeleteEnrollData(mNum, idapp, mNum, 12) Then
-                            lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = OK"
-                            lblInfo.Refresh()
-                            log.WriteLine(" >>> Borrado de huella: OK")
-                            x += 1
-                        Else
-                            lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = ERR"
-                            lblInfo.Refresh()
-                            u += 1
-                            log.WriteLine(" >>> Borrado de huella: ERROR")
-                        End If
-                    ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
-                        If upFPClock.DeleteEnrollData(mNum, idapp, mNum, 12) Then
-                            lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = OK"
-                            lblInfo.Refresh()
-                            log.WriteLine(" >>> Borrado de huella: OK")
-                            x += 1
-                        Else
-                            lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = ERR"
-                            lblInfo.Refresh()
-                            u += 1
-                            log.WriteLine(" >>> Borrado de huella: ERROR")
-                        End If
+                If oRegistrador.Modelo = "2" Or oRegistrador.Modelo = "1" Then
+                    ' A failed password setup is only logged. The connection is still attempted with
+                    ' whatever password the library holds.
+                    If objZK.SetCommPassword(clave) = False Then
+                        log.WriteLine(" >> Error al establecer la clave de comunicacion del registrador.")
                     End If
 
-                    pgProgreso.Value += incrementoProgreso
-                    pgProgreso.Refresh()
-                Next
-            Else
-                log.WriteLine(" >> No se pudo establecer la comunicacion con el registrador.")
-            End If
+                    conexion = False
+                    If oRegistrador.TipoComunicacion = tSERIE Then
+                        conexion = objZK.Connect_Com(puerto, mNum, babel)    'conecto por puerto serie
+                    ElseIf oRegistrador.TipoComunicacion = tETH Then
+                        conexion = objZK.Connect_Net(oRegistrador.IP, TCP)   'conecto por red
+                    Else
+                        conexion = objZK.Connect_USB(mNum)   'conecto usb
+                    End If
 
-            objZK.Disconnect()
-            log.WriteLine(" > FIN registrador " & oRegistrador.Descripcion & ". Personas borradas correctamente = " & x & ". Personas NO borradas = " & u)
-            log.WriteLine()
-        Next
-        log.WriteLine(Now & " - Fin de borrado de personas.")
-        log.Close()
-        lblLog.Visible = True
-        pgProgreso.Value = 100
-        ' oRegistrador still holds the last clock in the loop, so the library closed here is
-        ' chosen by that clock's model only.
-        If oRegistrador.Modelo = "1" Or oRegistrador.Modelo = "2" Then
-            objZK.Disconnect()
-        ElseIf oRegistrador.Modelo = "7" Then
-            upSBXPC.Disconnect()
-        ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
-            upFPClock.CloseCommPort()
+                ElseIf oRegistrador.Modelo = "7" Then
+                    ' IP and password are trimmed only for model 7.
+                    conexion = upSBXPC.ConnectTcpip(mNum, Trim(oRegistrador.IP), oRegistrador.TCP, Trim(oRegistrador.Clave))
+                ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
+                    ' For models 8 and A, the port is opened only when the address and password are
+                    ' accepted.
+                    If upFPClock.SetIPAddress(oRegistrador.IP, oRegistrador.TCP, oRegistrador.Clave) Then conexion = upFPClock.OpenCommPort(mNum)
+                End If
 
-        End If
-        Me.Cursor = Cursors.Default
+                ' The OK and failed counters restart for each clock, so each FIN line reports that
+                ' clock alone.
+                x = 0 : u = 0
+                If conexion Then
+                    For per = 0 To lvPersonas.CheckedItems.Count - 1  'RECORRO PERSONAS
+                        ' Keeps the form repainting during long clock operations. Other controls can
+                        ' still raise events meanwhile.
+                        Application.DoEvents()
+                        oPersona = fBuscarPersona(lvPersonas.CheckedItems(per).Text, oCNX)
+                        ' All three fingerprint sets are loaded, but only the ZK count goes into the
+                        ' log line.
+                        oPersona.Huellas = fBuscarHuellas(oPersona.IDPersona, "ZK", oCNX)
+                        oPersona.huellasFPVL = fBuscarHuellas(oPersona.IDPersona, "FPVL", oCNX)
+                        oPersona.huellasFC = fBuscarHuellas(oPersona.IDPersona, "FC", oCNX)
+
+                        ' Models 1, 7, 8 and A delete by the numeric enroll id. Model 2's SSR call
+                        ' takes the same id as a string.
+                        idapp = oPersona.IDEnroll
+                        Legajo = oPersona.IDEnroll
+
+                        log.WriteLine(" >> IdEnroll " & oPersona.IDEnroll & ". Persona (" & oPersona.IDPersona & "): " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & ". Cant. de huellas: " & oPersona.Huellas.Count)
+
+                        If oRegistrador.Modelo = "1" Then
+                            If objZK.DeleteEnrollData(mNum, idapp, mNum, 12) Then
+                                ' Only ZK models refresh the clock's data after a successful delete.
+                                objZK.RefreshData(mNum)
+                                lblInfo.Text = "Procesando a " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & " = OK"
+                                lblInfo.Refresh()
+                                log.WriteLine(" >>> Borrado de huella " & Numero & " OK")
+                                x += 1
+                            Else
+                                lblInfo.Text = "Procesando a " & oPersona.Apellido & " " & oPersona.Nombre & ". Display: " & oPersona.NombreCorto & " = ERROR"
+                                lblInfo.Refresh()
+                                u += 1
+                                log.WriteLine(" >>> Borrado de huella " & Numero & " ERROR")
+                            End If
+                        ElseIf oRegistrador.Modelo = "2" Then
+                            If objZK.SSR_DeleteEnrollData(mNum, Legajo, 12) Then
+                                objZK.RefreshData(mNum)
+                                lblInfo.Text = "Procesando a " & oPersona.NombreCorto & " = OK"
+                                lblInfo.Refresh()
+                                log.WriteLine(" >>> Borrado de huella " & Numero & " OK")
+                                x += 1
+                            Else
+                                lblInfo.Text = "Procesando a " & oPersona.NombreCorto & " = ERR"
+                                lblInfo.Refresh()
+                                u += 1
+                                log.WriteLine(" >>> Borrado de huella " & Numero & " ERROR")
+                            End If
+                        ElseIf oRegistrador.Modelo = "7" Then
+                            If upSBXPC.DeleteEnrollData(mNum, idapp, mNum, 12) Then
+                                lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = OK"
+                                lblInfo.Refresh()
+                                log.WriteLine(" >>> Borrado de huella: OK")
+                                x += 1
+                            Else
+                                lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = ERR"
+                                lblInfo.Refresh()
+                                u += 1
+                                log.WriteLine(" >>> Borrado de huella: ERROR")
+                            End If
+                        ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
+                            If upFPClock.DeleteEnrollData(mNum, idapp, mNum, 12) Then
+                                lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = OK"
+                                lblInfo.Refresh()
+                                log.WriteLine(" >>> Borrado de huella: OK")
+                                x += 1
+                            Else
+                                lblInfo.Text = "Procesando a: " & oPersona.NombreCorto & " = ERR"
+                                lblInfo.Refresh()
+                                u += 1
+                                log.WriteLine(" >>> Borrado de huella: ERROR")
+                            End If
+                        End If
+
+                        pgProgreso.Value += incrementoProgreso
+                        pgProgreso.Refresh()
+                    Next
+                Else
+                    log.WriteLine(" >> No se pudo establecer la comunicacion con el registrador.")
+                End If
+
+                If oRegistrador.Modelo = "7" Then
+                    upSBXPC.Disconnect()
+                ElseIf oRegistrador.Modelo = "8" Or oRegistrador.Modelo = "A" Then
+                    upFPClock.CloseCommPort()
+                Else
+                    objZK.Disconnect()
+                End If
+                log.WriteLine(" > FIN registrador " & oRegistrador.Descripcion & ". Personas borradas correctamente = " & x & ". Personas NO borradas = " & u)
+                log.WriteLine()
+            Next
+            log.WriteLine(Now & " - Fin de borrado de personas.")
+            log.Close()
+            lblLog.Visible = True
+            pgProgreso.Value = 100
+            Me.Cursor = Cursors.Default
+        Finally
+            log.Close()
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub lblEnrolar_Click(sender As System.Object, e As System.EventArgs) Handles lblEnrolar.Click
@@ -317,6 +319,7 @@ Partial Public Class formPersonas
 
         ' Excel is late-bound through COM, so it must be installed on the machine running this.
         Dim objExcel = CreateObject("Excel.Application")
+        objExcel.DisplayAlerts = False
         Dim libro = objExcel.Workbooks.Add
         Dim hoja = libro.Worksheets(1)
 
@@ -333,6 +336,7 @@ Partial Public Class formPersonas
             End If
         Catch ex As Exception
             MessageBox.Show("no se puede abrir la conexion. Error: " & ex.Message & " - ConnStr: " & conex.ConnectionString, "Conexion a baase de datos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            objExcel.Quit()
             Exit Sub
         End Try
 
@@ -366,6 +370,9 @@ Partial Public Class formPersonas
             Process.Start(My.Application.Info.DirectoryPath & "\personas.xls")
         Catch ex As Exception
             MessageBox.Show("Error al generar listado excel de personas. --- Error: " & ex.Message & ". --- CMD= " & cmd & condicion)
+            If objExcel IsNot Nothing Then objExcel.Quit()
+            If rs.State <> ADODB.ObjectStateEnum.adStateClosed Then rs.Close()
+            If conex.State <> ADODB.ObjectStateEnum.adStateClosed Then conex.Close()
         End Try
 
     End Sub
@@ -388,9 +395,9 @@ Partial Public Class formPersonas
     End Sub
 
     ''' <summary>
-    ''' Set on a click on the control, not on a change of the date value.
+    ''' Set on a click on the control and on a change of the date value.
     ''' </summary>
-    Private Sub dtiFechaNacimiento_Click(sender As System.Object, e As System.EventArgs) Handles dtiFechaNacimiento.Click
+    Private Sub dtiFechaNacimiento_Click(sender As System.Object, e As System.EventArgs) Handles dtiFechaNacimiento.Click, dtiFechaNacimiento.ValueChanged
         oPersona.Cambio = True
     End Sub
 
@@ -408,11 +415,13 @@ Partial Public Class formPersonas
             btnWebCamCapturar.Enabled = True
             btnWebCamDesactivar.Enabled = True
             btnWebCamActivar.Enabled = False
-            ' Exceptions are swallowed, so the buttons switch state even when the camera fails to
-            ' start.
+            ' When the camera fails to start, the buttons return to their previous state.
             Try
                 FUENTE.Start()
             Catch ex As Exception
+                btnWebCamCapturar.Enabled = False
+                btnWebCamDesactivar.Enabled = False
+                btnWebCamActivar.Enabled = True
             End Try
         End If
     End Sub

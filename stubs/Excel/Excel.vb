@@ -8,6 +8,7 @@ Imports System.Runtime.InteropServices
 <ProgId("Excel.Application")>
 Public Class Application
     Public ReadOnly Property Workbooks As New Workbooks
+    Public Property DisplayAlerts As Boolean = True
 
     Public Sub Quit()
     End Sub
