@@ -14,11 +14,11 @@ Public Class formPersonasSincronizacion
         Dim wProximaSincro As DateTime
 
         ' sUltimaSincroFecha holds year, month and day in characters 1-4, 5-6 and 7-8. It is
-        ' rebuilt day first, and CDate below parses it with the current culture.
+        ' rebuilt day first for display, and the date below is built from those parts directly.
         wFechaUltimaSincro = Mid(oCfgSincro.sUltimaSincroFecha, 7, 2) & "/" & Mid(oCfgSincro.sUltimaSincroFecha, 5, 2) & "/" & Mid(oCfgSincro.sUltimaSincroFecha, 1, 4)
         lblUltimaSincro.Text = "Ultima sincronizacion: " & wFechaUltimaSincro & " " & fHoraIntStr(oCfgSincro.iUltimaSincroHora)
 
-        wProximaSincro = CDate(wFechaUltimaSincro & " " & fHoraIntStr(oCfgSincro.iUltimaSincroHora))
+        wProximaSincro = New DateTime(CInt(Mid(oCfgSincro.sUltimaSincroFecha, 1, 4)), CInt(Mid(oCfgSincro.sUltimaSincroFecha, 5, 2)), CInt(Mid(oCfgSincro.sUltimaSincroFecha, 7, 2))).Add(CDate(fHoraIntStr(oCfgSincro.iUltimaSincroHora)).TimeOfDay)
         ' Frequency codes are 1 = minutes, 0 = hours and 3 = days. Any other code leaves the next
         ' run equal to the last one.
         Select Case oCfgSincro.frecuenciaTipo
@@ -94,6 +94,7 @@ Public Class formPersonasSincronizacion
         Dim wEstacion As String
         Dim oCmd As New OleDbCommand
         Dim wDigLegajoCambio As Boolean = False
+        Dim wDigLegajoAntes As Integer = oAsistenciaCFG.DigitosLegajo
 
         If oCfgSincro.cambio Then
             'aud
@@ -127,8 +128,22 @@ Public Class formPersonasSincronizacion
                 Exit Sub
             End If
 
-            ' This is only a warning and the save continues. CInt throws on non-numeric text.
-            If cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(3) And CInt(txtFrecuenciaCantidad.Text) > 1 Then
+            If Not IsNumeric(txtSincroDigitosLegajo.Text) Then
+                MessageBox.Show("Digitos de legajo erroneo. Verifique")
+                txtSincroDigitosLegajo.Select()
+                txtSincroDigitosLegajo.SelectAll()
+                Exit Sub
+            End If
+
+            If Not IsNumeric(txtFrecuenciaCantidad.Text) Then
+                MessageBox.Show("Cantidad de frecuencia erronea. Verifique")
+                txtFrecuenciaCantidad.Select()
+                txtFrecuenciaCantidad.SelectAll()
+                Exit Sub
+            End If
+
+            ' This is only a warning and the save continues.
+            If cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(3) AndAlso Val(txtFrecuenciaCantidad.Text) > 1 Then
                 MessageBox.Show("Atencion !!! por el tipo y canitdad de frecuencia elegidos habran dias que no se ejecute la sincronizacion", _
                                 "Sincro Personas", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
@@ -228,9 +243,12 @@ Public Class formPersonasSincronizacion
                 MessageBox.Show("Se grabaron los datos de sincronizacion con exito", "sincronizacion de personas", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Catch ex As Exception
                 MessageBox.Show("Error al actualizar la tabla cfgSincroPersonas. Error: " & ex.Message & ". cmd: " & oCmd.CommandText, "Sincronizacion de personas", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                oAsistenciaCFG.DigitosLegajo = wDigLegajoAntes
+                frmPrincipal.txtDigitosLegajo.Text = wDigLegajoAntes
+                Exit Sub
             End Try
-            ' This reset also runs after a failed save, so Grabar does nothing again until a field
-            ' changes.
+            ' This reset runs only after a successful save; a failed save leaves the flag set so
+            ' Grabar can be run again.
             oCfgSincro.cambio = False
 
         End If
@@ -285,7 +303,7 @@ Public Class formPersonasSincronizacion
     End Sub
     ''' <summary>
     ''' Copies the form values into oCfgSincro for this run only, without saving them to the
-    ''' database or checking them.
+    ''' database or checking them; a frequency count that is not a number keeps the previous one.
     ''' </summary>
     Private Sub btnSincronizar_Click(sender As Object, e As EventArgs) Handles btnSincronizar.Click
         If chkAutomatico.Checked Then
@@ -293,7 +311,7 @@ Public Class formPersonasSincronizacion
         Else
             oCfgSincro.sAutomaticoActivo = "N"
         End If
-        oCfgSincro.frecuenciaCantidad = txtFrecuenciaCantidad.Text
+        If IsNumeric(txtFrecuenciaCantidad.Text) Then oCfgSincro.frecuenciaCantidad = txtFrecuenciaCantidad.Text
 
         oCfgSincro.frecuenciaTipo = fTipoFrecuenciaTipo(cbFrecuenciaTipo.Text)
 
