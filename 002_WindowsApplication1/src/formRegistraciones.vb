@@ -84,6 +84,7 @@ Public Class formRegistraciones
                 If Not (Mid(txtBuscar.Text, 3, 1) = "/" And Mid(txtBuscar.Text, 6, 1) = "/") Then
                     MessageBox.Show("Fecha incorrecta")
                     txtBuscar.Select()
+                    pbProcesando.Visible = False
                     Exit Sub
                 Else
                     ' This turns dd/mm/aaaa into aaaammdd for an exact text match on
@@ -233,6 +234,7 @@ Public Class formRegistraciones
             If Not (Mid(txtBuscar.Text, 3, 1) = "/" And Mid(txtBuscar.Text, 6, 1) = "/") Then
                 MessageBox.Show("Fecha incorrecta")
                 txtBuscar.Select()
+                pbProcesando.Visible = False
                 Exit Sub
             Else
                 sFecha = Mid(txtBuscar.Text, 7, 4) & Mid(txtBuscar.Text, 4, 2) & Mid(txtBuscar.Text, 1, 2)
@@ -243,6 +245,13 @@ Public Class formRegistraciones
                 & "from fichadas"
             p_cCriterio = " where fichada_idpersona = -1"
 
+        ElseIf cbBuscar.Text = "Registrador" Then
+            Dim oRegistrador As cRegistrador = fBuscarRegistradorPorDES(txtBuscar.Text, oCNX)
+            If oRegistrador.IDRegistrador > 0 Then
+                p_cCriterio = p_cCriterio & " and fichada_registrador = '" & oRegistrador.Numero & "'"
+            Else
+                p_cCriterio = p_cCriterio & " and fichada_registrador = '" & -1 & "'"
+            End If
         End If
 
         ' Column indexes map to sort orders, and columns 1 and 2 share the date and time order.
@@ -380,6 +389,8 @@ Public Class formRegistraciones
             oReader.Close()
 
         Catch ex As Exception
+            If oReader2 IsNot Nothing AndAlso Not oReader2.IsClosed Then oReader2.Close()
+            If oReader IsNot Nothing AndAlso Not oReader.IsClosed Then oReader.Close()
             ' The three command texts show which query was running when the error happened.
             MessageBox.Show(ex.Message & " cmd: " & oComando.CommandText _
                             & " cmd2: " & oComando2.CommandText & " cmd3: " & oComando3.CommandText)
