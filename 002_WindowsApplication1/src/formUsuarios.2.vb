@@ -33,7 +33,8 @@ Partial Public Class formUsuarios
 
 
         Catch ex As OleDbException
-
+            MessageBox.Show("Error: " & ex.Message, "Rutina pBorrarUsuario", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
 
         End Try
 
@@ -53,12 +54,11 @@ Partial Public Class formUsuarios
                 ' lower indices stay valid as higher ones go.
                 For i = lvUsuarios.CheckedItems.Count - 1 To 0 Step -1
 
-                    ' Finding the logged-in user ends the whole routine. Users already processed
-                    ' at higher indices stay deleted, and neither the summary nor the reload runs.
+                    ' Finding the logged-in user skips that row only; the other checked users
+                    ' are still processed, and the summary and reload run afterwards.
                     If oUsuarioLogueado.id = lvUsuarios.CheckedItems(i).Text Then
                         MessageBox.Show("No se puede eliminar al usuario " & oUsuarioLogueado.Login & " por que es el usuario logueado", "Baja de usuarios", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                        i = i + 1
-                        Exit Sub
+                        Continue For
 
                     End If
 
