@@ -382,6 +382,7 @@ Partial Public Class formUsuarios
                             Exit Sub
                         Case Else
                             MessageBox.Show("Error desconocido", "Alta de usuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
                     End Select
                 End If
 
@@ -399,6 +400,7 @@ Partial Public Class formUsuarios
                             Exit Sub
                         Case Else
                             MessageBox.Show("No se actualizaron los datos del usuario debido a un error desconocido.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Exit Sub
                     End Select
                 End If
 
@@ -569,6 +571,7 @@ Partial Public Class formUsuarios
     Private Sub pCancelarUsuario()
         pInhabilitarControles()
         pHabilitarControles()
+        pMostrarUsuario()
         oUsuario.Operacion = 0
     End Sub
 
