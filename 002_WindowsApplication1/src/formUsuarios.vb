@@ -201,6 +201,8 @@ Partial Public Class formUsuarios
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         pInhabilitarControles()
+        pHabilitarControles()
+        pMostrarUsuario()
         oUsuario.Operacion = 0 'acepto la modificacion
     End Sub
 
