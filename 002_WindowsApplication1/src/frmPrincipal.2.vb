@@ -296,6 +296,7 @@ Partial Public Class frmPrincipal
 
         ' Compaction runs only for Access files. Server databases skip this block.
         If oSistemaCFG.CompactarBase And oSistemaCFG.tipoBD = "Access" Then
+            Dim bOriginalBorrado As Boolean = False
             Try
 
                 ' The copy is made first because the original is deleted next. Until the compact
@@ -304,13 +305,19 @@ Partial Public Class frmPrincipal
                 ' CompactDatabase fails if the destination file already exists, so the original
                 ' path must be cleared before compacting back into it.
                 File.Delete(oSistemaCFG.DirBaseDatos)
+                bOriginalBorrado = True
                 Dim jro As New JRO.JetEngine
                 ' This compacts from the backup into the original path. Engine Type=5 writes the
-                ' Jet 4.0 file format. Any failure is swallowed, and the open below then reports
-                ' the error.
+                ' Jet 4.0 file format. If it fails after the original was deleted, the backup is
+                ' copied back to the original path.
                 jro.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & My.Application.Info.DirectoryPath & "\basebk.mdb", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & oSistemaCFG.DirBaseDatos & ";Jet OLEDB:Engine Type=5")
             Catch ex As Exception
-
+                If bOriginalBorrado Then
+                    Try
+                        File.Copy(My.Application.Info.DirectoryPath & "\basebk.mdb", oSistemaCFG.DirBaseDatos, True)
+                    Catch ex2 As Exception
+                    End Try
+                End If
             End Try
         End If
 
