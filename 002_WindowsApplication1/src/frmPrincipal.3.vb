@@ -207,7 +207,7 @@ Partial Public Class frmPrincipal
         btnAutomatizarReportes.Enabled = True
         btnLogout.Enabled = True
         btnAuditoria.Enabled = True
-        btnMantenimiento.Enabled = True
+        btnMantenimiento.Enabled = False
         btnComunicacionCfg.Enabled = True
         btnComunicacionRelojes.Enabled = True
         btnComunicacionEstaciones.Enabled = True
