@@ -599,6 +599,7 @@ jmp_lee_archivo:
 
     Private Sub chkNocturnasDiscriminar_CheckedChanged(sender As Object, e As EventArgs) Handles chkNocturnasDiscriminar.CheckedChanged
         oAsistenciaCFG.NocturnasDiscriminar = chkNocturnasDiscriminar.Checked
+        oAsistenciaCFG.Cambio = True
 
     End Sub
 
