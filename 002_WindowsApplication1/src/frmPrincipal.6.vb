@@ -4,11 +4,14 @@ Imports System.Net.Mail
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
+    ' Set by pEnviarMail: True only when the last mail was accepted by the server.
+    Private bUltimoMailEnviado As Boolean
+
     Private Sub timerReportes_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerReportes.Tick
 
         'tomo las regglas de verificacion
         ' 1) Se verifica el dia, una regla se cprre con ambos dias
-        Dim oRs As OleDbDataReader
+        Dim oRs As OleDbDataReader = Nothing
         Dim oCmd As New OleDbCommand
         Dim oCmd2 As New OleDbCommand
         Dim sSql As String = ""
@@ -32,15 +35,15 @@ Partial Public Class frmPrincipal
 
         oCmd.Connection = oCNX
         oCmd2.Connection = oCNX
-        If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         oCmd.CommandText = sSql
         Dim strMsg As String
         Dim sPuntoSistema As String = ""
         Dim sDirLog As String = My.Application.Info.DirectoryPath & "\LOGS\generarReportes.log"
         Dim sMsg As String = ""
 
-        fEscribirLog(sDirLog, sMsg)
         Try
+            fEscribirLog(sDirLog, sMsg)
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
             sDebug = "antes ejecutrar cmd reader"
             oRs = oCmd.ExecuteReader
             If oRs.HasRows Then
@@ -137,6 +140,19 @@ Partial Public Class frmPrincipal
                                 'no siempre se hace el reporte
                                 If sArchivoGenerado <> "" Then
                                     sDebug = "despues de generar reporte"
+                                    strMsg = strMsg & " " & sArchivoGenerado
+                                    pEnviarMail(sArchivoGenerado, oEnvio.email, sAsunto, strMsg, oAccesosCFG.SMTPServer, oAccesosCFG.SMTPPuerto, oAccesosCFG.SMTPUsuario, oAccesosCFG.SMTPClave, oAccesosCFG.SMTPssl)
+                                    Dim bEntregado As Boolean = bUltimoMailEnviado
+                                    'Envio por FTP el reporte, como el archivo de fichadas
+                                    If oComunicacionCFG.EnvioFTP = tSI Then
+                                        sMsg = EnviarArchivoFTP(sArchivoGenerado, oComunicacionCFG)
+                                        If sMsg = "OK" Then bEntregado = True
+                                        If sMsg = "OK" Then sMsg = "Envio del archivo " & sArchivoGenerado & " por FTP con exito" Else sMsg = "Error en el envio FTP. Detalle: " & sMsg
+                                        fEscribirLog(sDirLog, sMsg)
+                                    End If
+                                    ' Only a report delivered by mail or by FTP marks the rule as
+                                    ' sent today; otherwise the next tick tries it again.
+                                    If Not bEntregado Then Continue Do
                                     'actualizo la fecha 
                                     oEnvio.ultimoEnvio = Format(Now.Year, "0000") & Format(Now.Month, "00") & Format(Now.Day, "00")
                                     sDebug = "antes de actualizar ultimo envio"
@@ -148,17 +164,9 @@ Partial Public Class frmPrincipal
                                     oCmd2.Parameters.Add("@idenvio", OleDbType.Integer).Value = oEnvio.idEnvio
                                     If oCNX.State = ConnectionState.Closed Then oCNX.Open()
                                     oCmd2.ExecuteNonQuery()
-                                    strMsg = strMsg & " " & sArchivoGenerado
-                                    pEnviarMail(sArchivoGenerado, oEnvio.email, sAsunto, strMsg, oAccesosCFG.SMTPServer, oAccesosCFG.SMTPPuerto, oAccesosCFG.SMTPUsuario, oAccesosCFG.SMTPClave, oAccesosCFG.SMTPssl)
                                     sDirLog = My.Application.Info.DirectoryPath & "\LOGS\generarReportes.log"
                                     sMsg = "Se hizo el envio del reporte: " & oEnvio.Descripcion & " - Ultimo envio: " & fFechaIntStr(oEnvio.ultimoEnvio) & ". Condiciones: " & sPuntoSistema & " Hora de envio: " & fHoraIntStr(oEnvio.horaEnvio)
                                     fEscribirLog(sDirLog, sMsg)
-                                    'Envio por FTP el reporte, como el archivo de fichadas
-                                    If oComunicacionCFG.EnvioFTP = tSI Then
-                                        sMsg = EnviarArchivoFTP(sArchivoGenerado, oComunicacionCFG)
-                                        If sMsg = "OK" Then sMsg = "Envio del archivo " & sArchivoGenerado & " por FTP con exito" Else sMsg = "Error en el envio FTP. Detalle: " & sMsg
-                                        fEscribirLog(sDirLog, sMsg)
-                                    End If
 
                                 End If
                             End If
@@ -194,17 +202,20 @@ Partial Public Class frmPrincipal
             ' sDebug names the last step reached before the exception.
             sMsg = " - Envio: " & oEnvio.Descripcion & " - Estado de rutina: " & sDebug & " - Error: " & ex.Message
             fEscribirLog(sDirLog, sMsg)
+        Finally
+            If oRs IsNot Nothing AndAlso Not oRs.IsClosed Then oRs.Close()
+            timerReportes.Enabled = True
         End Try
-        timerReportes.Enabled = True
     End Sub
 
     Public Sub pEnviarMail(ByVal sArhivo As String, ByVal sMail As String, ByVal sAsunto As String, ByVal sMensaje As String, _
     ByVal sServidor As String, ByVal sPuerto As String, ByVal sUser As String, ByVal sClave As String, ByVal bSSL As Boolean)
-        Dim SmtpServer As SmtpClient
-        Dim correo As MailMessage
+        Dim SmtpServer As SmtpClient = Nothing
+        Dim correo As MailMessage = Nothing
         Dim attachment As System.Net.Mail.Attachment
         Dim sMsg As String
 
+        bUltimoMailEnviado = False
         Try
             correo = New MailMessage()
             correo.From = New MailAddress("noResponder@reportes.example")
@@ -226,6 +237,7 @@ Partial Public Class frmPrincipal
             SmtpServer.EnableSsl = bSSL
             SmtpServer.Credentials = New System.Net.NetworkCredential(sUser, sClave)
             SmtpServer.Send(correo)
+            bUltimoMailEnviado = True
             ' One mail log file per day, named with the yyyyMMdd date.
             Dim sDirLog As String = My.Application.Info.DirectoryPath & "\LOGS\envioMail-" & Now.Year.ToString & Format(Now.Month, "00") & Format(Now.Day, "00") & ".log"
             sMsg = "Se envio por mail el archivo: " & sArhivo
@@ -241,6 +253,9 @@ Partial Public Class frmPrincipal
             sMsg = "smtp srv: " & oAccesosCFG.SMTPServer & "smtp pto: " & oAccesosCFG.SMTPPuerto & "smto usr: " & oAccesosCFG.SMTPUsuario & "smtp psw: " & "****" & "mail: " & sMail & "asunto: " & _
                     sAsunto & "mensj: " & sMensaje
             fEscribirLog(sDirLog, sMsg)
+        Finally
+            If correo IsNot Nothing Then correo.Dispose()
+            If SmtpServer IsNot Nothing Then SmtpServer.Dispose()
         End Try
     End Sub
 
