@@ -22,12 +22,12 @@ Partial Public Class frmRegistradores
         txtClave.Text = "0"
         ' Operacion 1 marks a new device. pEditarRegistrador uses 2.
         oRegistrador.Operacion = 1
+        txtArchivo.Text = My.Application.Info.DirectoryPath & "\regis.cro"
         ' Order matters: this turns off every command and the data panel, and the next call turns
         ' back on only Save, Cancel and the panel. In the reverse order everything would stay
         ' disabled.
         pInhabilitarControles()
         pHabilitarControlesEdicion()
-        txtArchivo.Text = My.Application.Info.DirectoryPath & "\regis.cro"
         oRegistrador.Cambio = False
         chkEsLector.Checked = False
         chkControlAsistencia.Checked = False
@@ -63,9 +63,9 @@ Partial Public Class frmRegistradores
 
 
             If oComunicacionCFG.FormatoSalida = "S" Then
-                ' "hhmmss" is a 12-hour clock, so 14:05:09 gives "020509".
+                ' "HHmmss" is a 24-hour clock, so 14:05:09 gives "140509".
                 txtArchivo.Text = "\AR_2011_" & Format(Now, "yyyyMMdd") & "_" & _
-                Format(Now, "hhmmss") & ".txt"
+                Format(Now, "HHmmss") & ".txt"
                 txtArchivo.Enabled = False
             End If
         End If
