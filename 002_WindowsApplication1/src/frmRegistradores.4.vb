@@ -20,17 +20,20 @@ Partial Public Class frmRegistradores
         Dim cantidadRegistros As Integer
         Dim errores As Integer
         Dim salir As Boolean
+        Dim borrado As Boolean
         oAuditoria.Usuario = oUsuarioLogueado.id
         oAuditoria.Fecha = Now
         oAuditoria.Funcion = "Registradores"
         oAuditoria.Operacion = "Baja"
 
-        ' The connection is opened only if it is closed. An OleDbException here is caught and not
-        ' shown, so later commands run on whatever state the connection has.
+        ' The connection is opened only if it is closed. An OleDbException here is shown and the
+        ' routine ends, so no command runs on a connection that failed to open.
         Try
             cmdBorrar.Connection = oCNX
             If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         Catch ex As OleDb.OleDbException
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         ' With more than one item checked every checked terminal is deleted. Otherwise the
@@ -43,13 +46,15 @@ Partial Public Class frmRegistradores
             cantidadRegistros = 0
             errores = 0
             salir = False
-            ' The index only advances past unchecked items. A checked item is removed from the
-            ' list, so the next item moves into the same index and is checked on the next pass.
+            ' The index advances past unchecked items and past items whose delete failed. A deleted
+            ' item is removed from the list, so the next item moves into the same index and is
+            ' checked on the next pass.
             While salir = False
                 If lvRegistradores.Items(cantidadRegistros).Checked = True Then
                     oRegistrador.IDRegistrador = CType(lvRegistradores.Items(cantidadRegistros).Text, Long)
                     oRegistrador.Descripcion = lvRegistradores.Items(cantidadRegistros).SubItems(1).Text
 
+                    borrado = False
                     Try
                         cmdBorrar.CommandText = "delete from registradores where idReloj = " & oRegistrador.IDRegistrador
                         cmdBorrar.ExecuteNonQuery()
@@ -59,14 +64,20 @@ Partial Public Class frmRegistradores
                         ' Removing the item here is what lets the loop go on without advancing
                         ' cantidadRegistros.
                         lvRegistradores.Items(cantidadRegistros).Remove()
+                        borrado = True
                         oAuditoria.Antes = "Id: " & oRegistrador.IDRegistrador & "; Des: " & oRegistrador.Descripcion
                         ' The audit row is written only after its delete has succeeded. Single
                         ' quotes in Antes are doubled so a description like O'Neil stays inside
                         ' the SQL literal.
                         cmdBorrar.CommandText = "insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_antes, aud_despues , aud_operacion) values (" & "'" & oAuditoria.Fecha & "', " & oAuditoria.Usuario & ",'" & oAuditoria.Funcion & "','" & Replace(oAuditoria.Antes, "'", "''") & "','" & oAuditoria.Despues & "','" & oAuditoria.Operacion & "')"
                         cmdBorrar.ExecuteNonQuery()
+                        cmdBorrar.CommandText = "delete from rel_persona_registradores where idreloj = ?"
+                        cmdBorrar.Parameters.AddWithValue("@idreloj", oRegistrador.IDRegistrador)
+                        cmdBorrar.ExecuteNonQuery()
+                        cmdBorrar.Parameters.Clear()
                     Catch ex As OleDb.OleDbException
                         MessageBox.Show("Error en la rutina de borrado de registrador. Detalle: " & ex.Message)
+                        If Not borrado Then cantidadRegistros = cantidadRegistros + 1
                     End Try
                 Else
                     cantidadRegistros = cantidadRegistros + 1
@@ -230,9 +241,10 @@ Partial Public Class frmRegistradores
 
     Private Sub txtDescripcion_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDescripcion.TextChanged
         oRegistrador.Cambio = True
-        If oRegistrador.Operacion = 1 Then
+        If oRegistrador.Operacion = 1 And oComunicacionCFG.FormatoSalida <> "S" Then
             ' With Operacion 1 the file path follows the description. For example, a description
-            ' of "Entrada" gives "<application folder>\Entrada.cro".
+            ' of "Entrada" gives "<application folder>\Entrada.cro". Output format "S" keeps the
+            ' generated name set by pHabilitarControlesEdicion.
             Me.txtArchivo.Text = My.Application.Info.DirectoryPath & "\" & Me.txtDescripcion.Text & ".cro"
         End If
     End Sub
