@@ -42,6 +42,7 @@ Partial Public Class frmRegistradores
 
             Do While dr.Read()
                 ID = -1
+                Registrador = New cRegistrador
 
                 If Not IsDBNull(dr("rel_descripcion")) Then Registrador.Descripcion = dr("rel_descripcion")
                 ' ConnectType and serial are always written as 1. The rel_tipo_comunicacion and
@@ -89,6 +90,9 @@ Partial Public Class frmRegistradores
             oCnxAtt.Close()
         Catch ex As Exception
             MessageBox.Show("error general de la rutina. error: " & ex.Message & ". cmdXXI: " & oCmdXXI.CommandText & ". cmdATT: " & oCmdAtt.CommandText)
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            oCnxAtt.Close()
         End Try
         ' The summary is shown even after a general error. The counts then cover only the rows
         ' done before the failure.
@@ -248,6 +252,7 @@ Partial Public Class frmRegistradores
                 Exit Sub
             End If
         End If
+        Auditoria.Despues = ""
         If contOpera > 0 Then
             MessageBox.Show("Se realizo la tarea de: " & cadena & " a " & contOpera & " registradores.", "Otras operaciones", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
