@@ -91,8 +91,8 @@ Partial Public Class frmRegistradores
     End Sub
 
     Private Sub lvRegistradores_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvRegistradores.ColumnClick
-        ' Column 3 is not sortable, so clicks on it do nothing. There is no Modelo branch here, so
-        ' that filter is dropped when sorting.
+        ' Column 3 is not sortable, so clicks on it do nothing. The Modelo branch matches
+        ' btnBuscar_Click, so that filter is kept when sorting.
         If e.Column = 0 Or e.Column = 1 Or e.Column = 2 Or e.Column = 4 Then
             Dim sQuery As String = "select * from registradores "
             If cbBuscarPor.Text = "Numero" Then
@@ -108,7 +108,18 @@ Partial Public Class frmRegistradores
                 ' btnBuscar_Click, which needs the whole text to match.
                 If txtDato.Text.ToUpper Like "*SERIE*" Then TC = 0
                 If txtDato.Text.ToUpper Like "*ETH*" Or txtDato.Text.ToUpper Like "*TCP*" Or txtDato.Text.ToUpper Like "*IP*" Then TC = 1
+                If txtDato.Text.ToUpper Like "*USB*" Then TC = 2
                 sQuery = sQuery + " where rel_tipo_comunicacion = '" & TC & "'"
+            ElseIf cbBuscarPor.Text = "Modelo" Then
+                If txtDato.Text.ToUpper Like "BW" Then
+                    sQuery = sQuery + " where rel_modelo = '" & 1 & "'"
+                End If
+                If txtDato.Text.ToUpper Like "TFT" Then
+                    sQuery = sQuery + " where rel_modelo = '" & 2 & "'"
+                End If
+                If txtDato.Text.ToUpper Like "ZK" Then
+                    sQuery = sQuery + " where rel_modelo = '" & 1 & "' or rel_modelo = '" & 2 & "' or rel_modelo = '" & 9 & "'"
+                End If
             ElseIf cbBuscarPor.Text = "Direccion IP" Then
                 sQuery = sQuery + " where rel_ip like '%" & txtDato.Text.Replace("'", "''") & "%'"
             End If
@@ -229,10 +240,11 @@ Partial Public Class frmRegistradores
             sQuery = sQuery + " where rel_descripcion like '%" & txtDato.Text.Replace("'", "''") & "%'"
         ElseIf cbBuscarPor.Text = "Tipo comunicacion" Then
             Dim TC As String = ""
-            ' Like without wildcards matches only the whole text, ignoring case after ToUpper:
-            ' "eth" finds type 1, "ethernet" does not.
+            ' Like matches the whole text, ignoring case after ToUpper; "ETH*" accepts both
+            ' "eth" and "ethernet" for type 1.
             If txtDato.Text.ToUpper Like "SERIE" Then TC = 0
-            If txtDato.Text.ToUpper Like "ETH" Or txtDato.Text.ToUpper Like "TCP" Or txtDato.Text.ToUpper Like "IP" Then TC = 1
+            If txtDato.Text.ToUpper Like "ETH*" Or txtDato.Text.ToUpper Like "TCP" Or txtDato.Text.ToUpper Like "IP" Then TC = 1
+            If txtDato.Text.ToUpper Like "USB" Then TC = 2
             sQuery = sQuery + " where rel_tipo_comunicacion = '" & TC & "'"
         ElseIf cbBuscarPor.Text = "Modelo" Then
             ' Only the exact words BW, TFT or ZK add a filter; any other text adds no where clause
