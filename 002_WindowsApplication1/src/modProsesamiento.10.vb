@@ -43,7 +43,7 @@ Partial Module modProsesamiento
                 iHasta = intHoraHastaAnterior
             End If
             If iHasta >= iDesde Then
-                vTotal = iHasta - iDesde 'CALCULAMOS HORAS NOCTURNAS
+                vTotal = vTotal + (iHasta - iDesde) 'CALCULAMOS HORAS NOCTURNAS
             End If
 
         End If
@@ -54,9 +54,8 @@ Partial Module modProsesamiento
         Dim oSabadoIngles As New cSabadoIngles
         oSabadoIngles.iTotal = 0
         oSabadoIngles.iTotalNocturno = 0
-        ' sFecha is read as yyyyMMdd and rebuilt as day/month/year text, so CDate depends on the
-        ' current culture's date order.
-        Dim dtFecha As Date = CDate(Mid(sFecha, 7, 2) & "/" & Mid(sFecha, 5, 2) & "/" & Mid(sFecha, 1, 4))
+        ' sFecha is read as yyyyMMdd and its year, month and day parts are passed to DateSerial.
+        Dim dtFecha As Date = DateSerial(CInt(Mid(sFecha, 1, 4)), CInt(Mid(sFecha, 5, 2)), CInt(Mid(sFecha, 7, 2)))
 
         If dtFecha.DayOfWeek = DayOfWeek.Saturday Then
 
