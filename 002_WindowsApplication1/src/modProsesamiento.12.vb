@@ -87,7 +87,7 @@ Partial Module modProsesamiento
         ' the run continues. The same check gates its inserts and the final close.
         If oSistemaCFG.serverCC.Length > 0 Then
             Try
-                oSistemaCFG.motorCC = "PostgreSQL"
+                If oSistemaCFG.motorCC = "" Then oSistemaCFG.motorCC = "PostgreSQL"
 
                 Select Case oSistemaCFG.motorCC
                     Case "SQL-Server"
@@ -168,7 +168,7 @@ Partial Module modProsesamiento
                     sNomArSalida = System.IO.Path.GetDirectoryName(rel.Archivo) & "\RELOJ_" & VB.Format(VB.Now, "yyyyMMddHHmm") & ".txt"
 
                 ElseIf oComunicacionCFG.FormatoSalida = "S" Then 'Formato SAP
-                    sNomArSalida = My.Application.Info.DirectoryPath & "\AR_2011_" & VB.Format(VB.Now, "yyyyMMdd") & "_" & VB.Format(VB.Now, "hhmmss") & ".txt"
+                    sNomArSalida = My.Application.Info.DirectoryPath & "\AR_2011_" & VB.Format(VB.Now, "yyyyMMdd") & "_" & VB.Format(VB.Now, "HHmmss") & ".txt"
 
                 Else
                     sNomArSalida = rel.Archivo
@@ -220,7 +220,7 @@ Partial Module modProsesamiento
                     frmPrincipal.regSBXPC.GetLastError(iRegCod)
 
                     oLogComunicacion.WriteLine(VB.Now & " >>> Error conectando con el registrador. ErrorCode: " & iRegCod & " - " & fDescripcionErrorCode(iRegCod) & ". Exception.message: " & ex.Message)
-                    frmPrincipal.pAgregarItmMonitoreo(VB.Now, oRegistrador.Descripcion, "Error conectando: ", "Codigo error: " & iRegCod & " - " & fDescripcionErrorCode(iRegCod) & ". Mensaje excepcion: " & ex.Message, 1)
+                    frmPrincipal.pAgregarItmMonitoreo(VB.Now, rel.Descripcion, "Error conectando: ", "Codigo error: " & iRegCod & " - " & fDescripcionErrorCode(iRegCod) & ". Mensaje excepcion: " & ex.Message, 1)
                     oArchTransac.Close()
                     ' The label sits after Disconnect, so a connect that throws is not followed by
                     ' Disconnect.
@@ -294,18 +294,21 @@ Partial Module modProsesamiento
 
                                     lIDPersona = fBuscarID("select idpersona as id from personas where per_numero = " & fic.Numero, oCNX)
 
+                                    Dim trnFichada As OleDbTransaction = Nothing
                                     Try
 
-                                        ' The two inserts are separate commands. If the
-                                        ' Transacciones insert fails, the fichadas row stays and
-                                        ' is already counted in iFichGrabadas. Any exception here
-                                        ' sets bUsuarioOK to False, which blocks clearing the
-                                        ' clock for this run.
+                                        ' The two inserts share one transaction. If the
+                                        ' Transacciones insert fails, the fichadas row is rolled
+                                        ' back but is already counted in iFichGrabadas. Any
+                                        ' exception here sets bUsuarioOK to False, which blocks
+                                        ' clearing the clock for this run.
                                         If Not fControlFichadaDuplicada(fic, oCNX) Then
                                             oCmd1.Connection = oCNX
                                             If oCNX.State = ConnectionState.Closed Then
                                                 oCNX.Open()
                                             End If
+                                            trnFichada = oCNX.BeginTransaction()
+                                            oCmd1.Transaction = trnFichada
                                             oCmd1.CommandText = "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_registrador, fichada_evento, fichada_estado, fichada_idpersona, fichada_idreloj) values ('" & fic.Fecha & "'," & fic.Hora & ",'" & fic.Numero & "','" & fic.Registrador & "','" & fic.Evento & "','N'," & lIDPersona & "," & fic.idReloj & ")"
                                             oCmd1.ExecuteNonQuery()
 
@@ -315,6 +318,8 @@ Partial Module modProsesamiento
                                             ' minute count used in fichadas.
                                             oCmd1.CommandText = "insert into Transacciones (fecha, hora, legajo, idreloj, idES) values ('" & fic.FechaSTR & "','" & fic.HoraSTR & "'," & fic.Numero & "," & fic.idReloj & "," & fic.Evento & ")"
                                             oCmd1.ExecuteNonQuery()
+                                            trnFichada.Commit()
+                                            trnFichada = Nothing
 
                                             'GRABA EN RALMEDEX
                                             If oSistemaCFG.serverCC.Length > 0 Then
@@ -331,6 +336,7 @@ Partial Module modProsesamiento
 
                                     Catch ex As Exception
                                         oLogComunicacion.WriteLine(VB.Now & " >>> Error al grabar un registro. Error " & ex.Message)
+                                        If trnFichada IsNot Nothing Then trnFichada.Rollback()
                                         bUsuarioOK = False
                                     End Try
 
@@ -471,7 +477,7 @@ Partial Module modProsesamiento
                     End If
 
                     If oComunicacionCFG.ActualizarFechaHora Then
-                        frmPrincipal.regSBXPC.SetDeviceTime(oRegistrador.Numero)
+                        frmPrincipal.regSBXPC.SetDeviceTime(iNumReg)
                         oLogComunicacion.WriteLine(VB.Now & " >>> Se actualizo la fecha y hora del registrador.")
                         frmPrincipal.pAgregarItmMonitoreo(VB.Now, rel.Descripcion, "Actualizando fecha/hora", "Se actualiza la fecha y hora del registrador por parametros de comunicacion.", 0)
                     End If
@@ -503,6 +509,12 @@ siguiente:
             rsRelojes.Close()
 
         Catch ex As Exception
+            If oArchTransac IsNot Nothing Then
+                oArchTransac.Close()
+            End If
+            If rsRelojes IsNot Nothing AndAlso Not rsRelojes.IsClosed Then
+                rsRelojes.Close()
+            End If
             ' An exception here ends the whole pass, and the clocks still unread are left for the
             ' next run. Both command texts are logged to show which query failed.
             oLogComunicacion.WriteLine(VB.Now & " ** Error en rutina pLeerReloj. Error: " & ex.Message & " . CMD: " & oCmd.CommandText & " . CMD 1: " & oCmd1.CommandText)
