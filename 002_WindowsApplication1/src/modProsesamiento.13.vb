@@ -55,7 +55,7 @@ Partial Module modProsesamiento
         If General.oSistemaCFG.serverCC.Length > 0 Then
             Try
                 'Conexion con la base de Ralmedex
-                General.oSistemaCFG.motorCC = "PostgreSQL"
+                If General.oSistemaCFG.motorCC = "" Then General.oSistemaCFG.motorCC = "PostgreSQL"
                 Select Case General.oSistemaCFG.motorCC
                     Case "SQL-Server"
                         Conn.ConnectionString = "Provider=SQLOLEDB;Server=" & General.oSistemaCFG.serverCC & ";Database=" & General.oSistemaCFG.bdCC & ";Uid=" & General.oSistemaCFG.userCC & ";Pwd=" & General.oSistemaCFG.passCC & ";"
@@ -131,7 +131,7 @@ Partial Module modProsesamiento
                 If General.oComunicacionCFG.FormatoSalida = "3" Then
                     strArchivoSalida = (System.IO.Path.GetDirectoryName(registrador.Archivo)) + "\RELOJ_" + Format(Now, "yyyyMMddHHmm") + ".txt"
                 ElseIf General.oComunicacionCFG.FormatoSalida = "S" Then
-                    strArchivoSalida = My.Application.Info.DirectoryPath + "\AR_2011_" + Format(Now, "yyyyMMdd") + "_" + Format(Now, "hhmmss") + ".txt"
+                    strArchivoSalida = My.Application.Info.DirectoryPath + "\AR_2011_" + Format(Now, "yyyyMMdd") + "_" + Format(Now, "HHmmss") + ".txt"
                 Else
                     strArchivoSalida = registrador.Archivo
                 End If
@@ -171,7 +171,7 @@ Partial Module modProsesamiento
                     Dim errorCode1 As Integer
                     frmPrincipal.regFPClock.GetLastError(errorCode1)
                     LogLectura.WriteLine(Now & " >>> Error conectando con el registrador. ErrorCode: " & errorCode1 & " - " & fDescripcionErrorCode(errorCode1) & ". Exception.message: " & ex.Message)
-                    frmPrincipal.pAgregarItmMonitoreo(Now, General.oRegistrador.Descripcion, "Error conectando: ", "Codigo error: " & errorCode1 & " - " & fDescripcionErrorCode(errorCode1) & ". Mensaje excepcion: " & ex.Message, 1)
+                    frmPrincipal.pAgregarItmMonitoreo(Now, registrador.Descripcion, "Error conectando: ", "Codigo error: " & errorCode1 & " - " & fDescripcionErrorCode(errorCode1) & ". Mensaje excepcion: " & ex.Message, 1)
                     ' The output file is already open at this point and must be closed before
                     ' skipping to the next clock.
                     SwFichada.Close()
@@ -258,6 +258,7 @@ Partial Module modProsesamiento
                                     ' device.
                                     lngIDPersona = fBuscarID("select idpersona as id from personas where per_numero = " + objFichada.Numero, General.oCNX)
                                     'Grabar en la base de datos
+                                    Dim trnFichada As OleDbTransaction = Nothing
                                     Try
                                         ' Duplicates are neither inserted nor counted as saved;
                                         ' they are counted separately so a download made up only
@@ -265,6 +266,8 @@ Partial Module modProsesamiento
                                         If Not fControlFichadaDuplicada(objFichada, General.oCNX) Then
                                             MyCmd1.Connection = General.oCNX
                                             If General.oCNX.State = ConnectionState.Closed Then General.oCNX.Open()
+                                            trnFichada = General.oCNX.BeginTransaction()
+                                            MyCmd1.Transaction = trnFichada
                                             MyCmd1.CommandText = "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_registrador, fichada_evento, fichada_estado, fichada_idpersona, fichada_idreloj) values ('" & objFichada.Fecha & "'," & objFichada.Hora & ",'" & objFichada.Numero & "','" & objFichada.Registrador & "','" & objFichada.Evento & "','N'," & lngIDPersona & "," & objFichada.idReloj & ")"
                                             MyCmd1.ExecuteNonQuery()
 
@@ -277,6 +280,8 @@ Partial Module modProsesamiento
                                             'transaccion nueva
                                             MyCmd1.CommandText = "insert into Transacciones (fecha, hora, legajo, idreloj, idES) values ('" & objFichada.FechaSTR & "','" & objFichada.HoraSTR & "'," & objFichada.Numero & "," & objFichada.idReloj & "," & objFichada.Evento & ")"
                                             MyCmd1.ExecuteNonQuery()
+                                            trnFichada.Commit()
+                                            trnFichada = Nothing
 
                                             ' Only records newly inserted into the attendance
                                             ' database are also written to the second database.
@@ -292,6 +297,7 @@ Partial Module modProsesamiento
                                         ' One failing record does not stop the loop; the rest are
                                         ' still read and written.
                                         LogLectura.WriteLine(Now & " >>> Error al grabar un registro. Error " & ex.Message)
+                                        If trnFichada IsNot Nothing Then trnFichada.Rollback()
                                         ArchivoEnviado = False
                                     End Try
 
@@ -413,7 +419,7 @@ Partial Module modProsesamiento
 
                     'Actualizacion de Fecha / Hora
                     If General.oComunicacionCFG.ActualizarFechaHora Then
-                        frmPrincipal.regFPClock.SetDeviceTime(CInt(General.oRegistrador.Numero))
+                        frmPrincipal.regFPClock.SetDeviceTime(numero)
                         LogLectura.WriteLine(Now & " >>> Se actualizo la fecha y hora del registrador.")
                         frmPrincipal.pAgregarItmMonitoreo(Now, registrador.Descripcion, "Actualizando fecha/hora", "Se actualiza la fecha y hora del registrador por parametros de comunicacion.", 0)
                     End If
@@ -446,6 +452,9 @@ Partial Module modProsesamiento
 
         Catch ex As Exception
             LogLectura.WriteLine(Now & " ** Error en rutina pLeerReloj. Error: " & ex.Message & " . CMD: " & MyCmd.CommandText & " . CMD 1: " & MyCmd1.CommandText)
+            If my_reader IsNot Nothing AndAlso Not my_reader.IsClosed Then my_reader.Close()
+            If SwFichada IsNot Nothing Then SwFichada.Close()
+            frmPrincipal.regFPClock.CloseCommPort()
             frmPrincipal.pAgregarItmMonitoreo(Now, General.oRegistrador.Descripcion, "error", ex.Message, 1)
             General.oComunicacionCFG.ComunicacionEnEjecucion = False
             frmPrincipal.lblComEstado.Text = ""
