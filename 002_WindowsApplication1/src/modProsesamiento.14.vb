@@ -71,6 +71,9 @@ Partial Module modProsesamiento
             rs1.Close()
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message & ". CMD= " & cmd1.CommandText, "Rutina RECALCULAR ANORMALIDADES DE FECHA DE ULTIMO PROCESO", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If rs2 IsNot Nothing AndAlso Not rs2.IsClosed Then rs2.Close()
+            If rs1 IsNot Nothing AndAlso Not rs1.IsClosed Then rs1.Close()
         End Try
     End Sub
     Public Function fGrabarCC(ByVal oFichada As cFichada, ByVal cnxCC As Data.OleDb.OleDbConnection) As Boolean
@@ -216,6 +219,8 @@ Module FuncionesProtocoloChkin
             MessageBox.Show(ex.Message)
 
             existeLinea = False
+        Finally
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
         End Try
         Return existeLinea
     End Function
@@ -370,6 +375,7 @@ Module FuncionesProtocoloChkin
                     oPuertoSerie.Write(Wr_Buff)   'Escribo en el puerto
                 Catch ex As Exception
                     Rsp_Hex = "El puerto está cerrado:"
+                    oPuertoSerie.Close()
                     Return False 'Necesito que el puerto esté abierto aquí
                 End Try
 
@@ -425,7 +431,6 @@ Module FuncionesProtocoloChkin
                     End While
 
                 Catch ex As Exception
-                    oClienteTCP.Close()
 
                 End Try
 
@@ -436,13 +441,15 @@ Module FuncionesProtocoloChkin
                     Return False
                 End If
 
-                If Not oClienteTCP.Client.Connected() Then
+                If oClienteTCP.Client Is Nothing OrElse Not oClienteTCP.Client.Connected() Then
                     Rsp_Hex = "La conexión está cerrada."
+                    oClienteTCP.Close()
                     Return False
                 End If
 
                 If Not (oClienteTCP.GetStream.CanWrite And oClienteTCP.GetStream.CanRead) Then
                     Rsp_Hex = "No se puede escribir/leer."
+                    oClienteTCP.Close()
                     Return False
                 End If
 
@@ -488,6 +495,8 @@ Module FuncionesProtocoloChkin
                 Catch ex As Exception
                     Rsp_Hex = "TimeOut! "
                     Return False
+                Finally
+                    oClienteTCP.Close()
                 End Try
 
         End Select
