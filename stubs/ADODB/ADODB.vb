@@ -18,6 +18,11 @@ Namespace Global.ADODB
         adLockOptimistic = 3
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         Friend ReadOnly Conexion As New Global.System.Data.OleDb.OleDbConnection
 
@@ -26,6 +31,12 @@ Namespace Global.ADODB
         Public ReadOnly Property ConnectionString As String
             Get
                 Return Conexion.ConnectionString
+            End Get
+        End Property
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Conexion.State = Global.System.Data.ConnectionState.Open, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
             End Get
         End Property
 
@@ -51,6 +62,12 @@ Namespace Global.ADODB
             Call New Global.System.Data.OleDb.OleDbDataAdapter(Source, ActiveConnection.Conexion).Fill(tabla)
             posicion = 0
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(Tabla Is Nothing, ObjectStateEnum.adStateClosed, ObjectStateEnum.adStateOpen)
+            End Get
+        End Property
 
         Public ReadOnly Property EOF As Boolean
             Get

@@ -62,4 +62,9 @@ Public Class VideoCaptureDevice
     Public Sub SignalToStop()
         parar = True
     End Sub
+
+    ''' <summary>Waits until the thread has stopped.</summary>
+    Public Sub WaitForStop()
+        If hilo IsNot Nothing Then hilo.Join()
+    End Sub
 End Class

@@ -259,6 +259,7 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbDataReader
+        Implements IDisposable
         Private ReadOnly Filas As DataTableReader
 
         Friend Sub New(filas As DataTableReader)
@@ -287,8 +288,18 @@ Namespace Global.System.Data.OleDb
             Return Filas.Read()
         End Function
 
+        Public ReadOnly Property IsClosed As Boolean
+            Get
+                Return Filas.IsClosed
+            End Get
+        End Property
+
         Public Sub Close()
             Filas.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 
