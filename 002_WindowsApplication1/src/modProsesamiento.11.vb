@@ -48,7 +48,7 @@ Partial Module modProsesamiento
         '---- Conexion con la base de Datos para grabar las fichadas leidas
         If oSistemaCFG.serverCC.Length > 0 Then
             Try
-                oSistemaCFG.motorCC = "PostgreSQL"
+                If oSistemaCFG.motorCC = "" Then oSistemaCFG.motorCC = "PostgreSQL"
 
                 Select Case oSistemaCFG.motorCC
                     Case "SQL-Server"
@@ -117,7 +117,7 @@ Partial Module modProsesamiento
                 If oComunicacionCFG.FormatoSalida = "3" Then
                     RutaSTR = System.IO.Path.GetDirectoryName(oReg.Archivo) & "\" & "RELOJ_" & Format(Now, "yyyyMMddHHmm") & ".txt"
                 ElseIf oComunicacionCFG.FormatoSalida = "S" Then
-                    RutaSTR = My.Application.Info.DirectoryPath & "\AR_2011_" & Format(Now, "yyyyMMdd") & "_" & Format(Now, "hhmmss") & ".txt"
+                    RutaSTR = My.Application.Info.DirectoryPath & "\AR_2011_" & Format(Now, "yyyyMMdd") & "_" & Format(Now, "HHmmss") & ".txt"
                 Else
                     RutaSTR = oReg.Archivo
                 End If
