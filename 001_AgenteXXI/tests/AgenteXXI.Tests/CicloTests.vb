@@ -26,10 +26,11 @@ Public Class CicloTests
         ' users, so no login is asked.
         Ejecutar(base, "update cfgaccesos set acc_timeout = 3, acc_reintentos = 1, acc_duplicadas = true, acc_sincroauto = true, acc_difmax = 5;" &
             "delete from usuarios;" &
-            "insert into estaciones (idestacion, est_descripcion) values (1, 'Puesto 1');" &
+            "insert into estaciones (idestacion, est_descripcion) values (1, 'Puesto 1'), (2, 'Puesto 2');" &
             "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_archivo, rel_activo, rel_estacion) values (1, '1', 'Entrada', '3', '127.0.0.1', " & puerto & ", 1, '', 9600, '" & archivo & "', true, 1);" &
+            "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_archivo, rel_activo, rel_estacion) values (2, '2', 'Cochera', '3', '127.0.0.1', 1, 1, '', 9600, '" & archivo & "', true, 2);" &
             "insert into personas (idpersona, per_apellido, per_numero, per_tipo_persona, per_destino, per_idperfil) values (7, 'Perez', 42, 0, 0, 0), (8, 'Visita', 77, 2, 7, 3);" &
-            "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj) values (3, 1);" &
+            "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj) values (3, 1), (3, 2);" &
             "insert into comandos (cmd_idreloj, cmd_comando, cmd_descripcion) values (1, '1512345A0', 'Alta tarjeta')")
 
         Dim salida As New Text.StringBuilder
@@ -82,8 +83,9 @@ Public Class CicloTests
         Assert.Equal({"00042 15/03/2025 08:30 01 11", "00077 15/03/2025 17:45 01 21"}, File.ReadAllLines(archivo))
         Assert.Equal("00042 32/13/2025 08:31 01 11 *** FECHA ERRONEA ***", File.ReadAllLines(archivo & ".err")(2))
         Assert.Empty(File.ReadAllLines(registraciones))
-        ' The visit left: its card is taken from the person and from the clock.
-        Assert.Equal(0L, Ejecutar(base, "select count(*) from comandos"))
+        ' The visit left: its card is taken from the person and from every clock of its profile;
+        ' the other station's clock keeps its command queued.
+        Assert.Equal("2 2400077", Ejecutar(base, "select string_agg(cmd_idreloj || ' ' || cmd_comando, ', ') from comandos"))
         Assert.Equal(1L, Ejecutar(base, "select count(*) from personas where per_numero is null"))
         Dim log = salida.ToString
         Assert.Contains("Hora del reloj: " & Format(Now, "dd/MM/yyyy"), log)
