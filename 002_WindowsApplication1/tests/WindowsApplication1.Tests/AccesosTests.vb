@@ -145,6 +145,10 @@ Public Class AccesosTests
                                       Assert.Equal("1,Puerta 1;2,Puerta 2", Lista(f.lvDisponibles))
                                       alta("ENT", "Entrada", {"Puerta 1", "Puerta 2"})
                                       alta("DEP", "Deposito", {"Puerta 2"})
+                                      ' A description over the column's 30 characters is refused by the database,
+                                      ' and the other accesses keep their panels.
+                                      alta("NORTE", "Entrada principal del edificio norte", {"Puerta 1"})
+                                      Assert.Equal("1|1;1|2;2|2", Filas(base, "idacceso, idreloj", "rel_acceso_registradores"))
                                       alta("PORTON1", "Porton", {"Puerta 1"})
                                       Clic(f, "btnCancelar_Click")
                                       Elegir(f.lvAccesos, "Entrada", 2)
@@ -327,16 +331,24 @@ Public Class AccesosTests
     End Sub
 
     ' Deleting checked visitors takes each one's card off the panels of its own profile, with the
-    ' panel command itself.
+    ' panel command itself; deleting the one shown takes its fingerprints too.
     <Fact>
     Public Sub BorrarVisitasQuitaSusTarjetasDeLosPaneles()
         Dim base As String = NuevaBase("acc_visitas_baja")
         Ejecutar(base, Relojes & "insert into accesosperfiles (per_descripcion) values ('Visitas'), ('Proveedores');" &
                  "insert into accesosrelperfilregistradoreshorarios values (1, 1, -1, -1), (2, 2, -1, -1);" &
                  "insert into personas (per_apellido, per_nombre, per_numero, per_legajo, per_tipo_persona, per_agrupacion1, per_idperfil) values " &
-                 "('Lopez', 'Maria', 501, '30111222', 2, -1, 1), ('Diaz', 'Pedro', 502, '30333444', 2, -1, 2), ('Sosa', 'Eva', 503, '30555666', 2, -1, 1)")
+                 "('Lopez', 'Maria', 501, '30111222', 2, -1, 1), ('Diaz', 'Pedro', 502, '30333444', 2, -1, 2), ('Sosa', 'Eva', 503, '30555666', 2, -1, 1), ('Ruiz', 'Luis', 504, '30777888', 2, -1, 3);" &
+                 "insert into huellas values (4, '1', 'plantilla', 9)")
         Preparar(base)
         Using f As New FormAccesosGestionVisitas
+            Dialogos(Sub()
+                         f.Show()
+                         Elegir(f.lvPersonas, "Ruiz", 2)
+                         f.lvPersonas.FocusedItem.Selected = True
+                         Clic(f, "btnBorrar_Click")
+                     End Sub)
+            Assert.Equal(0L, Ejecutar(base, "select count(*) from huellas"))
             Dim vistos = Dialogos(Sub()
                                       f.Show()
                                       Elegir(f.lvPersonas, "Sosa", 2)
