@@ -343,7 +343,8 @@ Public Class AsistenciaTests
         j.Close()
     End Sub
 
-    ' Holidays: added, edited and deleted; a date that already is a holiday is refused.
+    ' Holidays: added, edited and deleted; a date that already is a holiday is refused. A new
+    ' holiday is shown once saved, and doesn't take the day crossing of the one before.
     <Fact>
     Public Sub Feriados()
         Dim base As String = NuevaBase("asis_feriados")
@@ -356,9 +357,11 @@ Public Class AsistenciaTests
                                                           f.dtpFecha.Value = CDate(d.Split(" "c)(0))
                                                           f.txtDescripcion.Text = d.Split(" "c)(1)
                                                           f.chkHsFeriado.Checked = True
+                                                          If d.EndsWith("Navidad") Then f.chkCruceDia.Checked = True
                                                           f.btnGrabar.PerformClick()
                                                       End Sub))
         Next
+        Assert.Equal("Independencia", f.txtDescripcion.Text)
         Assert.Equal({"Reingrese: La fecha que intenta ingresar ya existe."},
                      Dialogos(Sub()
                                   f.btnNuevo.PerformClick()
@@ -376,12 +379,13 @@ Public Class AsistenciaTests
                  End Sub)
         Elegir(f.lvFeriados, 2)
         Dialogos(Sub() f.btnBorrar.PerformClick())
-        Assert.Equal("25/12/2026|20261225|Nochebuena|S|S; 01/01/2027|20270101|Anio|S|N",
-                     Ejecutar(base, "select string_agg(fer_fecha || '|' || fer_fechastr || '|' || fer_descripcion || '|' || fer_pagaferiado || '|' || fer_paganormales, '; ' order by idferiado) from feriados"))
+        Assert.Equal("25/12/2026|20261225|Nochebuena|S|S|S; 01/01/2027|20270101|Anio|S|N|N",
+                     Ejecutar(base, "select string_agg(fer_fecha || '|' || fer_fechastr || '|' || fer_descripcion || '|' || fer_pagaferiado || '|' || fer_paganormales || '|' || fer_cruce_dia, '; ' order by idferiado) from feriados"))
         f.Close()
     End Sub
 
-    ' Categories: added, edited and deleted; a description already in use is refused.
+    ' Categories: added, edited and deleted; a description already in use is refused. A new
+    ' category is shown once saved, and doesn't take the pause-schedule check of the one before.
     <Fact>
     Public Sub Categorias()
         Dim base As String = NuevaBase("asis_categorias")
@@ -395,9 +399,11 @@ Public Class AsistenciaTests
                                       c.txtDescripcion.Text = d
                                       c.chkAusencia.Checked = True
                                       c.chkTarde.Checked = True
+                                      If d = "Operarios" Then c.chkPausaHorario.Checked = True
                                       c.btnGrabar.PerformClick()
                                   End Sub))
         Next
+        Assert.Equal("Gerentes", c.txtDescripcion.Text)
         Assert.Equal({"Alta de categoria: No se puede realizar el alta por que la descripcion ingresada ya existe"},
                      Dialogos(Sub()
                                   c.btnNueva.PerformClick()
@@ -414,8 +420,8 @@ Public Class AsistenciaTests
                  End Sub)
         Elegir(c.lvCategorias, 2)
         Dialogos(Sub() c.btnBorrar.PerformClick(), DialogResult.Yes)
-        Assert.Equal("Administracion|S|N; Gerentes|S|S",
-                     Ejecutar(base, "select string_agg(cat_descripcion || '|' || cat_ausencia || '|' || cat_tarde, '; ' order by idcategoria) from categorias"))
+        Assert.Equal("Administracion|S|N|N; Gerentes|S|S|N",
+                     Ejecutar(base, "select string_agg(cat_descripcion || '|' || cat_ausencia || '|' || cat_tarde || '|' || cat_pausa_horario, '; ' order by idcategoria) from categorias"))
         c.Close()
     End Sub
 
