@@ -59,6 +59,7 @@ Public Class ComunicacionTests
                        Clic(f, "btnGrabar_Click")
                    End Sub
         Dim modelos As New List(Of String)
+        Dim ethernet As Integer
         Dim vistos = Dialogos(Sub()
                                   f.Show()
                                   Application.DoEvents()
@@ -75,6 +76,10 @@ Public Class ComunicacionTests
                                   Clic(f, "btnGrabar_Click")
                                   Elegir(f.lvRegistradores, "R0")
                                   Clic(f, "btnBorrar_Click")
+                                  f.cbBuscarPor.Text = "Tipo comunicacion"
+                                  f.txtDato.Text = "ethernet"
+                                  f.btnBuscar.PerformClick()
+                                  ethernet = f.lvRegistradores.Items.Count
                               End Sub)
         f.Close()
 
@@ -84,6 +89,7 @@ Public Class ComunicacionTests
                       "Baja exitosa: Se ha borrado correctamente al registrador"}, vistos.Skip(11))
         Assert.Equal("R1|1|1|127.0.0.21;Entrada|2|2|127.0.0.50;R3|3|4|127.0.0.23;R4|4|5|127.0.0.24;R5|5|6|127.0.0.25;R6|6|7|127.0.0.26;R7|7|8|127.0.0.27;R8|8|A|127.0.0.28;R9|9|9|127.0.0.29",
                      Filas(base, "select rel_descripcion || '|' || rel_numero || '|' || rel_modelo || '|' || rel_ip as fila from registradores where rel_activo order by idreloj"))
+        Assert.Equal(9, ethernet)
         Assert.Equal("4|33|Estado registrador;5|43|Estado registrador;6|4X5M020|SETEO TIPO ACCESO;6|53|Estado registrador;6|5T0|Modo Tarjeta",
                      Filas(base, "select cmd_idreloj || '|' || cmd_comando || '|' || cmd_descripcion as fila from comandos order by idcomando"))
     End Sub
