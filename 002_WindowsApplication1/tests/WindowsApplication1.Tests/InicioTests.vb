@@ -31,4 +31,22 @@ Public Class InicioTests
         End Try
     End Sub
 
+    ' The settings read from info.cfg keep a password that holds "=" whole, as the System
+    ' settings panel writes it.
+    <Fact>
+    Public Sub LasClavesConIgualSeLeenEnteras()
+        Dim info As String = IO.Path.Combine(Bases.Carpeta, "info.cfg")
+        Dim original As String = IO.File.ReadAllText(info)
+        Try
+            IO.File.WriteAllText(info, original.Replace("passCC=" & vbLf, "passCC=ab=c" & vbLf).Replace("ClaveBD=asistencia", "ClaveBD=cl=ve="))
+            General.pInicializarAplicacion()
+            Assert.Equal("ab=c", General.oSistemaCFG.passCC)
+            Assert.Equal("cl=ve=", General.oSistemaCFG.claveBD)
+            Assert.Equal("asistencia", General.oSistemaCFG.nombreBD)
+        Finally
+            IO.File.WriteAllText(info, original)
+            General.pInicializarAplicacion()
+        End Try
+    End Sub
+
 End Class
