@@ -333,8 +333,10 @@ Public Class PersonasTests
         f.timerBegin.Enabled = True
         camara.Start()
         Threading.Thread.Sleep(500)
+        Application.DoEvents()
         Clic(f, "timerBegin_Tick")
         camara.SignalToStop()
+        camara.WaitForStop()
 
         Assert.NotNull(f.pbScanner.Image)
         Assert.Equal("", f.lblDoc.Text)
@@ -371,6 +373,51 @@ Public Class PersonasTests
         f.Close()
         Assert.Equal(alta.ToString("yyyyMMdd"), Ejecutar(base, "select per_fecha_alta from personas"))
         Assert.True(foco)
+    End Sub
+
+    ' A person edited with the card box left empty is saved with no card (0).
+    <Fact>
+    Public Sub TarjetaVaciaAlEditar()
+        Dim base As String = BaseConUnGrupo("per_tarjeta_vacia")
+        Ejecutar(base, "insert into personas (per_legajo, per_apellido, per_nombre, per_numero, per_tarjeta, per_agrupacion1, per_horario, per_categoria, per_idperfil, per_fecha_alta, per_fecha_baja) values ('1', 'Perez', 'Juan', 15, 1234, 1, 1, 1, -1, '" & Today.ToString("yyyyMMdd") & "', '')")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim f As New formPersonas
+        Dialogos(Sub()
+                     f.Show()
+                     Application.DoEvents()
+                     Clic(f, "btnBuscar_Click_1")
+                     Elegir(f.lvPersonas, 0)
+                     Clic(f, "EditarPersonaToolStripMenuItem_Click")
+                     f.txtTarjeta.Text = ""
+                     Clic(f, "ToolStripButton2_Click")
+                 End Sub)
+        f.Close()
+        Assert.Equal(0L, CLng(Ejecutar(base, "select per_tarjeta from personas")))
+    End Sub
+
+    ' Six people uploaded to a ZK (TFT) clock from the people screen all reach the clock's file
+    ' and the progress bar ends full.
+    <Fact>
+    Public Sub SubidaDeSeisPersonasAlReloj()
+        Dim base As String = NuevaBase("per_subida_reloj")
+        Ejecutar(base, "insert into registradores (rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_eslector, rel_activo) values ('1', 'Entrada', '2', '127.0.0.4', 4370, 1, 'COM1', '115200', '0', false, true);" &
+                 "insert into personas (per_legajo, per_apellido, per_nombre, per_nombre_corto, per_clave_reloj, per_numero, per_tarjeta, per_agrupacion1, per_horario, per_categoria, per_idperfil, per_fecha_alta, per_fecha_baja) select g::text, 'Perez', 'Juan', 'JUAN ' || g, '1234', g, 0, -1, -1, -1, -1, '20250101', '' from generate_series(1, 6) g")
+        Directory.CreateDirectory(Path.Combine(Carpeta, "relojes"))
+        Directory.CreateDirectory(Path.Combine(Carpeta, "LOGS"))
+        Dim reloj As String = Path.Combine(Carpeta, "relojes", "127.0.0.4.txt")
+        File.WriteAllText(reloj, "")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim f As New formPersonas
+        Dialogos(Sub()
+                     f.Show()
+                     Application.DoEvents()
+                     Clic(f, "MarcarTodasToolStripMenuItem_Click")
+                     Clic(f, "ButtonX1_Click")
+                 End Sub)
+        Dim progreso As Integer = f.pgProgreso.Value
+        f.Close()
+        Assert.Equal(6, File.ReadAllLines(reloj).Count(Function(l) l.StartsWith("usuario|")))
+        Assert.Equal(100, progreso)
     End Sub
 
 End Class
