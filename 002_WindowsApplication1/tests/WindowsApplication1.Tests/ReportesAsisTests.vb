@@ -176,21 +176,28 @@ Public Class ReportesAsisTests
         f.Close()
     End Sub
 
-    ' Absenteeism over all hours, with the sick notes apart; then per person, to an Excel book;
-    ' then presence with the sick notes left out of the absences.
+    ' Absenteeism over all hours, with the sick notes apart (a justification chosen before for
+    ' presence is not kept); then per person, to an Excel book; then presence with the sick notes
+    ' left out of the absences.
     <Fact>
     Public Sub EstadisticasDeAusentismoYPresentismo()
         Dim f = Pantalla("est")
+        Elegir(f, f.btnPresentismo)
+        f.cbJustificacion.Text = "Enfermedad"
         Elegir(f, f.btnEstadisticaAusentismo)
         f.lvJustificaciones.Items(0).Selected = True
         Assert.Equal({"formRptEstadistica"}, Generar(f))
         Assert.Equal({"Horas normales|1600|75|N", "Ausentismo|540|25|N", "Enfermedad|540|25|S", "Otras|0|0|S"},
                      Filas("select concepto, valor, porcentaje, justificacion from rptestadistica"))
 
+        ' A third person, outside the absence control, has no punches and so no hours nor shares.
+        Ejecutar("rpt_asis_est", "insert into categorias (idcategoria, cat_descripcion, cat_ausencia, cat_tarde, cat_anticipada, cat_psp, cat_pausa, cat_feriado, cat_franco, cat_pausa_horario) values (2, 'Libres', 'N', 'N', 'N', 'N', 'N', 'N', 'N', 'N');" &
+            "insert into personas (idpersona, per_legajo, per_apellido, per_nombre, per_agrupacion1, per_agrupacion2, per_agrupacion3, per_categoria, per_horario) values (3, '30', 'Sosa', 'Luis', 2, 0, 0, 2, 1);" &
+            "insert into resultados (idresultado, res_fecha, res_idpersona, res_anore1, res_justificacion1, res_tipo_horario, res_calculo, res_tole1, res_tole2, res_tols1, res_tols2, res_pausa_descontar, res_e1, res_s1, res_justificacion2, res_justificacion3, res_justificacion4) values (5, '20250310', 3, '', -1, '2', 'R', 0, 0, 0, 0, 'N', 480, 1020, -1, -1, -1)")
         f.chkDetalladoPorPersona.Checked = True
         Dim libro As String = WindowsApplication1.My.MyProject.Application.Info.DirectoryPath & "\EstadisticaDetallada.xls"
         Assert.Equal({"Estadistica de Ausentismo: Se genero el archivo " & libro}, Generar(f))
-        Assert.Equal({"Gomez, Ana|017:40|000:00|100|0|000:00|000:00", "Perez, Juan|009:00|009:00|50|50|009:00|000:00", "zz||||||"},
+        Assert.Equal({"Gomez, Ana|017:40|000:00|100|0|000:00|000:00", "Perez, Juan|009:00|009:00|50|50|009:00|000:00", "Sosa, Luis|000:00|000:00|0|0|000:00|000:00", "zz||||||"},
                      Filas("select * from rptEstadisticaDetallada"))
         Assert.Equal("persona" & vbTab & "hsNormales", String.Join(vbTab, IO.File.ReadAllLines(libro.Replace("\", "/"))(0).Split(vbTab).Take(2)))
 
