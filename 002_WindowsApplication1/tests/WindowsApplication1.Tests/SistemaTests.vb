@@ -158,6 +158,30 @@ Public Class SistemaTests
         Assert.Equal("Alta;Alta;Alta;Edicion;Baja", Ejecutar(base, "select string_agg(aud_operacion, ';' order by idauditoria) from auditoria where aud_funcion = 'Usuarios'"))
     End Sub
 
+    ' Deleting several checked users that include the one logged in skips that one only: the
+    ' others are deleted, with the summary.
+    <Fact>
+    Public Sub BajaDeVariosUsuariosSinElLogueado()
+        Dim base As String = NuevaBase("sis_bajas")
+        OtroUsuario(base, "permiso_procesos")
+        Ejecutar(base, "update usuarios set usuario_apellido = 'Acosta' where usuario_login = 'jperez'")
+        Dim f As frmPrincipal = PrincipalTests.Abrir(base)
+        Dim vistos As New List(Of String)
+        EnPantalla(Of formUsuarios)(Sub() PrincipalTests.Pulsar(f.btnSistemaUsuarios),
+            Sub(u)
+                For Each fila As ListViewItem In u.lvUsuarios.Items
+                    fila.Checked = True
+                Next
+                vistos.AddRange(Dialogos(Sub() u.btnBorrar.PerformClick()))
+            End Sub)
+        f.Close()
+
+        Assert.Equal({"Baja de usuarios.: Hay mas de un usuario seleccionado. Realmente desea eliminarlos a todos?",
+                      "Baja de usuarios: No se puede eliminar al usuario admin por que es el usuario logueado",
+                      "Baja exitosa: Se ha borrado correctamente el usuario"}, vistos)
+        Assert.Equal("admin", Ejecutar(base, "select string_agg(usuario_login, ';') from usuarios"))
+    End Sub
+
     ' The audit lists today's records of the screens with the user's name; the search takes a
     ' range of days, a user and a function; a user without the audit permission sees no records.
     <Fact>
