@@ -280,11 +280,7 @@ Partial Module General
 
             If iRetorno = 0 Then
                 Dim dr As OleDbDataReader
-                If oSistemaCFG.tipoBD = bdPG Then
-                    oCmdEq.CommandText = "select lastval() as ultimoID"
-                Else
-                    oCmdEq.CommandText = "select @@identity as ultimoID"
-                End If
+                oCmdEq.CommandText = fConsultaUltimoID("ultimoID")
                 pAsignarParametros(oCmdEq)
                 dr = oCmdEq.ExecuteReader
                 Do While dr.Read
@@ -488,6 +484,14 @@ Partial Module General
             pDimensionarTextosTS(oHijo)
         Next
     End Sub
+
+    ''' <summary>
+    ''' The query that reads back the id generated last on this connection, as column sColumna.
+    ''' </summary>
+    Public Function fConsultaUltimoID(ByVal sColumna As String) As String
+        If oSistemaCFG.tipoBD = bdPG Then Return "select lastval() as " & sColumna
+        Return "select @@IDENTITY as " & sColumna
+    End Function
 
     Public Function fBuscarID(ByVal sComando As String, ByVal ocnx As OleDbConnection) As Long
 

@@ -380,11 +380,7 @@ Partial Module General
                 ocmd.Parameters.Clear()
                 fAltaNovedad = 0
                 ' The new row's id is read back as the last id generated on this connection.
-                If (oSistemaCFG.tipoBD = bdPG) Then
-                    ocmd.CommandText = "select lastval() as ID"
-                Else
-                    ocmd.CommandText = "select @@IDENTITY as ID"
-                End If
+                ocmd.CommandText = fConsultaUltimoID("ID")
                 nReg = ocmd.ExecuteReader
                 While (nReg.Read)
                     oNovedad.IDNovedad = nReg("ID")
@@ -470,11 +466,7 @@ Partial Module General
                 If (fAltaEstacion >= 0) Then
                     fAltaEstacion = 0
                     ' The new row's id is read back as the last id generated on this connection.
-                    If (oSistemaCFG.tipoBD = bdPG) Then
-                        ocmd.CommandText = "select lastval() as ID"
-                    Else
-                        ocmd.CommandText = "select @@IDENTITY as ID"
-                    End If
+                    ocmd.CommandText = fConsultaUltimoID("ID")
                     nReg = ocmd.ExecuteReader
                     While (nReg.Read)
                         oEstacion.IDEstacion = nReg("ID")
