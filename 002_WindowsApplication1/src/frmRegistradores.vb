@@ -91,8 +91,8 @@ Partial Public Class frmRegistradores
     End Sub
 
     Private Sub lvRegistradores_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvRegistradores.ColumnClick
-        ' Column 3 is not sortable, so clicks on it do nothing. The Modelo branch matches
-        ' btnBuscar_Click, so that filter is kept when sorting.
+        ' Column 3 is not sortable, so clicks on it do nothing. The Modelo branch shares
+        ' btnBuscar_Click's filter, so that filter is kept when sorting.
         If e.Column = 0 Or e.Column = 1 Or e.Column = 2 Or e.Column = 4 Then
             Dim sQuery As String = "select * from registradores "
             If cbBuscarPor.Text = "Numero" Then
@@ -111,15 +111,7 @@ Partial Public Class frmRegistradores
                 If txtDato.Text.ToUpper Like "*USB*" Then TC = 2
                 sQuery = sQuery + " where rel_tipo_comunicacion = '" & TC & "'"
             ElseIf cbBuscarPor.Text = "Modelo" Then
-                If txtDato.Text.ToUpper Like "BW" Then
-                    sQuery = sQuery + " where rel_modelo = '" & 1 & "'"
-                End If
-                If txtDato.Text.ToUpper Like "TFT" Then
-                    sQuery = sQuery + " where rel_modelo = '" & 2 & "'"
-                End If
-                If txtDato.Text.ToUpper Like "ZK" Then
-                    sQuery = sQuery + " where rel_modelo = '" & 1 & "' or rel_modelo = '" & 2 & "' or rel_modelo = '" & 9 & "'"
-                End If
+                sQuery = sQuery + fFiltroModelo()
             ElseIf cbBuscarPor.Text = "Direccion IP" Then
                 sQuery = sQuery + " where rel_ip like '%" & txtDato.Text.Replace("'", "''") & "%'"
             End If
@@ -247,22 +239,31 @@ Partial Public Class frmRegistradores
             If txtDato.Text.ToUpper Like "USB" Then TC = 2
             sQuery = sQuery + " where rel_tipo_comunicacion = '" & TC & "'"
         ElseIf cbBuscarPor.Text = "Modelo" Then
-            ' Only the exact words BW, TFT or ZK add a filter; any other text adds no where clause
-            ' and lists every device.
-            If txtDato.Text.ToUpper Like "BW" Then
-                sQuery = sQuery + " where rel_modelo = '" & 1 & "'"
-            End If
-            If txtDato.Text.ToUpper Like "TFT" Then
-                sQuery = sQuery + " where rel_modelo = '" & 2 & "'"
-            End If
-            If txtDato.Text.ToUpper Like "ZK" Then
-                ' ZK searches across model codes 1, 2 and 9 at once.
-                sQuery = sQuery + " where rel_modelo = '" & 1 & "' or rel_modelo = '" & 2 & "' or rel_modelo = '" & 9 & "'"
-            End If
+            sQuery = sQuery + fFiltroModelo()
         ElseIf cbBuscarPor.Text = "Direccion IP" Then
             sQuery = sQuery + " where rel_ip like '%" & txtDato.Text.Replace("'", "''") & "%'"
         End If
         pCargarListaRegistradores(sQuery, lvRegistradores)
     End Sub
+
+    ''' <summary>
+    ''' The where clause of a search by model, for the search and for sorting the list.
+    ''' </summary>
+    Private Function fFiltroModelo() As String
+        Dim sQuery As String = ""
+        ' Only the exact words BW, TFT or ZK add a filter; any other text adds no where clause
+        ' and lists every device.
+        If txtDato.Text.ToUpper Like "BW" Then
+            sQuery = sQuery + " where rel_modelo = '" & 1 & "'"
+        End If
+        If txtDato.Text.ToUpper Like "TFT" Then
+            sQuery = sQuery + " where rel_modelo = '" & 2 & "'"
+        End If
+        If txtDato.Text.ToUpper Like "ZK" Then
+            ' ZK searches across model codes 1, 2 and 9 at once.
+            sQuery = sQuery + " where rel_modelo = '" & 1 & "' or rel_modelo = '" & 2 & "' or rel_modelo = '" & 9 & "'"
+        End If
+        Return sQuery
+    End Function
 
 End Class
