@@ -219,7 +219,6 @@ Partial Public Class formPersonas
             log.Close()
             lblLog.Visible = True
             pgProgreso.Value = 100
-            Me.Cursor = Cursors.Default
         Finally
             log.Close()
             Me.Cursor = Cursors.Default
