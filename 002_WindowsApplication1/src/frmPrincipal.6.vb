@@ -4,9 +4,6 @@ Imports System.Net.Mail
 Partial Public Class frmPrincipal
     Inherits System.Windows.Forms.Form
 
-    ' Set by pEnviarMail: True only when the last mail was accepted by the server.
-    Private bUltimoMailEnviado As Boolean
-
     Private Sub timerReportes_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timerReportes.Tick
 
         'tomo las regglas de verificacion
@@ -141,8 +138,7 @@ Partial Public Class frmPrincipal
                                 If sArchivoGenerado <> "" Then
                                     sDebug = "despues de generar reporte"
                                     strMsg = strMsg & " " & sArchivoGenerado
-                                    pEnviarMail(sArchivoGenerado, oEnvio.email, sAsunto, strMsg, oAccesosCFG.SMTPServer, oAccesosCFG.SMTPPuerto, oAccesosCFG.SMTPUsuario, oAccesosCFG.SMTPClave, oAccesosCFG.SMTPssl)
-                                    Dim bEntregado As Boolean = bUltimoMailEnviado
+                                    Dim bEntregado As Boolean = pEnviarMail(sArchivoGenerado, oEnvio.email, sAsunto, strMsg, oAccesosCFG.SMTPServer, oAccesosCFG.SMTPPuerto, oAccesosCFG.SMTPUsuario, oAccesosCFG.SMTPClave, oAccesosCFG.SMTPssl)
                                     'Envio por FTP el reporte, como el archivo de fichadas
                                     If oComunicacionCFG.EnvioFTP = tSI Then
                                         sMsg = EnviarArchivoFTP(sArchivoGenerado, oComunicacionCFG)
@@ -208,14 +204,17 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Public Sub pEnviarMail(ByVal sArhivo As String, ByVal sMail As String, ByVal sAsunto As String, ByVal sMensaje As String, _
-    ByVal sServidor As String, ByVal sPuerto As String, ByVal sUser As String, ByVal sClave As String, ByVal bSSL As Boolean)
+    ''' <summary>
+    ''' Returns True only when the mail was accepted by the server.
+    ''' </summary>
+    Public Function pEnviarMail(ByVal sArhivo As String, ByVal sMail As String, ByVal sAsunto As String, ByVal sMensaje As String, _
+    ByVal sServidor As String, ByVal sPuerto As String, ByVal sUser As String, ByVal sClave As String, ByVal bSSL As Boolean) As Boolean
         Dim SmtpServer As SmtpClient = Nothing
         Dim correo As MailMessage = Nothing
         Dim attachment As System.Net.Mail.Attachment
         Dim sMsg As String
 
-        bUltimoMailEnviado = False
+        pEnviarMail = False
         Try
             correo = New MailMessage()
             correo.From = New MailAddress("noResponder@reportes.example")
@@ -237,7 +236,7 @@ Partial Public Class frmPrincipal
             SmtpServer.EnableSsl = bSSL
             SmtpServer.Credentials = New System.Net.NetworkCredential(sUser, sClave)
             SmtpServer.Send(correo)
-            bUltimoMailEnviado = True
+            pEnviarMail = True
             ' One mail log file per day, named with the yyyyMMdd date.
             Dim sDirLog As String = My.Application.Info.DirectoryPath & "\LOGS\envioMail-" & Now.Year.ToString & Format(Now.Month, "00") & Format(Now.Day, "00") & ".log"
             sMsg = "Se envio por mail el archivo: " & sArhivo
@@ -257,6 +256,6 @@ Partial Public Class frmPrincipal
             If correo IsNot Nothing Then correo.Dispose()
             If SmtpServer IsNot Nothing Then SmtpServer.Dispose()
         End Try
-    End Sub
+    End Function
 
 End Class
