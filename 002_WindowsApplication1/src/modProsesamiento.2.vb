@@ -184,6 +184,7 @@ Partial Module modProsesamiento
             If cnx.State = ConnectionState.Closed Then cnx.Open()
         Catch ex As Exception
             MessageBox.Show("Error al abrir conexion. Error: " & ex.Message, "Rutina fAsignarFichadas", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return ldFichadas
         End Try
 
         cadenasql = "SELECT * FROM fichadas WHERE fichada_idpersona = " & fResultado.idPersona
@@ -236,7 +237,7 @@ Partial Module modProsesamiento
                 datosok = False
 
             ElseIf ((fResultado.ExE = -9999) And (fResultado.E1 <> -9999)) Or _
-                    ((fResultado.E1 < fResultado.ExE) And (fResultado.E1 > -9999)) Then
+                    ((fResultado.E1 <= fResultado.ExE) And (fResultado.E1 > -9999)) Then
 
                 ' The window starts at the earlier of E1 and ExE, skipping whichever is -9999.
                 intHora1 = fResultado.E1
@@ -282,12 +283,12 @@ Partial Module modProsesamiento
                 intHora2 = intHora2 - 1440
             End If
         Else
-            ' Other schedule types use CambioDia as both ends. When it is above zero, the window
+            ' Other schedule types use CambioDia as both ends. When it is zero or above, the window
             ' runs from CambioDia on the date to CambioDia the next day.
             intHora1 = fResultado.CambioDia
             intHora2 = fResultado.CambioDia
 
-            If fResultado.CambioDia > 0 Then
+            If fResultado.CambioDia >= 0 Then
                 strFecha2 = fSumarDia(strFecha2)
             End If
         End If
