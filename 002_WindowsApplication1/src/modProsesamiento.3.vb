@@ -9,7 +9,7 @@ Partial Module modProsesamiento
     Public Function fBuscarResultado(ByVal ID As Long, ByVal cnx As OleDbConnection) As cResultado
         Dim R As New cResultado
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         R.lConceptosExpo = New List(Of cConceptoExpo)
         R.Inicializar()
         cmd.CommandText = "select * from resultados where idresultado = " & ID
@@ -218,6 +218,9 @@ Partial Module modProsesamiento
             ' returns them in database order.
             R.Fichadas = Funciones.fOrdenarFichadas(R.Fichadas)
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then
+                dr.Close()
+            End If
             ' The last command text shows which of the two queries failed.
             MessageBox.Show(ex.Message & ". Ultimo comando: " & cmd.CommandText, "Error en funcion fBuscarResultados.", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
