@@ -375,7 +375,7 @@ Partial Module modProsesamiento
                                 End If
                                 ' Excess uses the full pause, sabado ingles part included. For
                                 ' example, a 75-minute pause with PauT 60 gives 15.
-                                If oResultado.hPausa > oResultado.PauT And auxCategoria.ControlPausa = "S" Then
+                                If (oResultado.hPausa + oResultado.hPausaSabadoIngles) > oResultado.PauT And auxCategoria.ControlPausa = "S" Then
                                     oResultado.AnorS2 = "E"
                                     oResultado.vPausaExceso = 1
                                     oResultado.hPausaExceso = (oResultado.hPausa + oResultado.hPausaSabadoIngles) - oResultado.PauT
@@ -414,6 +414,7 @@ Salir:
     Public Function fAplicarNovedadesJustificacion(ByVal fResultado As cResultado, ByVal cnx As OleDbConnection) As cResultado
         Dim oResultado As New cResultado
         Dim cmd As New OleDbCommand
+        Dim dtr As OleDbDataReader = Nothing
 
         oResultado = fResultado
         cmd.Connection = cnx
@@ -448,7 +449,7 @@ Salir:
                 cnx.Open()
             End If
 
-            Dim dtr As OleDbDataReader = cmd.ExecuteReader
+            dtr = cmd.ExecuteReader
             ' Each row fills only the first open slot, in the order E1, S1, E2, S2. Two anomalies
             ' therefore need two rows, and the newest novelty goes to the earliest slot.
             While dtr.Read()
@@ -473,6 +474,10 @@ Salir:
         Catch ex As Exception
             ' On error the result is returned with only the slots filled so far.
             MessageBox.Show(ex.Message, "Error en la rutina fAplicarNovedadJustificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then
+                dtr.Close()
+            End If
         End Try
 
         Return oResultado
@@ -560,7 +565,7 @@ Salir:
         '0 el feriado en esa fecha esta de vacaciones
         Dim oResultado As New cResultado
         Dim cmd As New OleDbCommand
-        Dim dtr As OleDbDataReader
+        Dim dtr As OleDbDataReader = Nothing
         Dim nov As New cNovedad
         Dim strFecha As String
         Dim dFecha As Date
@@ -669,6 +674,10 @@ Salir:
             Loop While feriado.IDFeriado = 0 Or feriadoManana.IDFeriado = 0
         Catch ex As Exception
             MessageBox.Show(ex.Message, "funcion: fBuscarFeriado del moduloProcesamiento", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            If dtr IsNot Nothing AndAlso Not dtr.IsClosed Then
+                dtr.Close()
+            End If
         End Try
         Return oResultado
     End Function
