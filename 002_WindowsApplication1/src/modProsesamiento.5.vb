@@ -610,7 +610,7 @@ Partial Module modProsesamiento
                                     End If
                                 End If
                             End If
-                            If ihE <> -9999 Then
+                            If ihE <> -9999 And ihS >= ihE Then
                                 tResultado.hExtrasIntermedias += ihS - ihE
                                 tResultado.hNocturnasExtrasIntermedias += fCalcularNocturnidad(ihE, ihS, oAsistenciaCFG)
                                 If bFeriadoExtras = True Then
@@ -1001,7 +1001,6 @@ Partial Module modProsesamiento
                             ElseIf tResultado.hSabadoIngles > tResultado.PauT Then
                                 tResultado.hSabadoIngles -= tResultado.PauT
                             End If
-                            tResultado.hExtrasPosteriores -= tResultado.PauT
                         End If
                         ' Pause mode "R" takes the pause from late extras and the Saturday share
                         ' from the Saturday minutes.
