@@ -4,7 +4,7 @@ Partial Module modProsesamiento
     Sub pProcesarFichadas(ByVal pProcesamiento As cProcesamiento, ByVal CNX As OleDbConnection)
         Dim i As Integer
         Dim cmd As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim oResultado As New cResultado
 
         Dim iMinimo As Integer
@@ -153,7 +153,7 @@ Partial Module modProsesamiento
                                         iMinimo = dr.Item("res_exe")
                                     ElseIf dr.Item("res_e1") <> -9999 And dr.Item("res_exe") = -9999 And dr.Item("res_e1") < 0 Then
                                         iMinimo = dr.Item("res_e1")
-                                    ElseIf dr.Item("res_e1") <> -9999 And dr.Item("res_exe") <> -9999 And dr.Item("res_e1") < dr.Item("res_exe") And dr.Item("res_e1") < 0 Then
+                                    ElseIf dr.Item("res_e1") <> -9999 And dr.Item("res_exe") <> -9999 And dr.Item("res_e1") <= dr.Item("res_exe") And dr.Item("res_e1") < 0 Then
                                         iMinimo = dr.Item("res_e1")
                                     End If
                                     iMinimo = iMinimo - General.oAsistenciaCFG.ExtensionBusqueda
@@ -163,10 +163,6 @@ Partial Module modProsesamiento
                                     If iMinimo <> -9999 And iMinimo >= pProcesamiento.ListaFichadas.Item(i).Hora Then
                                         lId = dr.Item("idresultado")
                                         strfecha = dr.Item("res_fecha")
-                                        If IdPersona = 130 Then
-                                            MessageBox.Show("manana " & IdPersona & "i" & "entrada: " & iMinimo & _
-                                                            "i" & "salida: " & iMaximo & " fec res " & dr.Item("res_fecha") & " fec fic " & pProcesamiento.ListaFichadas.Item(i).Fecha & " " & pProcesamiento.ListaFichadas.Item(i).HoraSTR)
-                                        End If
                                     End If
                                 End If
                             ElseIf dr.Item("res_fecha") = pProcesamiento.ListaFichadas.Item(i).Fecha And lId < 0 Then
@@ -265,6 +261,9 @@ Partial Module modProsesamiento
                     End If
 
                 Catch ex As Exception
+                    If dr IsNot Nothing AndAlso Not dr.IsClosed Then
+                        dr.Close()
+                    End If
                     MessageBox.Show("Error: " & ex.Message, "Rutina pProcesarFichadas", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End Try
             End If
