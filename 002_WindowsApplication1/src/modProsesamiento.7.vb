@@ -55,8 +55,8 @@ Partial Module modProsesamiento
                             .hNormales = .hNormales + .hAusente
                             .dTrabajados = 1
                             noct = fCalcularNocturnidad(.E1, .S1, oAsistenciaCFG)
-                            noct = fCalcularNocturnidad(.E2, .S2, oAsistenciaCFG)
-                            .hNocturnasNormales = noct
+                            noct = noct + fCalcularNocturnidad(.E2, .S2, oAsistenciaCFG)
+                            .hNocturnasNormales = .hNocturnasNormales + noct
                             .hAusente = 0
                             .dAusente = 0
                             .hAnormalidad1 = 0
