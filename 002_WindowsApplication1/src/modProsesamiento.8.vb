@@ -12,7 +12,7 @@ Partial Module modProsesamiento
         Dim strDesde As String
         Dim strHasta As String
         Dim com As New OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim resultado As New cResultado
         Dim h As New cHorario
         Dim nov As New cNovedad
@@ -158,13 +158,16 @@ Partial Module modProsesamiento
                         comFichadasRes.CommandText = "select * from fichadasresultado where idresultado = " & resultado.ID
                         comFichadasRes.Connection = oCNX
                         Dim drFichadasRes As OleDbDataReader = comFichadasRes.ExecuteReader()
-                        While drFichadasRes.Read
-                            fichada = New cFichada
-                            fichada.Fecha = drFichadasRes("fichada_res_fecha")
-                            fichada.Hora = drFichadasRes("fichada_res_hora")
-                            resultado.Fichadas.Add(fichada)
-                        End While
-                        drFichadasRes.Close()
+                        Try
+                            While drFichadasRes.Read
+                                fichada = New cFichada
+                                fichada.Fecha = drFichadasRes("fichada_res_fecha")
+                                fichada.Hora = drFichadasRes("fichada_res_hora")
+                                resultado.Fichadas.Add(fichada)
+                            End While
+                        Finally
+                            drFichadasRes.Close()
+                        End Try
                     End If
 
                     resultado = fAsignarEntradasSalidas(resultado, oPersona)
@@ -226,6 +229,8 @@ Partial Module modProsesamiento
             ' Shows the last SQL text to help locate the failing step. Nothing is rethrown, and
             ' work done before the failure is not rolled back, since no transaction is used.
             MessageBox.Show(ex.Message & " " & com.CommandText, "Rutina de reprocesamiento")
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
 
     End Sub
