@@ -239,7 +239,7 @@ Partial Module modProsesamiento
 
         Dim lConceptosExpo As New List(Of cConceptoExpo)
         Dim oCMD As New OleDbCommand
-        Dim oDR As OleDbDataReader
+        Dim oDR As OleDbDataReader = Nothing
         Dim oConceptoExpo As cConceptoExpo
 
         lConceptosExpo.Clear()
@@ -384,6 +384,8 @@ Partial Module modProsesamiento
                             "Rutina fCargarConceptosExpo",
                             MessageBoxButtons.OK,
                                 MessageBoxIcon.Error)
+        Finally
+            If oDR IsNot Nothing AndAlso Not oDR.IsClosed Then oDR.Close()
         End Try
 
         Return lConceptosExpo
