@@ -140,6 +140,7 @@ salir:
             End While
             dr.Close()
         Catch ex As Exception
+            If dr Is Nothing Then Throw
             dr.Close()
         End Try
 
@@ -151,10 +152,12 @@ salir:
                 If oCNX.State = ConnectionState.Closed Then oCNX.Open()
                 dr2 = oCommand.ExecuteReader
                 While dr2.Read
-                    sFechaUltimoProceso = dr2.Item("minfecha")
-                    dFecha = Mid(sFechaUltimoProceso, 7, 2) & "/" & Mid(sFechaUltimoProceso, 5, 2) & "/" & Mid(sFechaUltimoProceso, 1, 4)
-                    dFecha = dFecha.AddDays(-1)
-                    sFechaUltimoProceso = dFecha.Year & Format(dFecha.Month, "00") & Format(dFecha.Day, "00")
+                    If Not IsDBNull(dr2.Item("minfecha")) Then
+                        sFechaUltimoProceso = dr2.Item("minfecha")
+                        dFecha = Mid(sFechaUltimoProceso, 7, 2) & "/" & Mid(sFechaUltimoProceso, 5, 2) & "/" & Mid(sFechaUltimoProceso, 1, 4)
+                        dFecha = dFecha.AddDays(-1)
+                        sFechaUltimoProceso = dFecha.Year & Format(dFecha.Month, "00") & Format(dFecha.Day, "00")
+                    End If
                 End While
                 dr2.Close()
             Catch ex As Exception
@@ -323,7 +326,7 @@ salir:
                 If Not IsDBNull(dr.Item("nov_fer_cruce_dia")) Then oNovedad.FeriadoCruzaDia = dr.Item("nov_fer_cruce_dia")
                 If Not IsDBNull(dr.Item("nov_fer_paga_normales")) Then oNovedad.FeriadoPagaNormales = dr.Item("nov_fer_paga_normales")
                 If Not IsDBNull(dr.Item("nov_fer_paga_extras")) Then oNovedad.FeriadoPagaExtras = dr.Item("nov_fer_paga_extras")
-                oNovedad.Dias = dr.Item("nov_dias")
+                If IsDBNull(dr.Item("nov_dias")) Then oNovedad.Dias = "1111111" Else oNovedad.Dias = dr.Item("nov_dias")
             End While
             dr.Close()
 
