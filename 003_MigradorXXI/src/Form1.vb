@@ -48,6 +48,8 @@ Partial Public Class Form1
             MessageBox.Show(sMensaje, "Conexion a la base de datos", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex1 As OleDbException
             MessageBox.Show(ex1.Message, "Conexion con base de datos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Catch ex2 As InvalidOperationException
+            MessageBox.Show(ex2.Message, "Conexion con base de datos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
         conn.Close()
     End Sub
