@@ -172,6 +172,31 @@ Public Class AsistenciaTests
         Assert.Empty(Dialogos(Sub() modProsesamiento.pReprocesar(reproceso)))
         Assert.Equal("-1/540 0 0 0,0 0 540", Horas(base, 1, lunes)(4))
         Assert.Equal({"A1/0 0 480 0,0 0 0", "-1/480 0 0 0,0 480 120"}, Horas(base, 2, lunes).Skip(3).Take(2))
+
+        ' A justification that pays hours gives Juan's absent night shift its night hours too.
+        Ejecutar(base, "update justificaciones set jus_pagahoras = 'S' where idjustificacion = 1")
+        Assert.Equal("A1/480 0 0 0,0 480 0", Horas(base, 2, lunes)(3))
+
+        ' Ana on a flexible schedule whose day changes at 00:00 keeps each day's punches.
+        Ejecutar(base, "insert into horarios (idhorario, hor_codigo, hor_descripcion, hor_calculo, hor_tipo, hor_tole1, hor_tole2, hor_tols1, hor_tols2, hor_pausa_descontar, hor_pausa_paga_extra, hor_horasfijas) values (3, 'FLEX', 'Flexible', 'T', '3', 0, 0, 0, 0, 'N', 'N', -9999);" &
+                 "insert into jornadas_flexibles (jor_idhorario, jor_diasstr, jor_diasnum, jor_concepto1, jor_concepto2, jor_concepto3, jor_cantidad1, jor_cantidad2, jor_cantidad3, jor_entrada_tope, jor_cambio_dia, jor_entradaminima) values (3, '1111100', 0, 1, -1, -1, 540, 0, 0, -9999, 0, -9999);" &
+                 "update personas set per_horario = 3 where idpersona = 1")
+        Assert.Empty(Dialogos(Sub() modProsesamiento.pReprocesar(reproceso)))
+        Assert.Equal("478 1020", Ejecutar(base, "select string_agg(fichada_res_hora::text, ' ' order by fichada_res_hora) from fichadasresultado f join resultados r on f.idresultado = r.idresultado where res_idpersona = 1 and res_fecha = '" & Dia(lunes) & "'"))
+    End Sub
+
+    ' A saturday with no scheduled hours, only an extras window 08:00-20:00 and a theoretical
+    ' pause of 60: the pause is taken once from the extras, 08:00-14:00 giving 300.
+    <Fact>
+    Public Sub ExtrasSinJornadaConPausaTeorica()
+        Dim base As String = NuevaBase("asis_extras_pausa")
+        Dim lunes As Date = Semana(base)
+        Dim sabado As String = Dia(lunes.AddDays(5))
+        Ejecutar(base, "update horarios set hor_pausa_descontar = 'T' where idhorario = 1;" &
+                 "insert into jornadas_corridas (jor_idhorario, jor_diasstr, jor_diasnum, jor_e1, jor_s1, jor_exe, jor_exs, jor_ext1, jor_ext2, jor_ext3, jor_pausa_e, jor_pausa_s, jor_pausa_tiempo) values (1, '0000010', 0, -9999, -9999, 480, 1200, 3, 3, 3, -9999, -9999, 60);" &
+                 "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_registrador, fichada_evento, fichada_estado, fichada_idpersona, fichada_idreloj) values ('" & sabado & "', 480, '1', '1', '0', 'N', 1, 1), ('" & sabado & "', 840, '1', '1', '0', 'N', 1, 1)")
+        Assert.Empty(Dialogos(Sub() modProsesamiento.pProcesar()))
+        Assert.Equal("-1/0 0 0 300,0 0 0", Horas(base, 1, lunes)(5))
     End Sub
 
     ' MMD: a day's punches, schedule and justification changed on the screen and saved, which
