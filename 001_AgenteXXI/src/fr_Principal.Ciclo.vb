@@ -323,14 +323,14 @@ Partial Public Class fr_Principal
                         LogArc("Inicializando (A): Fecha y Hora Incoherente! E.T.(FueHor) = " & ErrTec(RelAct.Id, 1))
                         If ErrTec(RelAct.Id, 1) = SysETFueHor Then
                             LogArc("*** ALERTA TÉCNICA: Fuera de Hora (Fecha y Hora Incoherente!) ***")
-                            AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion & CType(" | Fecha y hora incoherente", String), 1)
+                            AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion & " | Fecha y hora incoherente", 1)
                         End If
                     Else
                         LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Reloj Fuera de Hora", "Diferencia " & difMin & " min | E.T.(FueHor)= " & ErrTec(RelAct.Id, 1), 1)
                         LogArc("Inicializando (A): Reloj fuera de hora! - Diferencia: " & difMin & " - E.T.(FueHor) = " & ErrTec(RelAct.Id, 1))
                         If ErrTec(RelAct.Id, 1) = SysETFueHor Then
                             LogArc("*** ALERTA TÉCNICA: Fuera de Hora ***")
-                            AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion & CType(" | Diferencia: " & difMin & " minutos", String), 1)
+                            AlertaTecnica("Reloj: " & RelAct.Nro & " - " & RelAct.Descripcion & " | Diferencia: " & difMin & " minutos", 1)
                         End If
                     End If
                     ' An incoherent date is always synchronized. An ordinary drift is synchronized
