@@ -235,11 +235,11 @@ Partial Public Class fr_Principal
                         If j > 0 Then
                             ' Profile messages get the clock number prefixed. The header in
                             ' Perfiles(0) already starts with it.
-                            Comando = Chr(2) & "R" & Microsoft.VisualBasic.Mid(dstCmd.Rows(i).Item("cmd_Comando"), 1, 1) & Perfiles(j) & Chr(3)
+                            Comando = STX & "R" & Microsoft.VisualBasic.Mid(dstCmd.Rows(i).Item("cmd_Comando"), 1, 1) & Perfiles(j) & ETX
                         End If
 
                         If j = 0 Then
-                            Comando = Chr(2) & "R" & Perfiles(j) & Chr(3)
+                            Comando = STX & "R" & Perfiles(j) & ETX
                         End If
 
                         ' The checksum covers STX through ETX and is appended after ETX.
@@ -299,7 +299,7 @@ Partial Public Class fr_Principal
                 Else
 
                     ' Calculo del XOR para el comando (Chequeo de Errores)
-                    Comando = Chr(2) & "R" & dstCmd.Rows(i).Item("cmd_Comando") & Chr(3)
+                    Comando = STX & "R" & dstCmd.Rows(i).Item("cmd_Comando") & ETX
                     Comando = Comando & CalcularXOR(Comando)
                     Descripcion = dstCmd.Rows(i).Item("cmd_Descripcion")
 

@@ -23,22 +23,22 @@ Partial Public Class fr_Principal
             Case "INIA"
                 ' Frame layout is STX, "R", clock number, command code, ETX, then one checksum
                 ' char that XORs every char before it, STX and ETX included.
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "A" & Chr(&H3)
+                cmd = STX & "R" & RelAct.Nro & "A" & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case "INIB"
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "B" & Chr(&H3)
+                cmd = STX & "R" & RelAct.Nro & "B" & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case "INID"
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "D" & Chr(&H3)
+                cmd = STX & "R" & RelAct.Nro & "D" & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case "LEER"
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "0" & Chr(&H3)
+                cmd = STX & "R" & RelAct.Nro & "0" & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case "BORRAR"
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "2" & Chr(&H3)
+                cmd = STX & "R" & RelAct.Nro & "2" & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case "SINCRO"
-                cmd = Chr(&H2) & "R" & RelAct.Nro & "1"
+                cmd = STX & "R" & RelAct.Nro & "1"
                 '   Envío los datos de Fecha y Hora
                 For i As Byte = 0 To 5
                     ' Indexes 0 to 5 of the 10-char "yyMMddHHmm" text are the date digits, and 6
@@ -51,7 +51,7 @@ Partial Public Class fr_Principal
                 For i As Byte = 6 To 9
                     cmd = cmd & Format(Now, "yyMMddHHmm")(i)
                 Next
-                cmd = cmd & Chr(&H3)
+                cmd = cmd & ETX
                 cmd = cmd & CalcularXOR(cmd)
             Case Else
                 cmd = Cmd_Str

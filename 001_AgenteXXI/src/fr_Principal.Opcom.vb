@@ -43,12 +43,12 @@ Partial Public Class fr_Principal
             Else
                 ' Skips ahead to the STX (Chr(2)); if none is found the scan stops on the last
                 ' character.
-                Do While ((RspReloj(A) <> Chr(2)) And (A < (Len(RspReloj) - 1)))
+                Do While ((RspReloj(A) <> STX) And (A < (Len(RspReloj) - 1)))
                     A = A + 1
                 Loop
                 ' Copies from the STX up to, but not including, the ETX (Chr(3)). For example,
                 ' "xx" & Chr(2) & "OK" & Chr(3) & "Z" gives Chr(2) & "OK" & Chr(3) & "Z".
-                Do While ((RspReloj(A) <> Chr(3)) And (A < (Len(RspReloj) - 1)))
+                Do While ((RspReloj(A) <> ETX) And (A < (Len(RspReloj) - 1)))
                     RspACK = RspACK + RspReloj(A)
                     A = A + 1
                 Loop
@@ -259,7 +259,7 @@ Partial Public Class fr_Principal
         Dim comando As String = ""
         Dim hayConexion As Boolean = False
         'reset sin inicializar
-        comando = Chr(2) & "R" & RelAct.Nro & "C" & Chr(3)
+        comando = STX & "R" & RelAct.Nro & "C" & ETX
         comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
@@ -309,7 +309,7 @@ Partial Public Class fr_Principal
         Dim hayConexion As Boolean = False
         ' Card enable is code "5" followed by the card text and "A0". The card text is sent
         ' exactly as typed.
-        comando = Chr(2) & "R" & RelAct.Nro & "5" & Me.txtTarjeta.ControlText & "A0" & Chr(3)
+        comando = STX & "R" & RelAct.Nro & "5" & Me.txtTarjeta.ControlText & "A0" & ETX
         comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
@@ -355,7 +355,7 @@ Partial Public Class fr_Principal
         Dim comando As String = ""
         Dim hayConexion As Boolean = False
         ' Card disable is code "4" followed by the card text, with no suffix.
-        comando = Chr(2) & "R" & RelAct.Nro & "4" & Me.txtTarjeta.ControlText & Chr(3)
+        comando = STX & "R" & RelAct.Nro & "4" & Me.txtTarjeta.ControlText & ETX
         comando = comando & CalcularXOR(comando)
 
         If Me.lnk_IniDet.Text <> "Iniciar" Then
