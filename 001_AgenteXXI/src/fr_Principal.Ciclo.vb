@@ -173,7 +173,7 @@ Partial Public Class fr_Principal
                 Next
                 If v_Retrys > SysRetrys Then
                     ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0), 2)
+                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                     LogArc("Conectando: Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0))
                     ' The alert fires only when the counter equals the threshold exactly, and
                     ' nothing here lowers the counter. So each kind of alert is raised once per
@@ -208,7 +208,7 @@ Partial Public Class fr_Principal
                         Next
                         If v_Retrys > SysRetrys Then
                             ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), 2)
+                            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                             LogArc("Envío de Comandos: Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0))
                             If ErrTec(RelAct.Id, 0) = SysETSinCom Then
                                 LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
@@ -232,7 +232,7 @@ Partial Public Class fr_Principal
                         Try
                             cmdGral.ExecuteNonQuery()
                         Catch ex As Exception
-                            EdtMon("Error borrando comando - Error: " & ex.Message, 2)
+                            EdtMon("Error borrando comando - Error: " & ex.Message, ErrCod.Alerta)
                             LogArc("Envío de Comandos: Enviando " & dstSeteo.Rows(0).Item("cmd_Descripcion") & " | ASCII=" & Comando & " | HEX=" & StrToHex(Comando) & " | Resultado = Error Borrando comando de la BD - Error: " & ex.Message)
                             LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Procesar Comandos ", "Abortado", 0)
                             LogArc("Procesar Comandos: Abortado!")
@@ -253,7 +253,7 @@ Partial Public Class fr_Principal
                 Next
                 If v_Retrys > SysRetrys Then
                     ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), 2)
+                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                     LogArc("Inicializando (A): Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0))
                     If ErrTec(RelAct.Id, 0) = SysETSinCom Then
                         LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
@@ -277,7 +277,7 @@ Partial Public Class fr_Principal
                 Next
                 If v_Retrys > SysRetrys Then
                     ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), 2)
+                    EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                     LogArc("Inicializando (B): Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0))
                     If ErrTec(RelAct.Id, 0) = SysETSinCom Then
                         LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
@@ -302,7 +302,7 @@ Partial Public Class fr_Principal
                     Next
                     If v_Retrys > SysRetrys Then
                         ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                        EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), 2)
+                        EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                         LogArc("Inicializando (B): Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0))
                         If ErrTec(RelAct.Id, 0) = SysETSinCom Then
                             LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
@@ -343,7 +343,7 @@ Partial Public Class fr_Principal
                         Next
                         If v_Retrys > SysRetrys Then
                             ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), 2)
+                            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                             LogArc("Sincronizando: Se supero la cantidad de reintentos! E.T.(SinCom)= " & ErrTec(RelAct.Id, 0))
                             If ErrTec(RelAct.Id, 0) = SysETSinCom Then
                                 LogArc("*** ALERTA TÉCNICA: Sin Comunicación ***")
@@ -409,7 +409,7 @@ Partial Public Class fr_Principal
                     Next
                     If v_Retrys > SysRetrys Then
                         ErrTec(RelAct.Id, 0) = ErrTec(RelAct.Id, 0) + 1
-                        EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0), 2)
+                        EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0), ErrCod.Alerta)
                         LogArc("Borrando: Se supero la cantidad de reintentos! E.T.(SinCom) = " & ErrTec(RelAct.Id, 0))
                         txnGral.Rollback() 'Si tengo error al borrar, tengo que deshacer el INSERT, porque sino en el próximo barrido de lectura puedo tener la tabla con logs repetidos!
                         cmdGral = Nothing
@@ -448,7 +448,7 @@ Partial Public Class fr_Principal
                 'BAJAR VISITAS
                 If CantRegs > 0 Then
                     If BajasVisitas() Then
-                        EdtMon("OK", 0)
+                        EdtMon("OK", ErrCod.Normal)
                     End If
                 End If
 

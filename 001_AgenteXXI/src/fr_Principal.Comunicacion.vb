@@ -410,7 +410,7 @@ Partial Public Class fr_Principal
             dstFic = New DataTable
             datFic.Fill(dstFic)
         Catch ex As Exception
-            EdtMon("Error al validar duplicadas! - Error: " & ex.Message, 2)
+            EdtMon("Error al validar duplicadas! - Error: " & ex.Message, ErrCod.Alerta)
             LogArc("Error al validar duplicadas! - Error: " & ex.Message & " - Fichada(" & NroFicAct & "): " & Fichada)
             AlertaTecnica(ex.Message, 4)
             Return (2)

@@ -23,12 +23,12 @@ Partial Public Class fr_Principal
                 LogArc(" ========== " & Now() & " abriendo puerto serie")
                 Try
                     SerialPort1.Open()
-                    EdtMon("OK", 0)
+                    EdtMon("OK", ErrCod.Normal)
                     LogArc("Abriendo Puerto " & RelAct.PuertoCom & " [" & RelAct.Velocidad & "]: OK")
                     LogDebug("Se abrió el puerto: " & RelAct.PuertoCom & ":" & RelAct.Velocidad)
                     Return True
                 Catch except As Exception
-                    EdtMon("Error al abrir el puerto: " & except.Message, 2)
+                    EdtMon("Error al abrir el puerto: " & except.Message, ErrCod.Alerta)
                     LogArc("Abriendo Puerto " & RelAct.PuertoCom & " [" & RelAct.Velocidad & "]: Error - " & except.Message)
                     LogDebug("Error al abrir el puerto: " & RelAct.PuertoCom & ":" & RelAct.Velocidad & " - Error: " & except.Message)
                     Return False
@@ -50,7 +50,7 @@ Partial Public Class fr_Principal
                         Application.DoEvents()
                     Loop
                 Catch excepc As Exception
-                    EdtMon("Error: " & excepc.Message, 2)
+                    EdtMon("Error: " & excepc.Message, ErrCod.Alerta)
                     LogArc("Conectando a " & RelAct.Ip & ":" & RelAct.PuertoTCP & ": Error - " & excepc.Message)
                     LogDebug("Error conectando a " & RelAct.Ip & ":" & RelAct.PuertoTCP & " - Error: " & excepc.Message)
                     ' The client is closed on both failure paths, so a new TcpClient is created on
@@ -59,12 +59,12 @@ Partial Public Class fr_Principal
                     Return False
                 End Try
                 If sckTCP.Connected Then
-                    EdtMon("OK", 0)
+                    EdtMon("OK", ErrCod.Normal)
                     LogArc("Conectando a " & RelAct.Ip & ":" & RelAct.PuertoTCP & ": OK")
                     LogDebug("Conectado a " & sckTCP.Client.RemoteEndPoint.ToString() & " - Desde: " & sckTCP.Client.LocalEndPoint.ToString() & "")
                     Return True
                 Else
-                    EdtMon("TimeOut!", 2)
+                    EdtMon("TimeOut!", ErrCod.Alerta)
                     LogArc("Conectando a " & RelAct.Ip & ":" & RelAct.PuertoTCP & ": TimeOut")
                     LogDebug("No se pudo conectar a " & RelAct.Ip & ":" & RelAct.PuertoTCP)
                     sckTCP.Close()
@@ -86,7 +86,7 @@ Partial Public Class fr_Principal
             ' At least 54 characters are required so that every index read below (up to 46 in
             ' INIB) exists.
             If Respuesta.Length < 54 Then
-                EdtMon("¿?", 0)
+                EdtMon("¿?", ErrCod.Normal)
                 LogArc("Inicializando (A): " & Respuesta)
                 Return False
             End If
@@ -95,7 +95,7 @@ Partial Public Class fr_Principal
             ' After stripping, characters 3 and 4 are the hex digits of the second byte, and it
             ' must decode to the letter of the command sent.
             If Chr(Val(("&H" + CStr(Respuesta(3)) + CStr(Respuesta(4))))) <> "A" Then
-                EdtMon("¿?", 0)
+                EdtMon("¿?", ErrCod.Normal)
                 LogArc("Inicializando (A): " & Respuesta)
                 Return False
             End If
@@ -106,21 +106,21 @@ Partial Public Class fr_Principal
             hora = Respuesta(22) & Respuesta(25) & ":" & Respuesta(28) & Respuesta(31)
 
             If IsDate(fecha) And IsDate(hora) Then
-                EdtMon("Fecha y Hora: " & fecha & " " & hora, 0)
+                EdtMon("Fecha y Hora: " & fecha & " " & hora, ErrCod.Normal)
                 LogArc("Inicializando (A): OK - Fecha y Hora Actual: " & fecha & " " & hora)
                 ' The difference is in whole minutes, always positive. An unparsable date still
                 ' returns True but sets -1, so callers must test for -1.
                 DifFecHor = Math.Abs(DateDiff(DateInterval.Minute, CDate(fecha & " " & hora), Now))
                 Return True
             Else
-                EdtMon("Fecha y Hora ERROR!: " & fecha & " " & hora, 2)
+                EdtMon("Fecha y Hora ERROR!: " & fecha & " " & hora, ErrCod.Alerta)
                 LogArc("Inicializando (A): OK - Fecha y Hora ERROR!")
                 DifFecHor = -1
                 Return True
             End If
 
         Else
-            EdtMon(Respuesta, 2)
+            EdtMon(Respuesta, ErrCod.Alerta)
             LogArc("Inicializando (A): " & Respuesta)
             Return False
         End If
@@ -133,16 +133,16 @@ Partial Public Class fr_Principal
         If Enviar("SINCRO", 1, Respuesta) Then
             ' Only a reply that is exactly "06" after trimming counts as success.
             If Trim(Respuesta) = "06" Then
-                EdtMon("OK", 0)
+                EdtMon("OK", ErrCod.Normal)
                 LogArc("Sincronizando: OK [" & Format(Now, "ddd dd/MM/yyyy HH:mm") & "]")
                 Return True
             Else
-                EdtMon("Error: " & Respuesta, 2)
+                EdtMon("Error: " & Respuesta, ErrCod.Alerta)
                 LogArc("Sincronizando: Error [" & Format(Now, "ddd dd/MM/yyyy HH:mm") & "] - " & Respuesta)
                 Return False
             End If
         Else
-            EdtMon(Respuesta, 2)
+            EdtMon(Respuesta, ErrCod.Alerta)
             LogArc("Sincronizando: Error [" & Format(Now, "ddd dd/MM/yyyy HH:mm") & "] - " & Respuesta)
             Return False
         End If
@@ -157,14 +157,14 @@ Partial Public Class fr_Principal
                 Respuesta = Mid(Respuesta, 4, Len(Respuesta))
             Loop
             If Respuesta.Length < 54 Then
-                EdtMon("¿?", 0)
+                EdtMon("¿?", ErrCod.Normal)
                 LogArc("Inicializando (B): " & Respuesta)
                 Return False
             End If
             Dim fecha As String
             Dim hora As String
             If Chr(Val(("&H" + CStr(Respuesta(3)) + CStr(Respuesta(4))))) <> "B" Then
-                EdtMon(Respuesta, 2)
+                EdtMon(Respuesta, ErrCod.Alerta)
                 LogArc("Inicializando (B): " & Respuesta)
                 Return False
             End If
@@ -188,12 +188,12 @@ Partial Public Class fr_Principal
                 CantRegs = 0
             End If
 
-            EdtMon("Ultimo Borrado: " & fecha & " " & hora & " - Registros: " & CantRegs, 0)
+            EdtMon("Ultimo Borrado: " & fecha & " " & hora & " - Registros: " & CantRegs, ErrCod.Normal)
             LogArc("Inicializando (B): OK - Ultimo borrado: " & fecha & " " & hora & " | Registros: " & CantRegs)
             Return True
         Else
             CantRegs = 0
-            EdtMon(Respuesta, 2)
+            EdtMon(Respuesta, ErrCod.Alerta)
             LogArc("Inicializando (A): Error - " & Respuesta)
             Return False
         End If
@@ -213,12 +213,12 @@ Partial Public Class fr_Principal
             Loop
             ' Eighteen characters cover index 10, the last one read.
             If Respuesta.Length < 18 Then
-                EdtMon("¿?", 0)
+                EdtMon("¿?", ErrCod.Normal)
                 LogArc("Inicializando (D): " & Respuesta)
                 Return False
             End If
             If Chr(Val(("&H" + CStr(Respuesta(3)) + CStr(Respuesta(4))))) <> "D" Then
-                EdtMon(Respuesta, 2)
+                EdtMon(Respuesta, ErrCod.Alerta)
                 LogArc("Inicializando (D): " & Respuesta)
                 Return False
             End If
@@ -243,11 +243,11 @@ Partial Public Class fr_Principal
                 Tipotarjeta = "Chekin XXI y II (5 digitos)"
             End If
 
-            EdtMon("Estado: " & estado & " | Tipo Tarjeta: " & Tipotarjeta, 0)
+            EdtMon("Estado: " & estado & " | Tipo Tarjeta: " & Tipotarjeta, ErrCod.Normal)
             LogArc("Inicializando (D): OK - Estado: " & estado & " | Tipo Tarjeta: " & Tipotarjeta)
             Return True
         Else
-            EdtMon(Respuesta, 2)
+            EdtMon(Respuesta, ErrCod.Alerta)
             LogArc("Inicializando (D): Error - " & Respuesta)
             Return False
         End If
@@ -278,7 +278,7 @@ Partial Public Class fr_Principal
         For i As Short = 1 To CantRegs
             Respuesta = ""
             If Not Enviar(IIf(i = 1, "LEER", "ACK"), LongFic, Respuesta) Then
-                EdtMon(Respuesta, 2)
+                EdtMon(Respuesta, ErrCod.Alerta)
                 LogArc("Leyendo Fichadas: Error - " & Respuesta)
                 Return False
             End If
@@ -306,7 +306,7 @@ Partial Public Class fr_Principal
                     dstPer = New DataTable
                     datPer.Fill(dstPer)
                 Catch ex As Exception
-                    EdtMon("Error al buscar la tarjeta " & Mid(Fichadas(i, 0), 1, LongTar) & ": " & ex.Message, 2)
+                    EdtMon("Error al buscar la tarjeta " & Mid(Fichadas(i, 0), 1, LongTar) & ": " & ex.Message, ErrCod.Alerta)
                     LogArc("Leyendo Fichadas: Error al buscar la tarjeta " & Mid(Fichadas(i, 0), 1, LongTar) & " - Error: " & ex.Message)
                     Return False
                 End Try
@@ -318,7 +318,7 @@ Partial Public Class fr_Principal
             End If
 
             ProgresoLectura = "Total: " & Format(CantRegs, "00000") & " | Leídas: " & Format(i, "00000") & " | Erróneas: " & Format(CantErr, "00000") & " | Duplicadas: " & Format(CantDup, "00000")
-            EdtMon(ProgresoLectura, 0)
+            EdtMon(ProgresoLectura, ErrCod.Normal)
         Next
         Return True
     End Function
@@ -342,7 +342,7 @@ Partial Public Class fr_Principal
 
 
         Catch ex As Exception
-            EdtMon("Error abriendo archivo: " & ex.Message, 2)
+            EdtMon("Error abriendo archivo: " & ex.Message, ErrCod.Alerta)
             LogArc("Grabando en archivo " & RelAct.Archivo & ": Error - " & ex.Message)
             Return False
         End Try
@@ -353,7 +353,7 @@ Partial Public Class fr_Principal
                 ' RelAct.Archivo, even for format "3".
                 strmWriterErrores = New StreamWriter(RelAct.Archivo & ".err", True)
             Catch ex As Exception
-                EdtMon("Error abriendo archivo: " & ex.Message, 2)
+                EdtMon("Error abriendo archivo: " & ex.Message, ErrCod.Alerta)
                 LogArc("Grabando en archivo " & RelAct.Archivo & ".err: Error - " & ex.Message)
                 CerrarArchivos(strmWriter, strmWriterErrores)
                 Return False
@@ -371,7 +371,7 @@ Partial Public Class fr_Principal
                     TotErr += 1
                     EdtMon("Total: " & Format(CantRegs, "00000") & " | OK: " & Format(TotFic, "00000") & " | Erróneas: " & Format(TotErr, "00000"), 1)
                 Catch ex As Exception
-                    EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
+                    EdtMon("Error grabando fichada: " & i & ": " & ex.Message, ErrCod.Alerta)
                     LogArc("Grabando en archivo (Fichadas OK): Error grabando fichada: " & i & "Error - " & ex.Message)
                     CerrarArchivos(strmWriter, strmWriterErrores)
                     Return False
@@ -382,9 +382,9 @@ Partial Public Class fr_Principal
                     'grabo el registro en el archivo
                     strmWriter.WriteLine(FormatearFichada(Fichadas(i, 0)))
                     TotFic += 1
-                    EdtMon("Total: " & Format(CantRegs, "00000") & " | OK: " & Format(TotFic, "00000") & " | Erróneas: " & Format(TotErr, "00000"), 0)
+                    EdtMon("Total: " & Format(CantRegs, "00000") & " | OK: " & Format(TotFic, "00000") & " | Erróneas: " & Format(TotErr, "00000"), ErrCod.Normal)
                 Catch ex As Exception
-                    EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
+                    EdtMon("Error grabando fichada: " & i & ": " & ex.Message, ErrCod.Alerta)
                     LogArc("Grabando en archivo (Fichadas ERRONEAS): Error grabando fichada: " & i & "Error - " & ex.Message)
                     CerrarArchivos(strmWriter, strmWriterErrores)
                     Return False
@@ -396,7 +396,7 @@ Partial Public Class fr_Principal
                         ' Grabo en el archivo de eronea, la nor
                         strmWriterErrores.WriteLine(Fichadas(i, 0))
                     Catch ex As Exception
-                        EdtMon("Error grabando fichada: " & i & ": " & ex.Message, 2)
+                        EdtMon("Error grabando fichada: " & i & ": " & ex.Message, ErrCod.Alerta)
                         LogArc("Grabando en archivo (Fichadas ERRONEAS): Error grabando fichada: " & i & "Error - " & ex.Message)
                         CerrarArchivos(strmWriter, strmWriterErrores)
                         Return False
@@ -493,7 +493,7 @@ Partial Public Class fr_Principal
                         TotFic += 1
                         FilCol = 0
                     Catch ex As Exception
-                        EdtMon("Error insertando fichada " & i & ": " & ex.Message, 2)
+                        EdtMon("Error insertando fichada " & i & ": " & ex.Message, ErrCod.Alerta)
                         LogArc("Insertando en Base de Datos: Error insertando fichada: " & i & " - Error: " & ex.Message)
                         ' The failing raw record and the last record of the batch are both logged,
                         ' to place the failure in the download.

@@ -115,7 +115,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos!", 2)
+            EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
         Else
             hayConexion = True
             'enviar Inicializar con Comando A
@@ -126,7 +126,7 @@ Partial Public Class fr_Principal
                 End If
             Next
             If v_Retrys > SysRetrys Then
-                EdtMon("Se supero la cantidad de reintentos!", 2)
+                EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
                 LogArc("Inicializando (A): Se supero la cantidad de reintentos!")
             Else
                 'envia el ack
@@ -139,7 +139,7 @@ Partial Public Class fr_Principal
                     End If
                 Next
                 If v_Retrys > SysRetrys Then
-                    EdtMon("Se supero la cantidad de reintentos!", 2)
+                    EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
                 Else
                     'envia el ack
                     Enviar("ACK", 0, Respuesta)
@@ -151,7 +151,7 @@ Partial Public Class fr_Principal
                         End If
                     Next
                     If v_Retrys > SysRetrys Then
-                        EdtMon("Se supero la cantidad de reintentos!", 2)
+                        EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
                         LogArc("Inicializando (B): Se supero la cantidad de reintentos!")
                     End If
                 End If
@@ -199,7 +199,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos!", 2)
+            EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
         Else
             BorraON = True
             'borrar reloj
@@ -212,7 +212,7 @@ Partial Public Class fr_Principal
             If v_Retrys > SysRetrys Then
                 ' ErrTec(RelAct.Id, 0) is reported with the failure and is indexed by the
                 ' terminal's Id.
-                EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), 2)
+                EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), ErrCod.Alerta)
                 LogArc("Borrando: Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)))
             End If
         End If
@@ -287,7 +287,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos!", 2)
+            EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
             Exit Sub
         End If
         hayConexion = True
@@ -297,7 +297,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), 2)
+            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), ErrCod.Alerta)
             LogArc("Reseteando: Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)))
         End If
 
@@ -334,7 +334,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos!", 2)
+            EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
             Exit Sub
         End If
         hayConexion = True
@@ -344,7 +344,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), 2)
+            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), ErrCod.Alerta)
             LogArc("Envaindo alta: Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)))
         End If
 
@@ -380,7 +380,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos!", 2)
+            EdtMon("Se supero la cantidad de reintentos!", ErrCod.Alerta)
             Exit Sub
         End If
         hayConexion = True
@@ -390,7 +390,7 @@ Partial Public Class fr_Principal
             End If
         Next
         If v_Retrys > SysRetrys Then
-            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), 2)
+            EdtMon("Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)), ErrCod.Alerta)
             LogArc("Envaindo baja: Se supero la cantidad de reintentos! E.T.(SinCom) = " & CStr(ErrTec(RelAct.Id, 0)))
         End If
 
