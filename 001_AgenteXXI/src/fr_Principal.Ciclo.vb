@@ -265,10 +265,10 @@ Partial Public Class fr_Principal
 
                 'RESET BUFFER DE ENTRADA
                 Dim CmdEnv As String
-                Dim Prioridad As Short
+                Dim LongRsp As Short
                 CmdEnv = "ACK"
-                Prioridad = 0
-                Call Enviar(CmdEnv, Prioridad, Respuesta)
+                LongRsp = 0
+                Call Enviar(CmdEnv, LongRsp, Respuesta)
 
                 For v_Retrys = 0 To SysRetrys
                     If InicializarB() Then
@@ -290,8 +290,8 @@ Partial Public Class fr_Principal
 
                 'RESET BUFFER DE ENTRADA
                 CmdEnv = "ACK"
-                Prioridad = 0
-                Call Enviar(CmdEnv, Prioridad, Respuesta)
+                LongRsp = 0
+                Call Enviar(CmdEnv, LongRsp, Respuesta)
 
                 'Aprovecho el ciclo del Inicializando para cancelar la lectura
                 If AgEstacion.anularINID = "N" Then

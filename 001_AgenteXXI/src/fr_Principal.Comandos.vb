@@ -150,8 +150,8 @@ Partial Public Class fr_Principal
 
         AuxComando = "BORRAR"
 
-        Dim i As Short = 1
-        If Enviar(AuxComando, i, Respuesta) = True Then
+        Dim LongRsp As Short = 1
+        If Enviar(AuxComando, LongRsp, Respuesta) = True Then
 
             If Trim(Respuesta) = "06" Then
                 EdtMon("OK", ErrCod.Normal)
@@ -403,10 +403,10 @@ Partial Public Class fr_Principal
         Dim Auxcomando As String
         Auxcomando = Comando
 
-        Dim i As Short = 1
+        Dim LongRsp As Short = 1
         ' A False from Enviar means no valid reply. Whatever Enviar left in Respuesta is shown as
         ' the error.
-        If Enviar(Auxcomando, i, Respuesta) = True Then
+        If Enviar(Auxcomando, LongRsp, Respuesta) = True Then
 
             If Trim(Respuesta) = "06" Then
                 EdtMon("OK", ErrCod.Normal)
