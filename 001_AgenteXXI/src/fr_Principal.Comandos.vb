@@ -20,7 +20,7 @@ Partial Public Class fr_Principal
 
         LogMon(RelAct.Descripcion, RegCom, RelAct.Nro, "Procesando Baja de Visitas", "...", 0)
 
-        Dim TarjetaAUX As String
+        Dim TipoRegistro As String
 
         Dim l_IdPerfil As Long
         Dim l_IdReloj As Long
@@ -36,14 +36,14 @@ Partial Public Class fr_Principal
                 ' Model 6 records carry a 10-digit card and other models a 5-digit one, so the
                 ' record type sits 5 characters further on. That matches the card lengths cut out
                 ' below.
-                TarjetaAUX = Fichadas(i, 0).Substring(31, 2)
+                TipoRegistro = Fichadas(i, 0).Substring(31, 2)
             Else
-                TarjetaAUX = Fichadas(i, 0).Substring(26, 2)
+                TipoRegistro = Fichadas(i, 0).Substring(26, 2)
             End If
 
             ' Only records of type "21" whose column 4 is "2" count as a visitor leaving. Column 2
             ' holds the idPersona used by every query below.
-            If TarjetaAUX = "21" And Fichadas(i, 4) = "2" Then
+            If TipoRegistro = "21" And Fichadas(i, 4) = "2" Then
 
                 ' Borro Persona de la BD Local
                 SQLQuery = "UPDATE Personas SET per_numero = NULL WHERE idPersona = ?"
