@@ -2,7 +2,7 @@
 -- Every table and column that the three programs read or write, with the types their values
 -- need: dates kept as 'yyyyMMdd' (or 'dd/MM/yyyy') text, times as minutes after midnight,
 -- 'S'/'N' and '0'/'1' flags as one-character text, Jet BIT columns as boolean. Lengths are the
--- ones the database check routine (General.14.vb, fControlBD) gives; the indexes are the ones it
+-- ones the database check routine (General.ControlBD.vb, fControlBD) gives; the indexes are the ones it
 -- creates, so it finds everything in place.
 
 -- The PostgreSQL branches write day-first date literals (FormAuditoria, auditoria inserts).
