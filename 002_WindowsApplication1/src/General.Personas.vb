@@ -197,7 +197,7 @@ Partial Module General
                 pAsignarParametros(oCmdEq, oPersona.Apellido, oPersona.Nombre)
                 oDr = oCmdEq.ExecuteReader
                 Do While oDr.Read
-                    iRetorno = -2
+                    iRetorno = eApynom
                 Loop
                 oDr.Close()
                 If iRetorno < 0 Then Return iRetorno
@@ -213,7 +213,7 @@ Partial Module General
                     pAsignarParametros(oCmdEq, oPersona.NombreCorto)
                     oDr = oCmdEq.ExecuteReader
                     Do While oDr.Read
-                        iRetorno = -5
+                        iRetorno = eNombreCorto
                     Loop
                     oDr.Close()
                     If iRetorno < 0 Then Return iRetorno
@@ -226,7 +226,7 @@ Partial Module General
             pAsignarParametros(oCmdEq)
             oDr = oCmdEq.ExecuteReader
             Do While oDr.Read
-                iRetorno = -3
+                iRetorno = eTarjeta
             Loop
             oDr.Close()
             If iRetorno < 0 Then Return iRetorno
@@ -236,7 +236,7 @@ Partial Module General
                 pAsignarParametros(oCmdEq)
                 oDr = oCmdEq.ExecuteReader
                 Do While oDr.Read
-                    iRetorno = -4
+                    iRetorno = eIDEnroll
                 Loop
                 oDr.Close()
 
@@ -332,7 +332,7 @@ Partial Module General
                 pAsignarParametros(oCmdEq)
                 oDr = oCmdEq.ExecuteReader
                 Do While oDr.Read
-                    iRetorno = -4
+                    iRetorno = eIDEnroll
                 Loop
                 oDr.Close()
             End If
@@ -342,7 +342,7 @@ Partial Module General
             pAsignarParametros(oCmdEq, opersona.Apellido, opersona.Nombre)
             oDr = oCmdEq.ExecuteReader
             Do While oDr.Read
-                iRetorno = -2
+                iRetorno = eApynom
             Loop
             oDr.Close()
             If iRetorno < 0 Then Return iRetorno
@@ -352,7 +352,7 @@ Partial Module General
                 pAsignarParametros(oCmdEq, opersona.NombreCorto)
                 oDr = oCmdEq.ExecuteReader
                 Do While oDr.Read
-                    iRetorno = -5
+                    iRetorno = eNombreCorto
                 Loop
                 oDr.Close()
                 If iRetorno < 0 Then Return iRetorno
@@ -362,7 +362,7 @@ Partial Module General
             pAsignarParametros(oCmdEq)
             oDr = oCmdEq.ExecuteReader
             Do While oDr.Read
-                iRetorno = -3
+                iRetorno = eTarjeta
             Loop
             oDr.Close()
             If iRetorno < 0 Then Return iRetorno
