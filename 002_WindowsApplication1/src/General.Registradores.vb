@@ -198,7 +198,7 @@ Partial Module General
             cm.CommandText = "select * from registradores where rel_descripcion = '" & fTextoSQL(Registrador.Descripcion) & "'"
             dr = cm.ExecuteReader
             Do While dr.Read()
-                iResultado = -6 '----> Registrador duplicado.
+                iResultado = eDES '----> Registrador duplicado.
             Loop
             dr.Close()
 
@@ -215,7 +215,7 @@ Partial Module General
 
             Do While dr.Read()
                 If dr("rel_tipo_comunicacion") = 1 Then 'Solo lector IP. Es decir, dispositivos de acceso
-                    iResultado = -7 '-----------------------------> Registrador con la misma dirección IP y puerto TCP.
+                    iResultado = eIP '-----------------------------> Registrador con la misma dirección IP y puerto TCP.
                 End If
             Loop
             dr.Close()
@@ -322,7 +322,7 @@ Partial Module General
                 fTextoSQL(Registrador.Descripcion) & "' and not idreloj = " & Registrador.IDRegistrador
             dr = cm.ExecuteReader
             Do While dr.Read()
-                iResultado = -6 '----> Registrador duplicado.
+                iResultado = eDES '----> Registrador duplicado.
             Loop
             dr.Close()
 
@@ -340,7 +340,7 @@ Partial Module General
             dr = cm.ExecuteReader
 
             Do While dr.Read()
-                iResultado = -7 '-----------------------------> Registrador con la misma dirección IP y puerto TCP.
+                iResultado = eIP '-----------------------------> Registrador con la misma dirección IP y puerto TCP.
             Loop
             dr.Close()
 
