@@ -196,7 +196,7 @@ Partial Module General
 
             reader = cmd.ExecuteReader()
             Do While reader.Read()
-                iResu = -8
+                iResu = eLOGIN
             Loop
             reader.Close()
             If iResu < 0 Then
@@ -306,7 +306,7 @@ Partial Module General
             cmd.Parameters.AddWithValue("@login", If(Usuario.Login, ""))
             reader = cmd.ExecuteReader()
             Do While reader.Read()
-                iResu = -8
+                iResu = eLOGIN
             Loop
             reader.Close()
             If iResu < 0 Then
