@@ -139,7 +139,7 @@ Partial Module General
             pParametros(dCmd, oJustificacion.Codigo)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -9 ' -9 => Codigo duplicado
+                errorKey = eCODIGO ' -9 => Codigo duplicado
                 bExiste = False
             Loop
             dr.Close()
@@ -147,7 +147,7 @@ Partial Module General
             pParametros(dCmd, oJustificacion.Descripcion)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -6 ' -6 => Descripcion duplicada
+                errorKey = eDES ' -6 => Descripcion duplicada
                 bExiste = False
             Loop
             dr.Close()
@@ -191,7 +191,7 @@ Partial Module General
             pParametros(dCmd, oHorarioAccesos.Codigo)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -9 ' -9 => Codigo duplicado
+                errorKey = eCODIGO ' -9 => Codigo duplicado
                 bExiste = False
             Loop
             dr.Close()
@@ -199,7 +199,7 @@ Partial Module General
             pParametros(dCmd, oHorarioAccesos.Descripcion)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -6 ' -6 => Descripcion duplicada
+                errorKey = eDES ' -6 => Descripcion duplicada
                 bExiste = False
             Loop
             dr.Close()
@@ -262,7 +262,7 @@ Partial Module General
             Dim dr As OleDbDataReader
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -9 ' -9 => Codigo duplicado
+                errorKey = eCODIGO ' -9 => Codigo duplicado
                 bExiste = False
             Loop
             dr.Close()
@@ -270,7 +270,7 @@ Partial Module General
             pParametros(dCmd, ohorarioaccesos.Descripcion, ohorarioaccesos.idHorario)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -6 ' -6 => Descripcion duplicada
+                errorKey = eDES ' -6 => Descripcion duplicada
                 bExiste = False
             Loop
             dr.Close()
@@ -320,7 +320,7 @@ Partial Module General
             Dim dr As OleDbDataReader
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -9 ' -9 => Codigo duplicado
+                errorKey = eCODIGO ' -9 => Codigo duplicado
                 bExiste = False
             Loop
             dr.Close()
@@ -328,7 +328,7 @@ Partial Module General
             pParametros(dCmd, oJustificacion.Descripcion, oJustificacion.IDJustificacion)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -6 ' -6 => Descripcion duplicada
+                errorKey = eDES ' -6 => Descripcion duplicada
                 bExiste = False
             Loop
             dr.Close()
@@ -443,7 +443,7 @@ Partial Module General
             pParametros(dCmd, oFeriado.Fecha)
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -9 ' -9 => Codigo duplicado
+                errorKey = eCODIGO ' -9 => Codigo duplicado
                 bExiste = False
             Loop
             dr.Close()
@@ -490,7 +490,7 @@ Partial Module General
             Dim dr As OleDbDataReader
             dr = dCmd.ExecuteReader
             Do While dr.Read()
-                errorKey = -6 ' -6 => Descripcion duplicada
+                errorKey = eDES ' -6 => Descripcion duplicada
                 bExiste = False
             Loop
             dr.Close()
