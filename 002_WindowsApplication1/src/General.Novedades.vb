@@ -137,7 +137,7 @@ Partial Module General
             ' Any matching row blocks the insert and returns -6. The loop also drains the reader
             ' before it is closed.
             While (nReg.Read)
-                fAltaCategoria = -6
+                fAltaCategoria = eDES
                 bPuede = False
             End While
             nReg.Close()
@@ -196,7 +196,7 @@ Partial Module General
             nReg = ocmd.ExecuteReader()
             ' Any other category with this name blocks the update and returns -6.
             While (nReg.Read)
-                fEditarCategoria = -6
+                fEditarCategoria = eDES
                 bPuede = False
             End While
             nReg.Close()
@@ -448,7 +448,7 @@ Partial Module General
             nReg = ocmd.ExecuteReader()
             ' Any station with this name blocks the insert and returns -6.
             While (nReg.Read)
-                fAltaEstacion = -6
+                fAltaEstacion = eDES
                 bPuede = False
             End While
             nReg.Close()
