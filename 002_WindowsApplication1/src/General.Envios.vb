@@ -32,7 +32,7 @@ Partial Module General
             Dim dr As OleDbDataReader = oCMD.ExecuteReader
             ' Any single matching row is enough to block the update.
             While dr.Read
-                ret = -6
+                ret = eDES
                 bGrabar = False
             End While
             dr.Close()

@@ -402,7 +402,7 @@ Partial Module General
             MiDR = oCmd.ExecuteReader
             Do While MiDR.Read
                 ' Any matching row makes the result -6, so the insert is skipped.
-                IdExistente = -6
+                IdExistente = eDES
             Loop
             MiDR.Close()
 
