@@ -887,10 +887,10 @@ L0:
         sNumero = ""
         If sModelo <> "6" Then
             If sTarjeta.Length <= 5 Then sNumero = Format(CLng(sTarjeta), "00000")
-            If sTarjeta.Length > 5 Then sNumero = Right(CStr(sTarjeta), 5)
+            If sTarjeta.Length > 5 Then sNumero = Right(sTarjeta, 5)
         Else
             If sTarjeta.Length <= 10 Then sNumero = Format(CLng(sTarjeta), "0000000000")
-            If sTarjeta.Length > 10 Then sNumero = Right(CStr(sTarjeta), 10)
+            If sTarjeta.Length > 10 Then sNumero = Right(sTarjeta, 10)
         End If
 
         fFormatearTarjetaChekin = sNumero
