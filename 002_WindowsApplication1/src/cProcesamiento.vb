@@ -39,7 +39,7 @@ Public Class cProcesamiento
 
         Try
             ' A State of 0 is ConnectionState.Closed. Any other state is used as it stands.
-            If CNX.State = 0 Then
+            If CNX.State = ConnectionState.Closed Then
                 CNX.Open()
             End If
             dtr = CMD.ExecuteReader
@@ -141,7 +141,7 @@ Public Class cProcesamiento
         ' and the second handler reports it.
         Try
             CMD.Connection = CNX
-            If CNX.State = 0 Then
+            If CNX.State = ConnectionState.Closed Then
                 CNX.Open()
             End If
         Catch ex As Exception
