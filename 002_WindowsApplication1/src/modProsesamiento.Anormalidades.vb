@@ -395,18 +395,18 @@ Salir:
     Public Function fAplicarUlTolAnormalidades(ByVal auxresultado As cResultado)
         Dim oResultado As cResultado
         oResultado = auxresultado
-        Dim UL As Integer
         Dim TOL As Integer
+        Dim UL As Integer
 
         ' UL and TOL are reused, so each lookup must stay right before the value it governs:
         ' concept 13 for hAnticipado, 12 for hTarde.
-        pBuscarUL_TOL(13, oConceptos, UL, TOL)
+        pBuscarUL_TOL(13, oConceptos, TOL, UL)
 
-        auxresultado.hAnticipado = fAplicarUlTol(auxresultado.hAnticipado, UL, TOL)
+        auxresultado.hAnticipado = fAplicarUlTol(auxresultado.hAnticipado, TOL, UL)
 
-        pBuscarUL_TOL(12, oConceptos, UL, TOL)
+        pBuscarUL_TOL(12, oConceptos, TOL, UL)
 
-        auxresultado.hTarde = fAplicarUlTol(auxresultado.hTarde, UL, TOL)
+        auxresultado.hTarde = fAplicarUlTol(auxresultado.hTarde, TOL, UL)
 
         Return oResultado
     End Function
