@@ -23,10 +23,10 @@ Partial Module modProsesamiento
                     'aqui añado si ha calculado con unidad de tolerancia dia anterior
                     'con justificacio 600 o semejantes que es como fichaje manula anulado
                     If .AnorE1 = "T" Then
-                        Dim TOLERANCIA As Integer
                         Dim uUL As Integer
-                        pBuscarUL_TOL(12, oConceptos, uUL, TOLERANCIA)
-                        .hAnormalidad1 = fAplicarUlTol(.hAnormalidad1, uUL, TOLERANCIA)
+                        Dim TOLERANCIA As Integer
+                        pBuscarUL_TOL(12, oConceptos, TOLERANCIA, uUL)
+                        .hAnormalidad1 = fAplicarUlTol(.hAnormalidad1, TOLERANCIA, uUL)
                     End If
 
                     ' Hours concepts carry the slot's anomaly hours. Times concepts always count 1
@@ -68,13 +68,13 @@ Partial Module modProsesamiento
             If Not .AnorS1 = "" And Not .justificacion2 = -1 Then
                 oJustificacion = fBuscarJustificacion(.justificacion2, "", CNX)
                 If oJustificacion.IDJustificacion > 0 Then
-                    Dim uUL As Integer
                     Dim TOLERANCIA As Integer
+                    Dim uUL As Integer
 
                     ' Unlike the first entry, tolerance here is applied to any anomaly in this
                     ' slot, not only to one code.
-                    pBuscarUL_TOL(13, oConceptos, uUL, TOLERANCIA)
-                    .hAnormalidad2 = fAplicarUlTol(.hAnormalidad2, uUL, TOLERANCIA)
+                    pBuscarUL_TOL(13, oConceptos, TOLERANCIA, uUL)
+                    .hAnormalidad2 = fAplicarUlTol(.hAnormalidad2, TOLERANCIA, uUL)
 
                     If oJustificacion.ExpoHoras.Length > 0 Then .lConceptosExpo = fSumarConceptosExpo(.lConceptosExpo, oJustificacion.IDJustificacion, True, "H", False, .hAnormalidad2)
                     If oJustificacion.ExpoVeces.Length > 0 Then .lConceptosExpo = fSumarConceptosExpo(.lConceptosExpo, oJustificacion.IDJustificacion, True, "V", False, 1)
