@@ -2,7 +2,7 @@ Partial Module modProsesamiento
 
     Public Function fCalcularConceptos(ByVal fResultado As cResultado, ByVal CNX As OleDb.OleDbConnection) As cResultado
         Dim tResultado As New cResultado
-        Dim ihE, ihS, iEntMin, iSalMax, i, j As Integer
+        Dim ihE, ihS, iEntMin, iSalMax, iTOL, iUL As Integer
 
         Dim ihE1, ihS1, ihE2, ihS2, hTotalConceptos As Integer
 
@@ -467,14 +467,14 @@ Partial Module modProsesamiento
                     ' hFeriado also goes through concept 6 at the later steps, so a change to that
                     ' rule affects it at each of them.
                     If tResultado.Calculo = "P" Then
-                        pBuscarUL_TOL(tResultado.Ext1, oConceptos, i, j)
-                        tResultado.hExtrasAntes = fAplicarUlTol(tResultado.hExtrasAntes, i, j)
-                        tResultado.hNocturnasExtrasAntes = fAplicarUlTol(tResultado.hNocturnasExtrasAntes, i, j)
+                        pBuscarUL_TOL(tResultado.Ext1, oConceptos, iTOL, iUL)
+                        tResultado.hExtrasAntes = fAplicarUlTol(tResultado.hExtrasAntes, iTOL, iUL)
+                        tResultado.hNocturnasExtrasAntes = fAplicarUlTol(tResultado.hNocturnasExtrasAntes, iTOL, iUL)
 
                         'START TOTAL  ********************************************** DEESCUENTO FERIADO ANTES // F && I
-                        pBuscarUL_TOL(6, oConceptos, i, j)
-                        tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, i, j)
-                        tResultado.hFeriadoNocturnas = fAplicarUlTol(tResultado.hFeriadoNocturnas, i, j)
+                        pBuscarUL_TOL(6, oConceptos, iTOL, iUL)
+                        tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, iTOL, iUL)
+                        tResultado.hFeriadoNocturnas = fAplicarUlTol(tResultado.hFeriadoNocturnas, iTOL, iUL)
                         'STOP TOTAL ********************************************** DEESCUENTO FERIADO ANTES // F && I
                     End If
                     ' Ext1 routes early extras: 3, 4 and 5 go to the matching extras bucket and 1
@@ -636,9 +636,9 @@ Partial Module modProsesamiento
                             End If
 
                             If tResultado.Calculo = "P" Then
-                                pBuscarUL_TOL(tResultado.Ext2, oConceptos, i, j)
-                                tResultado.hExtrasIntermedias = fAplicarUlTol(tResultado.hExtrasIntermedias, i, j)
-                                tResultado.hNocturnasExtrasIntermedias = fAplicarUlTol(tResultado.hNocturnasExtrasIntermedias, i, j)
+                                pBuscarUL_TOL(tResultado.Ext2, oConceptos, iTOL, iUL)
+                                tResultado.hExtrasIntermedias = fAplicarUlTol(tResultado.hExtrasIntermedias, iTOL, iUL)
+                                tResultado.hNocturnasExtrasIntermedias = fAplicarUlTol(tResultado.hNocturnasExtrasIntermedias, iTOL, iUL)
                             End If
 
                             ' Ext2 routes break extras the same way Ext1 routes early ones.
@@ -920,9 +920,9 @@ Partial Module modProsesamiento
 
                     'REVISION POR DESCONOCIMIENTO SOBRE ESTO ANTES SE DABAN ENTRADAS Y SALIDAS TENIENDO PERMISO DE TODO EL DIA, LO QUE YA NO SUCEDE****************************************
                     If tResultado.Calculo = "P" Then
-                        pBuscarUL_TOL(tResultado.Ext3, oConceptos, i, j)
-                        tResultado.hExtrasPosteriores = fAplicarUlTol(tResultado.hExtrasPosteriores, i, j)
-                        tResultado.hNocturnasExtrasPosteriores = fAplicarUlTol(tResultado.hNocturnasExtrasPosteriores, i, j)
+                        pBuscarUL_TOL(tResultado.Ext3, oConceptos, iTOL, iUL)
+                        tResultado.hExtrasPosteriores = fAplicarUlTol(tResultado.hExtrasPosteriores, iTOL, iUL)
+                        tResultado.hNocturnasExtrasPosteriores = fAplicarUlTol(tResultado.hNocturnasExtrasPosteriores, iTOL, iUL)
                     End If
 
                     ' Ext3 routes late extras the same way Ext1 routes early ones.
@@ -1011,20 +1011,20 @@ Partial Module modProsesamiento
                         '   ***   RECALCULO  POR PAUSAS  FIN   *********************
 
                         If tResultado.Calculo = "P" Then
-                            pBuscarUL_TOL(tResultado.Ext3, oConceptos, i, j)
-                            tResultado.hExtrasPosteriores = fAplicarUlTol(tResultado.hExtrasPosteriores, i, j)
-                            tResultado.hNocturnasExtrasPosteriores = fAplicarUlTol(tResultado.hNocturnasExtrasPosteriores, i, j)
+                            pBuscarUL_TOL(tResultado.Ext3, oConceptos, iTOL, iUL)
+                            tResultado.hExtrasPosteriores = fAplicarUlTol(tResultado.hExtrasPosteriores, iTOL, iUL)
+                            tResultado.hNocturnasExtrasPosteriores = fAplicarUlTol(tResultado.hNocturnasExtrasPosteriores, iTOL, iUL)
 
                             ' REGLA PARA EL Sábado Inglés ultimo concepto  _ UL_TOL SABADO
                             If oAsistenciaCFG.SabadoInglesConcepto = 3 Then
-                                pBuscarUL_TOL(3, oConceptos, i, j)
+                                pBuscarUL_TOL(3, oConceptos, iTOL, iUL)
                             ElseIf tResultado.Ext3 = 4 Then
-                                pBuscarUL_TOL(4, oConceptos, i, j)
+                                pBuscarUL_TOL(4, oConceptos, iTOL, iUL)
                             ElseIf tResultado.Ext3 = 5 Then
-                                pBuscarUL_TOL(5, oConceptos, i, j)
+                                pBuscarUL_TOL(5, oConceptos, iTOL, iUL)
                             End If
-                            tResultado.hSabadoIngles = fAplicarUlTol(tResultado.hSabadoIngles, i, j)
-                            tResultado.hSabadoInglesNocturnas = fAplicarUlTol(tResultado.hSabadoInglesNocturnas, i, j)
+                            tResultado.hSabadoIngles = fAplicarUlTol(tResultado.hSabadoIngles, iTOL, iUL)
+                            tResultado.hSabadoInglesNocturnas = fAplicarUlTol(tResultado.hSabadoInglesNocturnas, iTOL, iUL)
 
                         End If
 
@@ -1248,23 +1248,23 @@ Partial Module modProsesamiento
                     If tResultado.Calculo = "P" Or tResultado.Calculo = "T" Then
                         ' Each concept is rounded with its own rule. Concept 6 applies to holiday
                         ' and concept 24 to the night total.
-                        pBuscarUL_TOL(tResultado.Concepto1, oConceptos, i, j)
-                        tResultado.hConcepto1 = fAplicarUlTol(tResultado.hConcepto1, i, j)
-                        tResultado.hNocturnasCpto1 = fAplicarUlTol(tResultado.hNocturnasCpto1, i, j)
-                        pBuscarUL_TOL(tResultado.Concepto2, oConceptos, i, j)
-                        tResultado.hConcepto2 = fAplicarUlTol(tResultado.hConcepto2, i, j)
-                        tResultado.hNocturnasCpto2 = fAplicarUlTol(tResultado.hNocturnasCpto2, i, j)
-                        pBuscarUL_TOL(tResultado.Concepto3, oConceptos, i, j)
-                        tResultado.hConcepto3 = fAplicarUlTol(tResultado.hConcepto3, i, j)
-                        tResultado.hNocturnasCpto3 = fAplicarUlTol(tResultado.hNocturnasCpto3, i, j)
+                        pBuscarUL_TOL(tResultado.Concepto1, oConceptos, iTOL, iUL)
+                        tResultado.hConcepto1 = fAplicarUlTol(tResultado.hConcepto1, iTOL, iUL)
+                        tResultado.hNocturnasCpto1 = fAplicarUlTol(tResultado.hNocturnasCpto1, iTOL, iUL)
+                        pBuscarUL_TOL(tResultado.Concepto2, oConceptos, iTOL, iUL)
+                        tResultado.hConcepto2 = fAplicarUlTol(tResultado.hConcepto2, iTOL, iUL)
+                        tResultado.hNocturnasCpto2 = fAplicarUlTol(tResultado.hNocturnasCpto2, iTOL, iUL)
+                        pBuscarUL_TOL(tResultado.Concepto3, oConceptos, iTOL, iUL)
+                        tResultado.hConcepto3 = fAplicarUlTol(tResultado.hConcepto3, iTOL, iUL)
+                        tResultado.hNocturnasCpto3 = fAplicarUlTol(tResultado.hNocturnasCpto3, iTOL, iUL)
                         ' en marzo 2012 lo desaparezco del if de puntual
 
-                        pBuscarUL_TOL(6, oConceptos, i, j)
-                        tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, i, j)
-                        tResultado.hFeriadoNocturnas = fAplicarUlTol(tResultado.hFeriadoNocturnas, i, j)
+                        pBuscarUL_TOL(6, oConceptos, iTOL, iUL)
+                        tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, iTOL, iUL)
+                        tResultado.hFeriadoNocturnas = fAplicarUlTol(tResultado.hFeriadoNocturnas, iTOL, iUL)
 
-                        pBuscarUL_TOL(24, oConceptos, i, j)
-                        tResultado.hNocturnas = fAplicarUlTol(tResultado.hNocturnas, i, j)
+                        pBuscarUL_TOL(24, oConceptos, iTOL, iUL)
+                        tResultado.hNocturnas = fAplicarUlTol(tResultado.hNocturnas, iTOL, iUL)
 
                     End If
                     ' With NocturnasDiscriminar, each concept keeps only its day minutes. Night
@@ -1365,8 +1365,8 @@ Partial Module modProsesamiento
                 tResultado.hNormales = tResultado.hPosibles
             End If
             If tResultado.hFeriado > 0 And tResultado.Calculo = "P" Then
-                pBuscarUL_TOL(6, oConceptos, i, j)
-                tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, i, j)
+                pBuscarUL_TOL(6, oConceptos, iTOL, iUL)
+                tResultado.hFeriado = fAplicarUlTol(tResultado.hFeriado, iTOL, iUL)
             End If
             ' Only a full-day holiday counts toward dFeriados. A morning-only holiday does not.
             If tResultado.idFeriado >= 0 And tResultado.FeriadoManana = "N" Then
@@ -1375,8 +1375,8 @@ Partial Module modProsesamiento
 
             ' Night normal minutes are rounded with concept 2 before they are added into
             ' hNocturnas below.
-            pBuscarUL_TOL(2, oConceptos, i, j)
-            tResultado.hNocturnasNormales = fAplicarUlTol(tResultado.hNocturnasNormales, i, j)
+            pBuscarUL_TOL(2, oConceptos, iTOL, iUL)
+            tResultado.hNocturnasNormales = fAplicarUlTol(tResultado.hNocturnasNormales, iTOL, iUL)
 
             ' For clock schedules, hNocturnas is rebuilt from its parts, overwriting any earlier
             ' value. With NocturnasDiscriminar, the night part then leaves each day bucket, so
@@ -1396,20 +1396,20 @@ Partial Module modProsesamiento
 
             ' Concept 1 rounding runs after the night minutes were taken out of hNormales.
             ' Rounding therefore applies to the day-only figure when NocturnasDiscriminar is on.
-            pBuscarUL_TOL(1, oConceptos, i, j)
-            tResultado.hNormales = fAplicarUlTol(tResultado.hNormales, i, j)
+            pBuscarUL_TOL(1, oConceptos, iTOL, iUL)
+            tResultado.hNormales = fAplicarUlTol(tResultado.hNormales, iTOL, iUL)
 
-            ' i and j still hold the values pBuscarUL_TOL loaded for concept 1 at the call just
+            ' iTOL and iUL still hold the values pBuscarUL_TOL loaded for concept 1 at the call just
             ' above. Any pBuscarUL_TOL call placed between these lines would change which concept
             ' these two tests read.
-            If tResultado.hNormales > tResultado.hPosibles And j < i Then
+            If tResultado.hNormales > tResultado.hPosibles And iUL < iTOL Then
                 tResultado.hNormales = tResultado.hPosibles
             End If
-            If tResultado.hNormales < tResultado.hPosibles And tResultado.hNormales > 0 And i > j Then
-                tResultado.hNormales -= i
+            If tResultado.hNormales < tResultado.hPosibles And tResultado.hNormales > 0 And iTOL > iUL Then
+                tResultado.hNormales -= iTOL
             End If
             '******* Este es el descuento  para calcular el Ausente por Horario
-            If j < i And j = 1 Then
+            If iUL < iTOL And iUL = 1 Then
                 hDescuentoHorario = tResultado.hAusente + tResultado.hTarde + tResultado.hAnticipado
             End If
 
@@ -1438,9 +1438,9 @@ Partial Module modProsesamiento
             End If
 
             '***   NUEVO 2023 06 23
-            pBuscarUL_TOL(oAsistenciaCFG.SabadoInglesConcepto, oConceptos, i, j)
-            tResultado.hSabadoIngles = fAplicarUlTol(tResultado.hSabadoIngles, i, j)
-            tResultado.hSabadoInglesNocturnas = fAplicarUlTol(tResultado.hSabadoInglesNocturnas, i, j)
+            pBuscarUL_TOL(oAsistenciaCFG.SabadoInglesConcepto, oConceptos, iTOL, iUL)
+            tResultado.hSabadoIngles = fAplicarUlTol(tResultado.hSabadoIngles, iTOL, iUL)
+            tResultado.hSabadoInglesNocturnas = fAplicarUlTol(tResultado.hSabadoInglesNocturnas, iTOL, iUL)
 
             If oAsistenciaCFG.NocturnasDiscriminar = True Then
                 tResultado.hSabadoIngles -= tResultado.hSabadoInglesNocturnas
@@ -1495,16 +1495,16 @@ Partial Module modProsesamiento
                 End If
             End If
 
-            ' Concept 1 is loaded again because the Saturday-afternoon call above overwrote i and
-            ' j. The j < i test below must read the concept 1 values.
-            pBuscarUL_TOL(1, oConceptos, i, j)
+            ' Concept 1 is loaded again because the Saturday-afternoon call above overwrote iTOL and
+            ' iUL. The iUL < iTOL test below must read the concept 1 values.
+            pBuscarUL_TOL(1, oConceptos, iTOL, iUL)
 
             ' This branch builds the discount from the absence parts. The other branches build it
             ' as the scheduled minutes not covered by pay. For example, hPosibles 480, hNormales
             ' 420 and no Saturday minutes give 60. hExtrasPositivoNegativo holds the gross
             ' Saturday-afternoon minutes taken out of normal hours, so they do not count as
             ' missing time.
-            If j < i And j = 1 Then
+            If iUL < iTOL And iUL = 1 Then
                 hDescuentoHorario = tResultado.hAusente + tResultado.hTarde + tResultado.hAnticipado + tResultado.hPausaExceso
                 tResultado.hDescuento = hDescuentoHorario
             ElseIf oAsistenciaCFG.NocturnasDiscriminar = True Then
