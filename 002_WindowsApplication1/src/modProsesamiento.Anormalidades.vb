@@ -445,7 +445,7 @@ Salir:
         End If
 
         Try
-            If cnx.State = 0 Then
+            If cnx.State = ConnectionState.Closed Then
                 cnx.Open()
             End If
 
@@ -585,7 +585,7 @@ Salir:
             cmd.Parameters.Clear()
             cmd.Parameters.Add("?", OleDbType.VarWChar).Value = strFecha
             cmd.Connection = CNX
-            If CNX.State = 0 Then CNX.Open()
+            If CNX.State = ConnectionState.Closed Then CNX.Open()
             dtr = cmd.ExecuteReader
             ' With several matching rows, the last one read wins.
             While dtr.Read
@@ -604,7 +604,7 @@ Salir:
             cmd.Parameters.Clear()
             cmd.Parameters.Add("?", OleDbType.VarWChar).Value = strFecha
             cmd.Connection = CNX
-            If CNX.State = 0 Then CNX.Open()
+            If CNX.State = ConnectionState.Closed Then CNX.Open()
             dtr = cmd.ExecuteReader
             While dtr.Read
                 feriadoManana.IDFeriado = dtr.Item("idferiado")
