@@ -124,7 +124,7 @@ Partial Public Class FormAccesosGestionVisitas
 
         ' Mail goes only for visitors (TipoPersona 2) that have a visited employee (Destino > 0)
         ' and only when the option is enabled.
-        If oAccesosCFG.EnviarMailVisitado And oPersona.Destino > 0 And oPersona.TipoPersona = 2 Then
+        If oAccesosCFG.EnviarMailVisitado And oPersona.Destino > 0 And oPersona.TipoPersona = ePersonaTipo.Visita Then
             'Envia correo electronico al visitado
             Try
                 Dim correo As New MailMessage
@@ -166,7 +166,7 @@ Partial Public Class FormAccesosGestionVisitas
         End If
         ' The badge prints for visitors even without a destination. The page handler then leaves
         ' the visited name blank.
-        If oAccesosCFG.ImprimirCredencialVisita And oPersona.TipoPersona = 2 Then
+        If oAccesosCFG.ImprimirCredencialVisita And oPersona.TipoPersona = ePersonaTipo.Visita Then
             'imprime credencial
             Dim print As New PrintDocument
             ' A new PrintDocument per click means the handler is attached exactly once per print.

@@ -105,7 +105,7 @@ Partial Public Class FormAccesosGestionVisitas
     Public Sub pNuevaPersona()
         oPersona.Operacion = 1
         oPersona.CambioFoto = False
-        oPersona.TipoPersona = 2
+        oPersona.TipoPersona = ePersonaTipo.Visita
         pLimpiarControles()
         ' "dd/MM/yyyy" is already ten characters, so Mid keeps the whole string.
         Me.txtFechaAlta.Text = Mid(Format(Now(), "dd/MM/yyyy"), 1, 10)
@@ -384,7 +384,7 @@ Partial Public Class FormAccesosGestionVisitas
     '**********************************************************************************
     Public Sub pEditarPersona()
         ' Only visitors (type 2) can be edited from this screen.
-        If oPersona.TipoPersona = 2 Then 'Si es visita
+        If oPersona.TipoPersona = ePersonaTipo.Visita Then 'Si es visita
             oPersona.Operacion = 2
             pInhabilitarControles()
             pHabilitarControlesEdicion()
