@@ -191,22 +191,22 @@ Partial Public Class FormAccesosGestionVisitas
                 ' depend on it.
                 oPersona.IDPersona = iIDPersona
             Else
-                If iIDPersona = -2 Then
+                If iIDPersona = eApynom Then
                     MessageBox.Show("El nombre y apellido que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtApellido.Select()
                     Exit Sub
-                ElseIf iIDPersona = -3 Then
+                ElseIf iIDPersona = eTarjeta Then
                     MessageBox.Show("La tarjeta que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
-                ElseIf iIDPersona = -4 Then
+                ElseIf iIDPersona = eIDEnroll Then
                     MessageBox.Show("El IDEnroll que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtIDEnroll.Select()
                     Exit Sub
-                ElseIf iIDPersona = -10 Then
+                ElseIf iIDPersona = eLEGAJO Then
                     MessageBox.Show("El documento que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtLegajo.Select()
                     Exit Sub
-                ElseIf iIDPersona = -11 Then
+                ElseIf iIDPersona = eDESCONOCIDO Then
                     MessageBox.Show("No se puede hacer el alta debido a un error desconocido", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
@@ -226,15 +226,15 @@ Partial Public Class FormAccesosGestionVisitas
             ' Editing returns 0 on success. Any other value aborts before the photo, audit and
             ' panel steps.
             If iIDPersona <> 0 Then
-                If iIDPersona = -2 Then
+                If iIDPersona = eApynom Then
                     MessageBox.Show("El nombre y apellido existe para otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtApellido.Select()
                     Exit Sub
-                ElseIf iIDPersona = -4 Then
+                ElseIf iIDPersona = eIDEnroll Then
                     MessageBox.Show("El IDEnroll ingresado pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtIDEnroll.Select()
                     Exit Sub
-                ElseIf iIDPersona = -10 Then
+                ElseIf iIDPersona = eLEGAJO Then
                     MessageBox.Show("El legajo ingresado pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtLegajo.Select()
                     Exit Sub
