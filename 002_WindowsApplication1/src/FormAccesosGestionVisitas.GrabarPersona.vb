@@ -51,7 +51,7 @@ Partial Public Class FormAccesosGestionVisitas
         'SI DOY DE ALTA NO CUMPLE LA CONDICION
         'DOY DE ALTA UNA PERSONA
         'SI EDICION DE PERSONA NO CUMPLE LA CONDICION
-        If General.oPersona.Operacion = 0 Then
+        If General.oPersona.Operacion = tVIEW Then
             MessageBox.Show("Debe editar a la parsona para poder hacer modificaciones")
             Exit Sub
         End If
@@ -397,7 +397,7 @@ Partial Public Class FormAccesosGestionVisitas
 
         ' Closes the operation so that pGrabarPersona refuses another save until a new or edit
         ' starts.
-        General.oPersona.Operacion = 0
+        General.oPersona.Operacion = tVIEW
         'RECARGAR LA LISTA
         Dim strSql As String
         ' The row cap of 500 uses LIMIT on PostgreSQL and TOP on the other engines. Visitors
@@ -444,7 +444,7 @@ Partial Public Class FormAccesosGestionVisitas
         pInhabilitarControles()
         pHabilitarControles()
         ' Reset so a later save is refused until a new record or an edit is started again.
-        General.oPersona.Operacion = 0
+        General.oPersona.Operacion = tVIEW
         pMostrarPersona()
         Call lvPersonas.Select()
 

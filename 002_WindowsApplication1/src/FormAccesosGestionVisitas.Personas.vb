@@ -103,7 +103,7 @@ Partial Public Class FormAccesosGestionVisitas
     End Sub
 
     Public Sub pNuevaPersona()
-        oPersona.Operacion = 1
+        oPersona.Operacion = tNEW
         oPersona.CambioFoto = False
         oPersona.TipoPersona = ePersonaTipo.Visita
         pLimpiarControles()
@@ -385,7 +385,7 @@ Partial Public Class FormAccesosGestionVisitas
     Public Sub pEditarPersona()
         ' Only visitors (type 2) can be edited from this screen.
         If oPersona.TipoPersona = ePersonaTipo.Visita Then 'Si es visita
-            oPersona.Operacion = 2
+            oPersona.Operacion = tEDIT
             pInhabilitarControles()
             pHabilitarControlesEdicion()
             oPersona.Cambio = False
@@ -510,7 +510,7 @@ Partial Public Class FormAccesosGestionVisitas
         pMostrarPersona()
         ' Changing the selection abandons any pending new or edit operation, so the Operacion
         ' value and the button state are reset together.
-        oPersona.Operacion = 0 'Limpio la variable de nuevo o edicion para que no traiga problemas
+        oPersona.Operacion = tVIEW 'Limpio la variable de nuevo o edicion para que no traiga problemas
         pInhabilitarControles()
         pHabilitarControles()
     End Sub

@@ -53,7 +53,7 @@ Partial Public Class formHorarios
         btnNuevo.Enabled = False
         pLimpiarControles()
         ' The id of -1 marks a schedule that has not been inserted yet.
-        oHorario.Operacion = 1 'Alta
+        oHorario.Operacion = tNEW 'Alta
         oHorario.idHorario = -1
         lvJornadas.Items.Clear()
         ' Any failure while clearing the jornadas is ignored, so the form still enters new mode.
@@ -73,7 +73,7 @@ Partial Public Class formHorarios
         Dim bBien As Boolean = False
 
         ' Operacion is 0 when no new or edit action is pending.
-        If oHorario.Operacion = 0 Then
+        If oHorario.Operacion = tVIEW Then
             MessageBox.Show("No ha editado ningun horario", "Inoformacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -88,7 +88,7 @@ Partial Public Class formHorarios
         ' Operacion unchanged and the user can correct and save again.
         If fValidarDatosPantalla() Then
 
-            If oHorario.Operacion = 2 Then ' solo valido si modificacion 
+            If oHorario.Operacion = tEDIT Then ' solo valido si modificacion 
                 ' On an edit, the schedule's own id is excluded, so keeping its current code or
                 ' description is not a conflict. fBuscarID returning -1 means no row matched.
                 If fBuscarID("select idhorario as id from horarios where hor_codigo = '" & Replace(txtCodigo.Text, "'", "''") & "' and not idhorario = " & oHorario.idHorario, oCNX) > -1 Then
@@ -102,7 +102,7 @@ Partial Public Class formHorarios
                     txtDescripcion.Select()
                     Exit Sub
                 End If
-            ElseIf oHorario.Operacion = 1 Then ' solo valido si alta 
+            ElseIf oHorario.Operacion = tNEW Then ' solo valido si alta 
                 ' On an alta, every existing row counts, since the new schedule has no id yet.
                 If fBuscarID("select idhorario as id from horarios where hor_codigo = '" & Replace(txtCodigo.Text, "'", "''") & "'", oCNX) > -1 Then
                     MessageBox.Show("El codigo ya esta asignado a otro horario. Reingrese", "pGrabarHorario - validacion codigo", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -118,7 +118,7 @@ Partial Public Class formHorarios
 
             pAsignarDatosPantalla()
             oAuditoria.Despues = "Des: " & oHorario.Descripcion & ", Cod: " & oHorario.Codigo & ", Tip: " & oHorario.Tipo & ", TE1: " & oHorario.TolE1 & ", TS1: " & oHorario.TolS1 & ", TE2: " & oHorario.TolE2 & ", TS2: " & oHorario.TolS2 & ", PPE: " & oHorario.PausaPagaExtras & ", DPa: " & oHorario.PausaDdescontar & ", Cal: " & oHorario.Calculo & ", H.Fij: " & oHorario.HorasFijas
-            If oHorario.Operacion = 2 Then ' edicion
+            If oHorario.Operacion = tEDIT Then ' edicion
                 oAuditoria.Operacion = "Edicion"
                 oCmd.CommandText = "update horarios set " & _
                                   " hor_codigo = '" & Replace(oHorario.Codigo, "'", "''") & "'" & _
@@ -208,7 +208,7 @@ Partial Public Class formHorarios
             pHabilitarControles()
             ' Operacion is reset last, so another save without editing shows the nothing-edited
             ' message.
-            oHorario.Operacion = 0
+            oHorario.Operacion = tVIEW
         End If
     End Sub
 
@@ -335,13 +335,13 @@ Partial Public Class formHorarios
         pSeleccionarHorario(True)
         If lvHorarios.Items.Count > 0 Then pMostrarHorario()
         ' Leaves the form out of new or edit mode, even if it was in one before the delete.
-        oHorario.Operacion = 0
+        oHorario.Operacion = tVIEW
     End Sub
 
     Private Sub pEditarHorario()
         pInhabilitarControles()
         pHabilitarControlesEdicion()
-        oHorario.Operacion = 2
+        oHorario.Operacion = tEDIT
         ' Cambio is cleared so that only changes made after entering edit mode get audited.
         oHorario.Cambio = False
     End Sub
@@ -410,7 +410,7 @@ Partial Public Class formHorarios
     ''' Changing the selection drops any pending new or edit action without saving.
     ''' </summary>
     Private Sub lvHorarios_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvHorarios.SelectedIndexChanged
-        oHorario.Operacion = 0
+        oHorario.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarHorario(True)

@@ -268,10 +268,10 @@ Partial Public Class formHorarios
     ''' </summary>
     Private Sub pEditarJornada()
         pSeleccionarJornada()
-        oJornada.Operacion = 2
+        oJornada.Operacion = tEDIT
         formJornada.ShowDialog()
         pMostrarHorario()
-        oJornada.Operacion = 0
+        oJornada.Operacion = tVIEW
     End Sub
     ''' <summary>
     ''' Disables every schedule and shift action. Controls are re-enabled only through
@@ -384,10 +384,10 @@ Partial Public Class formHorarios
             pEditarHorario()
             ' Operacion 1 opens formJornada for a new shift. It is reset to 0 after the dialog
             ' closes and the schedule has been redisplayed.
-            oJornada.Operacion = 1
+            oJornada.Operacion = tNEW
             formJornada.ShowDialog()
             pMostrarHorario()
-            oJornada.Operacion = 0
+            oJornada.Operacion = tVIEW
         End If
 
     End Sub

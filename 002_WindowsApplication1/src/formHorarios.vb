@@ -68,7 +68,7 @@ Partial Public Class formHorarios
 
         ' Runs after all controls are filled, so the form starts with no pending operation and no
         ' recorded change.
-        oHorario.Operacion = 0
+        oHorario.Operacion = tVIEW
         oHorario.Cambio = False
 
     End Sub

@@ -30,7 +30,7 @@ Partial Public Class formJornada
         If fValidarPantalla() Then
             ' Only the value 2 means edit. Every other value, including zero, goes to the insert
             ' branch.
-            If oJornada.Operacion = 2 Then
+            If oJornada.Operacion = tEDIT Then
                 oAuditoria.Operacion = "Edicion"
                 ' Types "1" and "4" use jornadas_partidas and "2" and "5" use jornadas_corridas.
                 ' Any other type, including an empty one, falls through to jornadas_flexibles, so

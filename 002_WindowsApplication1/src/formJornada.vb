@@ -35,7 +35,7 @@ Partial Public Class formJornada
 
         ' Only an Operacion of 2 opens the form for editing. Any other value is treated as adding
         ' a new workday, so a new operation code would land in that branch.
-        If General.oJornada.Operacion = 2 Then
+        If General.oJornada.Operacion = tEDIT Then
             lblOperacion.Text = "EDICION"
             Me.Text = "Edicion de Jornada"
             pMostrarJornada()

@@ -203,7 +203,7 @@ Partial Public Class frmRegistradores
     ''' </summary>
     Private Sub cmCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmCancelar.Click
         pInhabilitarControles()
-        oRegistrador.Operacion = 0
+        oRegistrador.Operacion = tVIEW
     End Sub
 
     Private Sub SalirToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalirToolStripMenuItem1.Click
@@ -214,7 +214,7 @@ Partial Public Class frmRegistradores
     Private Sub pCancelarRegistradores()
         pInhabilitarControles()
         pHabilitarControles()
-        oRegistrador.Operacion = 0
+        oRegistrador.Operacion = tVIEW
 
     End Sub
 
@@ -241,7 +241,7 @@ Partial Public Class frmRegistradores
 
     Private Sub txtDescripcion_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDescripcion.TextChanged
         oRegistrador.Cambio = True
-        If oRegistrador.Operacion = 1 And oComunicacionCFG.FormatoSalida <> "S" Then
+        If oRegistrador.Operacion = tNEW And oComunicacionCFG.FormatoSalida <> "S" Then
             ' With Operacion 1 the file path follows the description. For example, a description
             ' of "Entrada" gives "<application folder>\Entrada.cro". Output format "S" keeps the
             ' generated name set by pHabilitarControlesEdicion.
@@ -258,7 +258,7 @@ Partial Public Class frmRegistradores
     Private Sub cbModelo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbModelo.SelectedIndexChanged
         ' Model changes reshape the form only with Operacion 1 or 2. In any other state only the
         ' combo text changes.
-        If oRegistrador.Operacion = 2 Or oRegistrador.Operacion = 1 Then
+        If oRegistrador.Operacion = tEDIT Or oRegistrador.Operacion = tNEW Then
 
             oRegistrador.Cambio = True
 

@@ -21,7 +21,7 @@ Partial Public Class frmRegistradores
         cbVelocidad.Enabled = False
         txtClave.Text = "0"
         ' Operacion 1 marks a new device. pEditarRegistrador uses 2.
-        oRegistrador.Operacion = 1
+        oRegistrador.Operacion = tNEW
         txtArchivo.Text = My.Application.Info.DirectoryPath & "\regis.cro"
         ' Order matters: this turns off every command and the data panel, and the next call turns
         ' back on only Save, Cancel and the panel. In the reverse order everything would stay
@@ -37,7 +37,7 @@ Partial Public Class frmRegistradores
     Private Sub pEditarRegistrador()
 
         pMostrarRegistrador()
-        oRegistrador.Operacion = 2
+        oRegistrador.Operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         ' Cleared after the device is loaded, so editing starts with no pending change.

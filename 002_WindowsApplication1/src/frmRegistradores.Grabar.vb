@@ -22,7 +22,7 @@ Partial Public Class frmRegistradores
         oAuditoria.Antes = ("Des: " & oRegistrador.Descripcion & ", Bor: " & oRegistrador.Borrar & ", Mod: " & oRegistrador.Modelo & ", Num: " & oRegistrador.Numero & ", Act: " & oRegistrador.Activo & ", Arch: " & oRegistrador.Archivo & ", Fec: " & oRegistrador.Fecha & ", TCom: " & oRegistrador.TipoComunicacion & ", IP: " & oRegistrador.IP & ", PRed: " & oRegistrador.TCP & ", COM: " & oRegistrador.serie & ", Vel: " & oRegistrador.Velocidad & ", Est: " & oRegistrador.Estado & ", Lec: " & oRegistrador.EsLector & ", Asist: " & oRegistrador.ControlAsistencia & ", TipAcc: " & oRegistrador.tipoAcceso & ", TpoAper: " & oRegistrador.tiempoApertura & ", modT: " & oRegistrador.modoTarjeta)
         ' Validaciones
 
-        If oRegistrador.Operacion = 0 Then
+        If oRegistrador.Operacion = tVIEW Then
             MessageBox.Show("Debe editar al registrador antes de grabar")
             Exit Sub
         End If
@@ -193,7 +193,7 @@ Partial Public Class frmRegistradores
         oAuditoria.Despues = "Des: " & oRegistrador.Descripcion & ", Bor: " & oRegistrador.Borrar & ", Mod: " & oRegistrador.Modelo & ", Num: " & oRegistrador.Numero & ", Act: " & oRegistrador.Activo & ", Arch: " & oRegistrador.Archivo & ", Fec: " & oRegistrador.Fecha & ", TCom: " & oRegistrador.TipoComunicacion & ", IP: " & oRegistrador.IP & ", PRed: " & oRegistrador.TCP & ", COM: " & oRegistrador.serie & ", Vel: " & oRegistrador.Velocidad & ", Est: " & oRegistrador.Estado & ", Lec: " & oRegistrador.EsLector & ", Asist: " & oRegistrador.ControlAsistencia & ", TipAcc: " & oRegistrador.tipoAcceso & ", TpoAper: " & oRegistrador.tiempoApertura & ", modT: " & oRegistrador.modoTarjeta
 
 
-        If oRegistrador.Operacion = 1 Then
+        If oRegistrador.Operacion = tNEW Then
             oAuditoria.Operacion = "Alta"
             oAuditoria.Antes = ""
             lngFilasAfectadas = fAltaRegistrador(oCNX, oRegistrador)
@@ -387,7 +387,7 @@ Partial Public Class frmRegistradores
 
         ' Resetting Operacion means a second save is refused until a new entry or edit is started
         ' again.
-        oRegistrador.Operacion = 0
+        oRegistrador.Operacion = tVIEW
 
         ' Reloads the list from the database so it shows the saved values, then redraws the form
         ' and resets the controls.
@@ -431,7 +431,7 @@ Partial Public Class frmRegistradores
         pInhabilitarControles()
         ' With Operacion at 0, pGrabarRegistrador refuses to save until a new entry or edit is
         ' started.
-        oRegistrador.Operacion = 0
+        oRegistrador.Operacion = tVIEW
     End Sub
 
     Private Sub ToolStripLabel4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripLabel4.Click
