@@ -312,7 +312,7 @@ Partial Public Class FormAccesosGestionVisitas
     ''' </summary>
     Private Sub pHabilitarControlesEdicion()
         ' '''''''''''''' ACA HABILITAMOS ''''''''''''''''
-        If oUsuarioLogueado.PermisoAccesosVisitas = 0 Then
+        If oUsuarioLogueado.PermisoAccesosVisitas = pABM Then
             Me.panelEdicion.Enabled = True
             Me.btnGrabar.Enabled = True
             Me.btnCancelar.Enabled = True
@@ -339,7 +339,7 @@ Partial Public Class FormAccesosGestionVisitas
     ''' </summary>
     Private Sub pHabilitarControles()
         ' '''''''''''''' ACA HABILITAMOS ''''''''''''''''
-        If oUsuarioLogueado.PermisoAccesosVisitas = 0 Then
+        If oUsuarioLogueado.PermisoAccesosVisitas = pABM Then
             Me.btnNuevo.Enabled = True
             Me.tsmNueva.Enabled = True
             Me.cmNueva.Enabled = True

@@ -34,7 +34,7 @@ Partial Public Class formConceptos
     ''' and save button as they were, which after Load means read-only.
     ''' </summary>
     Private Sub pHabilitarControles()
-        If oUsuarioLogueado.PermisoConceptos = 0 Then
+        If oUsuarioLogueado.PermisoConceptos = pABM Then
             panelDatos.Enabled = True
             btnGrabar.Enabled = True
         End If

@@ -313,7 +313,7 @@ Partial Public Class formHorarios
     Private Sub pHabilitarControles()
         ' Only PermisoHorarios = 0 enables the create, edit and delete actions. Any other value
         ' leaves them as they were, so read-only users can still browse the list.
-        If oUsuarioLogueado.PermisoHorarios = 0 Then
+        If oUsuarioLogueado.PermisoHorarios = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
             tsmNuevoH.Enabled = True
@@ -329,7 +329,7 @@ Partial Public Class formHorarios
     Private Sub pHabilitarControlesEdicion()
         ' The editing panel and the shift actions are enabled under the same permission value as
         ' the schedule actions.
-        If oUsuarioLogueado.PermisoHorarios = 0 Then
+        If oUsuarioLogueado.PermisoHorarios = pABM Then
             panelHorario.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True

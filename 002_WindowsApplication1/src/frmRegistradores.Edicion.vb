@@ -51,7 +51,7 @@ Partial Public Class frmRegistradores
 
         ' Only permission value 0 unlocks the data panel and Save/Cancel. With any other value the
         ' form stays read-only after the disable above.
-        If oUsuarioLogueado.PermisoRegistradores = 0 Then
+        If oUsuarioLogueado.PermisoRegistradores = pABM Then
             panelDatos.Enabled = True
 
             btnGrabar.Enabled = True
@@ -77,7 +77,7 @@ Partial Public Class frmRegistradores
     ''' </summary>
     Private Sub pHabilitarControles()
 
-        If oUsuarioLogueado.PermisoRegistradores = 0 Then
+        If oUsuarioLogueado.PermisoRegistradores = pABM Then
 
 
             btnNuevo.Enabled = True
