@@ -52,7 +52,7 @@ Partial Public Class FormReportesAsis
         If fControlTabla("rptEstadisticaDetallada", cnxRPT) = True Then
             cmdGeneral.CommandText = "DROP TABLE rptEstadisticaDetallada"
             cmdGeneral.Connection = cnxRPT
-            If cnxRPT.State = 0 Then cnxRPT.Open()
+            If cnxRPT.State = ConnectionState.Closed Then cnxRPT.Open()
             Try
                 cmdGeneral.ExecuteNonQuery()
             Catch ex As Exception
@@ -76,7 +76,7 @@ Partial Public Class FormReportesAsis
         sHeader = sHeader & ", hsOTRAS"
         cmdGeneral.CommandText = sCommand
         cmdGeneral.Connection = cnxRPT
-        If cnxRPT.State = 0 Then cnxRPT.Open()
+        If cnxRPT.State = ConnectionState.Closed Then cnxRPT.Open()
         Try
             cmdGeneral.ExecuteNonQuery()
         Catch ex As Exception
@@ -98,8 +98,8 @@ Partial Public Class FormReportesAsis
         End Try
 
         Try
-            If CNX.State = 0 Then CNX.Open()
-            If cnxRPT.State = 0 Then cnxRPT.Open()
+            If CNX.State = ConnectionState.Closed Then CNX.Open()
+            If cnxRPT.State = ConnectionState.Closed Then cnxRPT.Open()
 
             cmdGeneral.Connection = oCNX
             ' Rows of one employee must be contiguous, because a group is closed when

@@ -279,10 +279,10 @@ Partial Public Class formHorarios
             CMD3.Connection = CNX3
             ' State 0 is ConnectionState.Closed. An already open shared connection is reused as it
             ' is.
-            If oCNX.State = 0 Then
+            If oCNX.State = ConnectionState.Closed Then
                 oCNX.Open()
             End If
-            If CNX3.State = 0 Then
+            If CNX3.State = ConnectionState.Closed Then
                 CNX3.Open()
             End If
         Catch ex As Exception

@@ -155,7 +155,7 @@ Partial Public Class formJornada
 
                     ' State 0 is ConnectionState.Closed. An already open shared connection is
                     ' reused, and this method never closes it.
-                    If oCNX.State = 0 Then oCNX.Open()
+                    If oCNX.State = ConnectionState.Closed Then oCNX.Open()
                     oCADO.ExecuteNonQuery()
                     MessageBox.Show("Se actualizaron con exito los datos de la jornada", "Edicion de jornada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The audit is written only after ExecuteNonQuery returned without an
@@ -298,7 +298,7 @@ Partial Public Class formJornada
 
                     ' State 0 is ConnectionState.Closed. The connection is opened only when closed
                     ' and is left open afterwards.
-                    If oCNX.State = 0 Then oCNX.Open()
+                    If oCNX.State = ConnectionState.Closed Then oCNX.Open()
                     oCADO.ExecuteNonQuery()
                     MessageBox.Show("Se ha insertado con exito la jornada", "Alta de jornada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The audit is written only after a successful insert and only when Cambio is

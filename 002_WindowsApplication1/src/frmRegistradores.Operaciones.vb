@@ -34,7 +34,7 @@ Partial Public Class frmRegistradores
 
 
             oCmdXXI.Connection = oCNX
-            If oCNX.State = 0 Then oCNX.Open()
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
             ' Only models '1' and '2' are copied to ATT. Other models are never inserted or
             ' updated by this sync.
             oCmdXXI.CommandText = "SELECT rel_descripcion, rel_tipo_comunicacion, rel_ip, rel_serie, rel_tcp, rel_velocidad , rel_numero, rel_clave FROM registradores WHERE rel_modelo = '2' or rel_modelo = '1' ORDER BY rel_descripcion"
@@ -179,7 +179,7 @@ Partial Public Class frmRegistradores
 
         Try
             oCmd.Connection = oCNX
-            If oCNX.State = 0 Then oCNX.Open()
+            If oCNX.State = ConnectionState.Closed Then oCNX.Open()
         Catch ex As OleDbException
             MessageBox.Show("Problemas con la conexion de datos.", "Verifique", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
