@@ -178,7 +178,7 @@ Partial Public Class formHorarios
             Try
                 ' FocusedItem is Nothing when no row has had focus. In that case the first row is
                 ' used, so the shift loaded may not be the one the user meant.
-                i = CInt(lvJornadas.FocusedItem.Index)
+                i = lvJornadas.FocusedItem.Index
             Catch ex As NullReferenceException
                 i = 0
             End Try
