@@ -370,10 +370,9 @@ Partial Public Class formHorarios
         Next
     End Sub
     ''' <summary>
-    ''' Despite its name, this handles btnEditarJornada.Click and opens the focused shift for
-    ''' editing.
+    ''' Opens the focused shift for editing.
     ''' </summary>
-    Private Sub btnDuplicarJornada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditarJornada.Click
+    Private Sub btnEditarJornada_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditarJornada.Click
         pEditarJornada()
     End Sub
     Private Sub pNuevaJornada()
