@@ -193,7 +193,7 @@ Partial Public Class formHorarios
         Me.Close()
     End Sub
 
-    Private Sub btnG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNuevo.Click
+    Private Sub btnNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNuevo.Click
         pNuevoHorario()
     End Sub
 
