@@ -72,7 +72,7 @@ Partial Public Class frmRegistradores
         pHabilitarControles()
     End Sub
 
-    Private Sub TextBoxX5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIP.TextChanged
+    Private Sub txtIP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIP.TextChanged
         ' This also fires when pMostrarRegistrador loads a record with a different IP, so showing
         ' a record can set Cambio too.
         oRegistrador.Cambio = True
