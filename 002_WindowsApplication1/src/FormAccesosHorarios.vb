@@ -8,7 +8,7 @@ Public Class FormAccesosHorarios
     ''' after a save or cancel. The list must be loaded before selecting, because selection reads
     ''' the list rows.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormAccesosHorarios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pDimensionarTextosTS(Me)
 
 
