@@ -460,7 +460,7 @@ Public Class formNovedades
     ''' pMostrarNovedad and pGrabarNovedad. "Justificacion" is the default, so only the
     ''' justification combo starts visible.
     ''' </summary>
-    Private Sub Form9_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub formNovedades_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         pDimensionarTextosTS(Me)
 
         Dim oCmd As New System.Data.OleDb.OleDbCommand
