@@ -59,7 +59,7 @@ Public Class formCamaraScanner
     Private Sub pMostrarFrame(ByVal cuadro As Bitmap)
         Dim anterior As Bitmap = IMAGEN
         IMAGEN = cuadro
-        pbScanner.Image = CType(IMAGEN, Image)
+        pbScanner.Image = IMAGEN
         If anterior IsNot Nothing Then anterior.Dispose()
     End Sub
 
