@@ -159,7 +159,7 @@ Public Class FormAccesosMonitorEventos
                 sNombre = Split(lvEventos.Items.Item(0).SubItems.Item(3).Text, ",")
             End If
 
-            oPersona.Apellido = CStr(sNombre(0))
+            oPersona.Apellido = sNombre(0)
             oPersona.Nombre = Trim(sNombre(1))
             oPersona.IDPersona = fBuscarID("select idpersona as id  from personas where per_apellido = '" & Replace(oPersona.Apellido, "'", "''") & "' and per_nombre = '" & Replace(oPersona.Nombre, "'", "''") & "'", oCNX)
             oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
@@ -262,7 +262,7 @@ Public Class FormAccesosMonitorEventos
             sNombre = Split(lvEventos.SelectedItems.Item(0).SubItems.Item(3).Text, ",")
         End If
 
-        oPersona.Apellido = CStr(sNombre(0))
+        oPersona.Apellido = sNombre(0)
         oPersona.Nombre = Trim(sNombre(1))
         oPersona.IDPersona = fBuscarID("select idpersona as id  from personas where per_apellido = '" & Replace(oPersona.Apellido, "'", "''") & "' and per_nombre = '" & Replace(oPersona.Nombre, "'", "''") & "'", oCNX)
         oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
