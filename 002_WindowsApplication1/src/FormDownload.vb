@@ -343,7 +343,7 @@ Public Class FormDownload
                             Me.oRegZK.GetStrCardNumber(sTarjeta)
 
                             Listitem = New ListViewItem
-                            Listitem.Text = CInt(iFullIndex)
+                            Listitem.Text = iFullIndex
 
                             If sDwnNombreCorto = "" Then
                                 Listitem.SubItems.Add(iFullIndex)
@@ -415,7 +415,7 @@ Public Class FormDownload
                                 Me.dwnSBXPC.GetEnrollData1(CInt(lNumero), iFullIndex, 10, iPrivilegio, iTmpLen, iFullFG)
                                 Me.dwnSBXPC.GetUserName1(CInt(lNumero), iFullIndex, sDwnNombreCorto)
                                 Listitem = New ListViewItem
-                                Listitem.Text = CInt(iFullIndex)
+                                Listitem.Text = iFullIndex
 
                                 If sDwnNombreCorto = "" Then
                                     Listitem.SubItems.Add(iFullIndex)
@@ -1542,7 +1542,7 @@ Public Class FormDownload
                 If General.oRegistrador.Modelo = "1" Then
                     If Me.oRegZK.DeleteEnrollData(iNumero, iPenId, iNumero, 12) Then
 
-                        Me.oRegZK.RefreshData(CInt(iNumero))
+                        Me.oRegZK.RefreshData(iNumero)
                         Me.lblEstado.Text = "Procesando a: " & General.oPersona.IDEnroll & ". Persona: " & General.oPersona.NombreCorto
                         Me.lblEstado.Refresh()
                         oStreamWriter.WriteLine(" >>> Borrado de huella: OK")
