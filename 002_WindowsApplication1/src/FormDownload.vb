@@ -128,7 +128,7 @@ Public Class FormDownload
     ''' </summary>
     Public Function fHuellaNueva(ByVal idPersona As Long, ByVal idHuella As Integer, ByVal oCNX As OleDbConnection) As Boolean
         Dim oCmd As New OleDbCommand
-        Dim order As OleDbDataReader
+        Dim oReader As OleDbDataReader
 
         Dim bHuellaNueva As Boolean = False
         Try
@@ -137,11 +137,11 @@ Public Class FormDownload
 
             oCmd.CommandText = "select * from huellas where idpersona = " & idPersona & " and hue_dedo = '" & idHuella & "'"
 
-            order = oCmd.ExecuteReader
-            While order.Read
+            oReader = oCmd.ExecuteReader
+            While oReader.Read
                 bHuellaNueva = True
             End While
-            order.Close()
+            oReader.Close()
 
         Catch ex As Exception
             MessageBox.Show("Se ha producido el error: " & ex.Message & ".  CMD= " & oCmd.CommandText, "Rutina fHuellaNueva", MessageBoxButtons.OK, MessageBoxIcon.Error)
