@@ -1481,7 +1481,7 @@ Public Class FormDownload
         Dim bRegistradorConectado As Boolean
         Dim iPenId As Integer = 0
         Dim ierror As Integer
-        Dim iErrorPersonaBorrada As Integer
+        Dim iPersonasBorradas As Integer
 
         pInhabilitarControles()
 
@@ -1521,10 +1521,10 @@ Public Class FormDownload
         End If
 
         If bRegistradorConectado Then
-            ' iErrorPersonaBorrada counts deletions that succeeded and ierror those that failed.
+            ' iPersonasBorradas counts deletions that succeeded and ierror those that failed.
             ' Both go to the final log line.
             ierror = 0
-            iErrorPersonaBorrada = 0
+            iPersonasBorradas = 0
 
             For j = 0 To Me.lvPersonasNuevas.CheckedItems.Count - 1
                 Application.DoEvents()
@@ -1546,7 +1546,7 @@ Public Class FormDownload
                         Me.lblEstado.Text = "Procesando a: " & General.oPersona.IDEnroll & ". Persona: " & General.oPersona.NombreCorto
                         Me.lblEstado.Refresh()
                         oStreamWriter.WriteLine(" >>> Borrado de huella: OK")
-                        iErrorPersonaBorrada = iErrorPersonaBorrada + 1
+                        iPersonasBorradas = iPersonasBorradas + 1
 
                     Else
                         Me.lblEstado.Text = "Procesando a: " & General.oPersona.IDEnroll & ". Persona: " & General.oPersona.NombreCorto
@@ -1563,7 +1563,7 @@ Public Class FormDownload
                         Me.lblEstado.Refresh()
 
                         oStreamWriter.WriteLine(" >>> Borrado de huella: OK")
-                        iErrorPersonaBorrada = iErrorPersonaBorrada + 1
+                        iPersonasBorradas = iPersonasBorradas + 1
 
                     Else
 
@@ -1580,7 +1580,7 @@ Public Class FormDownload
                         Me.lblEstado.Refresh()
 
                         oStreamWriter.WriteLine(" >>> Borrado de huella: OK")
-                        iErrorPersonaBorrada = iErrorPersonaBorrada + 1
+                        iPersonasBorradas = iPersonasBorradas + 1
 
                     Else
 
@@ -1599,7 +1599,7 @@ Public Class FormDownload
                         Me.lblEstado.Refresh()
 
                         oStreamWriter.WriteLine(" >>> Borrado de huella: OK")
-                        iErrorPersonaBorrada = iErrorPersonaBorrada + 1
+                        iPersonasBorradas = iPersonasBorradas + 1
 
                     Else
 
@@ -1630,7 +1630,7 @@ Public Class FormDownload
         Me.lblConectado.Text = "Desconectado"
         Me.lblConectado.ForeColor = Color.DarkRed
         Me.lblConectado.Refresh()
-        oStreamWriter.WriteLine(" > FIN registrador: " + General.oRegistrador.Descripcion + ". Personas borradas correctamente = " & iErrorPersonaBorrada & ". Personas NO borradas = " & ierror)
+        oStreamWriter.WriteLine(" > FIN registrador: " + General.oRegistrador.Descripcion + ". Personas borradas correctamente = " & iPersonasBorradas & ". Personas NO borradas = " & ierror)
         oStreamWriter.WriteLine()
         oStreamWriter.WriteLine(Now & " - Fin de borrado de personas.")
         oStreamWriter.Close()
