@@ -5,7 +5,7 @@ Public Class FormAccesosOperaciones
     ''' Shown fires each time the screen is opened, not every time the form regains focus (as
     ''' after a message box), so the result list is emptied only when the screen opens.
     ''' </summary>
-    Private Sub FormAccesosOperaciones_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub FormAccesosOperaciones_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         lvEstado.Items.Clear()
     End Sub
 
