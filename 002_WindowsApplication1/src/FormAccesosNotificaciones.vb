@@ -395,7 +395,7 @@ Public Class FormAccesosNotificaciones
         Dim i As Integer
         Dim sActivo, sMail, sPantalla, sApellido, sNombre As String
 
-        If oNotificacion.Operacion = 0 Then  ' esta en formato normal  (no se abrio para editar ni para dar de alta)
+        If oNotificacion.Operacion = tVIEW Then  ' esta en formato normal  (no se abrio para editar ni para dar de alta)
             MessageBox.Show("Debe editar la notificacion", "Inoformacion", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
             Exit Sub
         End If
