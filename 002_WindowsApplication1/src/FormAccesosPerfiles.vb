@@ -463,7 +463,7 @@ Public Class FormAccesosPerfiles
     Private Sub pBorrarPerfil()
         Dim oAcc As New OleDbCommand
         Dim iIndice As Integer
-        Dim iIndice2 As Integer
+        Dim nBorrados As Integer
         Dim bBorrar As Boolean
 
         Dim auditoria As New cAuditoria
@@ -480,7 +480,7 @@ Public Class FormAccesosPerfiles
                 Exit Sub
             End If
             iIndice = 0
-            iIndice2 = 0
+            nBorrados = 0
             bBorrar = False
 
             'recorro la lista de los items chequeados
@@ -494,7 +494,7 @@ Public Class FormAccesosPerfiles
                         oAcc.Connection = oCNX
                         If oCNX.State = ConnectionState.Closed Then oCNX.Open()
                         If oAcc.ExecuteNonQuery() > 0 Then
-                            iIndice2 = iIndice2 + 1
+                            nBorrados = nBorrados + 1
                             ' Device and schedule rows are deleted only when the profile row
                             ' itself was deleted.
                             oAcc.CommandText = "delete from AccesosRelPerfilRegistradoresHorarios where idperfil  = " & oPerfilAcceso.idPerfil
@@ -520,8 +520,8 @@ Public Class FormAccesosPerfiles
                     bBorrar = True
                 End If
             End While
-            If iIndice2 > 0 Then
-                MessageBox.Show("Se han eliminado " & iIndice2 & " perfiles de accesos de los seleccionados.", "Depuracion de Perfiles de Accesos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            If nBorrados > 0 Then
+                MessageBox.Show("Se han eliminado " & nBorrados & " perfiles de accesos de los seleccionados.", "Depuracion de Perfiles de Accesos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
         Else
             If MessageBox.Show("Esta seguro que desea borrar el Acceso " & oPerfilAcceso.Descripcion & "?", "Confirmacion de borrado", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
