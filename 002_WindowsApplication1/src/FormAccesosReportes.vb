@@ -117,7 +117,7 @@ Public Class FormAccesosReportes
 
         cbDestinoVisitas.Items.Clear()
         ' Only people with per_tipo_persona 0 are offered as visit destinations.
-        pCargarCombo("select per_apellido " & sJoin & " per_nombre as descripcion from personas where per_tipo_persona = " & 0 & " order by per_apellido, per_nombre", cbDestinoVisitas, oCNX)
+        pCargarCombo("select per_apellido " & sJoin & " per_nombre as descripcion from personas where per_tipo_persona = " & ePersonaTipo.Empleado & " order by per_apellido, per_nombre", cbDestinoVisitas, oCNX)
 
         txtEmpresaVisitas.Text = ""
 
