@@ -18,7 +18,7 @@ Public Class FormAccesosMonitorEventos
         FormAccesosPopupPersona.Close()
     End Sub
 
-    Private Sub FormMonitorEventos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormAccesosMonitorEventos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' Monitoring starts on load with the designer interval of 5000 ms, so Iniciar begins
