@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 
 Public Class FormAccesosNotificaciones
 
-    Private Sub FormNotificaciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormAccesosNotificaciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pDimensionarTextosTS(Me)
         ' The display name is "apellido, nombre". String concatenation is "||" on PostgreSQL and
         ' "+" on the other engines, so the operator is spliced into the query text.
