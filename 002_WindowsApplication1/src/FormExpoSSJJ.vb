@@ -3,7 +3,7 @@ Public Class FormExpoSSJJ
     ''' <summary>
     ''' The report is bound in InitializeComponent, so loading needs nothing here.
     ''' </summary>
-    Private Sub FormExpoSSJJPeriodo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FormExpoSSJJ_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
 End Class
