@@ -5,7 +5,7 @@ Imports CrystalDecisions.CrystalReports.Engine
 ''' Designer half sets crFichaInfWeek1 as the viewer's ReportSource; this half adds nothing.
 ''' </summary>
 Public Class FormRptFichaInfWeek    
-    Private Sub formFichaInfWeek_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormRptFichaInfWeek_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 End Class
