@@ -22,11 +22,11 @@ Public Class formPersonasSincronizacion
         ' Frequency codes are 1 = minutes, 0 = hours and 3 = days. Any other code leaves the next
         ' run equal to the last one.
         Select Case oCfgSincro.frecuenciaTipo
-            Case 1
+            Case tMIN
                 wProximaSincro = wProximaSincro.AddMinutes(oCfgSincro.frecuenciaCantidad)
-            Case 0
+            Case tHORA
                 wProximaSincro = wProximaSincro.AddHours(oCfgSincro.frecuenciaCantidad)
-            Case 3
+            Case tDIA
                 wProximaSincro = wProximaSincro.AddDays(oCfgSincro.frecuenciaCantidad)
         End Select
         ' The next run is always computed but is shown only when automatic sync is active.
@@ -48,9 +48,9 @@ Public Class formPersonasSincronizacion
         Me.cbFrecuenciaTipo.Items.Clear()
         ' The combo lists days, hours and minutes. fTipoFrecuenciaTipo maps the chosen text back
         ' to a code.
-        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(3))
-        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(0))
-        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(1))
+        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(tDIA))
+        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(tHORA))
+        Me.cbFrecuenciaTipo.Items.Add(fMsgFrecuenciaTipo(tMIN))
 
         'parametros grabados, en los campos que btnGrabar y btnSincronizar leen
         chkAutomatico.Checked = oCfgSincro.sAutomaticoActivo = "S"
@@ -143,7 +143,7 @@ Public Class formPersonasSincronizacion
             End If
 
             ' This is only a warning and the save continues.
-            If cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(3) AndAlso Val(txtFrecuenciaCantidad.Text) > 1 Then
+            If cbFrecuenciaTipo.Text = fMsgFrecuenciaTipo(tDIA) AndAlso Val(txtFrecuenciaCantidad.Text) > 1 Then
                 MessageBox.Show("Atencion !!! por el tipo y canitdad de frecuencia elegidos habran dias que no se ejecute la sincronizacion", _
                                 "Sincro Personas", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
