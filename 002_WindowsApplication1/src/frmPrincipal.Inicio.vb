@@ -437,11 +437,11 @@ ControlModoAgente:
             lblFrecuencia.Text = "Frecuencia: " & oComunicacionCFG.FrecuenciaCantidad
             ' The codes are 0 for hours, 1 for minutes and 2 for seconds. Any other code leaves
             ' the unit off the label.
-            If oComunicacionCFG.FrecuenciaTipo = 1 Then
+            If oComunicacionCFG.FrecuenciaTipo = tMIN Then
                 lblFrecuencia.Text += " minutos"
-            ElseIf oComunicacionCFG.FrecuenciaTipo = 0 Then
+            ElseIf oComunicacionCFG.FrecuenciaTipo = tHORA Then
                 lblFrecuencia.Text += " horas"
-            ElseIf oComunicacionCFG.FrecuenciaTipo = 2 Then
+            ElseIf oComunicacionCFG.FrecuenciaTipo = tSEG Then
                 lblFrecuencia.Text += " segundos"
             End If
             If oComunicacionCFG.Automatico = True Then

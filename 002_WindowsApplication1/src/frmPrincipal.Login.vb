@@ -134,11 +134,11 @@ Partial Public Class frmPrincipal
                 lblFrecuencia.Text = "Frecuencia: " & CStr(oComunicacionCFG.FrecuenciaCantidad)
                 lblComProximaEjecucion.Text = "Proxima ejecucion: " & oComunicacionCFG.HoraEjecucion
 
-                If oComunicacionCFG.FrecuenciaTipo = 1 Then
+                If oComunicacionCFG.FrecuenciaTipo = tMIN Then
                     lblFrecuencia.Text += " minutos"
-                ElseIf oComunicacionCFG.FrecuenciaTipo = 0 Then
+                ElseIf oComunicacionCFG.FrecuenciaTipo = tHORA Then
                     lblFrecuencia.Text += " horas"
-                ElseIf oComunicacionCFG.FrecuenciaTipo = 2 Then
+                ElseIf oComunicacionCFG.FrecuenciaTipo = tSEG Then
                     lblFrecuencia.Text += " segundos"
                 End If
 
