@@ -94,7 +94,7 @@ Partial Public Class frmPrincipal
             panelProcesos.Visible = False
             panelMonitoreo.Visible = False
 
-            If oUsuarioLogueado.PermisoProcesos = 1 Then
+            If oUsuarioLogueado.PermisoProcesos = pVIEW Then
                 panelProcesos.Enabled = False
             Else
                 panelProcesos.Enabled = True
@@ -229,7 +229,7 @@ Partial Public Class frmPrincipal
         btnMMD.Enabled = True
         btnReportes.Enabled = True
 
-        If oUsuarioLogueado.PermisoProcesos = 0 Then
+        If oUsuarioLogueado.PermisoProcesos = pABM Then
             btnProcesar.Enabled = True
             btnLeerArchivo.Enabled = True
             btnMantenimiento.Enabled = True

@@ -9,7 +9,7 @@ Partial Public Class frmPrincipal
     Private Sub pMostrarPanel(ByVal oPanel As Panel, ByVal iPermiso As Integer)
         pOcultarPaneles()
         oPanel.Visible = True
-        oPanel.Enabled = iPermiso <> 1
+        oPanel.Enabled = iPermiso <> pVIEW
         lblGrabar.Visible = True
     End Sub
 
@@ -26,7 +26,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub btnMonitor_Click(sender As Object, e As EventArgs) Handles btnMonitor.Click
-        pMostrarPanel(panelMonitoreo, 0)
+        pMostrarPanel(panelMonitoreo, pABM)
     End Sub
 
     Private Sub btnSistemaUsuarios_Click(sender As Object, e As EventArgs) Handles btnSistemaUsuarios.Click

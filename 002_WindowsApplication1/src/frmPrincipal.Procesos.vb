@@ -270,7 +270,7 @@ jmp_lee_archivo:
         panelMonitoreo.Visible = False
 
         ' A permission value of 1 makes the panel read-only, and any other value enables it.
-        If oUsuarioLogueado.PermisoProcesos = 1 Then
+        If oUsuarioLogueado.PermisoProcesos = pVIEW Then
             panelProcesos.Enabled = False
         Else
             panelProcesos.Enabled = True

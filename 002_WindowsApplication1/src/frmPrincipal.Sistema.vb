@@ -300,7 +300,7 @@ Partial Public Class frmPrincipal
             panelMonitoreo.Visible = False
             lblGrabar.Visible = True
 
-            If oUsuarioLogueado.PermisoAsistenciaCfg = 1 Then
+            If oUsuarioLogueado.PermisoAsistenciaCfg = pVIEW Then
                 panelAsistenciaCFG.Enabled = False ' Solo acceso de lectura sobre configuracione de Asistencia.
             Else
                 panelAsistenciaCFG.Enabled = True
