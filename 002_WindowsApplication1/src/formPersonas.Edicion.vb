@@ -61,7 +61,7 @@ Partial Public Class formPersonas
         Try
             cmdRegistradores.Connection = oCNX
             cmdBorrar.Connection = oCNX
-            If oCNX.State = 0 Then
+            If oCNX.State = ConnectionState.Closed Then
                 oCNX.Open()
             End If
 
@@ -514,7 +514,7 @@ Partial Public Class formPersonas
             ' A failed open is ignored here; the first insert then fails and is reported as an
             ' invalid file.
             Try
-                If oCNX.State = 0 Then
+                If oCNX.State = ConnectionState.Closed Then
                     oCNX.Open()
                 End If
             Catch objError As Exception

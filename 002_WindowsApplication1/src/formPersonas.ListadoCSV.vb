@@ -225,7 +225,7 @@ Partial Public Class formPersonas
                 Try
                     ' State 0 is Closed. An already open shared connection is reused and is left
                     ' open afterwards.
-                    If oCNX.State = 0 Then oCNX.Open()
+                    If oCNX.State = ConnectionState.Closed Then oCNX.Open()
 
 
                     cmd.Connection = oCNX

@@ -108,7 +108,7 @@ jmp_lee_archivo:
                         Comando.Connection = oCNX
                         ' A State of 0 is ConnectionState.Closed, so the connection is opened
                         ' lazily before the first insert.
-                        If oCNX.State = 0 Then
+                        If oCNX.State = ConnectionState.Closed Then
                             oCNX.Open()
                         End If
 
