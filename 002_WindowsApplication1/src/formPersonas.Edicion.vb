@@ -13,7 +13,7 @@ Partial Public Class formPersonas
     Private Sub pEditarPersona()
 
         ' 2 marks an edit in progress; cancelling sets it back to 0.
-        oPersona.Operacion = 2
+        oPersona.Operacion = tEDIT
 
         ' Order matters: everything is disabled first, then only the edit controls the user's
         ' permissions allow are turned back on.
@@ -39,7 +39,7 @@ Partial Public Class formPersonas
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         pInhabilitarControles()
 
-        oPersona.Operacion = 0
+        oPersona.Operacion = tVIEW
 
     End Sub
 
@@ -607,7 +607,7 @@ Partial Public Class formPersonas
         pHabilitarControles()
         'esta linea va solo cuando creo la posibilidad de acceso directo al abm de personas
 
-        oPersona.Operacion = 0
+        oPersona.Operacion = tVIEW
 
 
         'detengo la cámara si es que esta activa

@@ -35,7 +35,7 @@ Partial Public Class formPersonas
         ' Operacion 0 means the form is not in edit mode, 1 a new person and 2 an edit. It goes
         ' back to 0 only at the end, so every early exit leaves the form editable for a
         ' correction.
-        If oPersona.Operacion = 0 Then
+        If oPersona.Operacion = tVIEW Then
             MessageBox.Show("Debe editar a la parsona para poder hacer modificaciones")
             Exit Sub
         End If
@@ -50,11 +50,11 @@ Partial Public Class formPersonas
             dtiFechaAlta.Select()
             Return
         End If
-        If Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = 1 Then
+        If Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = tNEW Then
             If MessageBox.Show("El campo 'Fecha de alta' tiene una antiguedad mayor a 3 meses. Esto quiere decir que el sistema va a procesar mas de 3 meses y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
-        ElseIf (Val(oPersona.FechaAlta) - Val(fechaAlta) > 0) And Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = 2 Then
+        ElseIf (Val(oPersona.FechaAlta) - Val(fechaAlta) > 0) And Val(fechaAlta) < Val(Format(Now.AddMonths(-3), "yyyyMMdd")) And oPersona.Operacion = tEDIT Then
             If MessageBox.Show("El campo 'Fecha de alta' es mas antigua que la fecha de alta original y es mas de 3 meses antigua que la fecha actual. Esto quiere decir que el sistema va a procesar mas de 3 meses de informacion y puede demorar mas de lo habitual. Desea continuar?", "Confirmacion Fecha de Alta", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.No Then
                 Exit Sub
             End If
@@ -187,7 +187,7 @@ Partial Public Class formPersonas
         ' The previous perfil and IDEnroll are kept here because oPersona may be overwritten with
         ' the new values further down, and the card command block compares against these. For a
         ' new person both stay 0, so no 'Baja tarjeta' command is ever queued for it.
-        If oPersona.Operacion = 2 Then
+        If oPersona.Operacion = tEDIT Then
             'tomar en cuenta las varaible viejas en cas de que haya un cambio de enroll o nivel de acceso
             nIdPerfilOLD = oPersona.idPerfil
             nIdEnrollOLD = oPersona.IDEnroll
@@ -292,7 +292,7 @@ Partial Public Class formPersonas
 
         bRecalcular = False
 
-        If oPersona.Operacion = 1 Then
+        If oPersona.Operacion = tNEW Then
             oAuditoria.Operacion = "Alta"
             oAuditoria.Antes = ""
             'Si es alta la hace y ademas hace una certificacion hacia los registradores
@@ -484,7 +484,7 @@ Partial Public Class formPersonas
             ' A new person is processed up to the last global processing date. For an edit the
             ' range ends at the date fBuscarFechaPrimerProceso returns for this person, or at the
             ' last global date when that is "sinProceso".
-            If oPersona.Operacion = 1 Then
+            If oPersona.Operacion = tNEW Then
                 sFecha = sFechaUltimoProceso
             Else
                 If sFechaPrimerProceso = "sinProceso" Then
@@ -675,7 +675,7 @@ Partial Public Class formPersonas
 
         ' Operacion goes back to 0 only after the recompute, which reads it. The list is then
         ' rebuilt with the current search and the person redisplayed.
-        oPersona.Operacion = 0
+        oPersona.Operacion = tVIEW
         CargarListaPersona(sComando, lvPersonas, False)
         pSeleccionarPersona(False)
         pInhabilitarControles()
