@@ -47,7 +47,7 @@ Partial Public Class formUsuarios
         ", EnvRpt: " & oUsuario.permisoEnvioReportes
 
         Select Case oUsuario.Operacion
-            Case 0
+            Case tVIEW
                 MessageBox.Show("No hay ningun usuario editado o para dar de alta", "Grabacion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
         End Select
@@ -97,7 +97,7 @@ Partial Public Class formUsuarios
         End If
 
         If txtClave.Text = "" Then
-            If oUsuario.Operacion = 1 Then
+            If oUsuario.Operacion = tNEW Then
                 If MessageBox.Show("No ha ingresado una clave para el usaurio, desea contiuar grabando de todas formas?.", "Confirmacion", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                     txtClave.Select()
                     Exit Sub
@@ -367,7 +367,7 @@ Partial Public Class formUsuarios
         ", AcRpt: " & oUsuario.PermisoAccesosReportes & _
         ", EnvRpt: " & oUsuario.permisoEnvioReportes
         Select Case oUsuario.Operacion
-            Case 1
+            Case tNEW
                 oAuditoria.Antes = ""
                 oAuditoria.Operacion = "Alta"
                 r = fAltaUsuario(oCNX, oUsuario)
@@ -450,7 +450,7 @@ Partial Public Class formUsuarios
         pSeleccionarUsuario(False)
         pMostrarUsuario()
 
-        oUsuario.Operacion = 0
+        oUsuario.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
 
@@ -572,7 +572,7 @@ Partial Public Class formUsuarios
         pInhabilitarControles()
         pHabilitarControles()
         pMostrarUsuario()
-        oUsuario.Operacion = 0
+        oUsuario.Operacion = tVIEW
     End Sub
 
     Private Sub btnSalir_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click

@@ -102,7 +102,7 @@ Partial Public Class formUsuarios
 
         ' Operacion is 1 for new, 2 for edit and 0 for none. The form sets it before the panels
         ' are enabled.
-        oUsuario.Operacion = 1 'Nuevo usuario
+        oUsuario.Operacion = tNEW 'Nuevo usuario
         ' The new user starts without the password of the user shown before it.
         oUsuario.Clave = ""
 
@@ -203,7 +203,7 @@ Partial Public Class formUsuarios
         pInhabilitarControles()
         pHabilitarControles()
         pMostrarUsuario()
-        oUsuario.Operacion = 0 'acepto la modificacion
+        oUsuario.Operacion = tVIEW 'acepto la modificacion
     End Sub
 
     Private Sub lvUsuarios_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvUsuarios.ColumnClick
@@ -264,7 +264,7 @@ Partial Public Class formUsuarios
         pMostrarUsuario()
 
         ' Changing the selection drops any pending new or edit and goes back to view mode.
-        oUsuario.Operacion = 0 'acepto la modificacion
+        oUsuario.Operacion = tVIEW 'acepto la modificacion
 
     End Sub
 
@@ -562,7 +562,7 @@ Partial Public Class formUsuarios
             Exit Sub
         End If
 
-        oUsuario.Operacion = 2 'Edicion
+        oUsuario.Operacion = tEDIT 'Edicion
         pInhabilitarControles()
         pHabilitarControlesEdicion()
 
