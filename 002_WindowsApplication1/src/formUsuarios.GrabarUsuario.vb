@@ -375,7 +375,7 @@ Partial Public Class formUsuarios
                     oUsuario.id = r
                 Else
                     Select Case r
-                        Case -8
+                        Case eLOGIN
                             MessageBox.Show("El usuario ingresado ya existe, selecciones otro codigo para ingreso al sistema.", "Alta de usuario", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             txtLogin.Select()
                             txtLogin.SelectAll()
@@ -393,7 +393,7 @@ Partial Public Class formUsuarios
                     MessageBox.Show("Se ha actualizado al usuario con exito.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     Select Case r
-                        Case -8
+                        Case eLOGIN
                             MessageBox.Show("No se actualizaron los datos del usuario por que el usuario (login) ingresado ya existe.", "Edicion de usuario", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             txtLogin.Select()
                             txtLogin.SelectAll()
