@@ -308,27 +308,27 @@ Partial Public Class formPersonas
                 oPersonaNueva.IDPersona = lPersonaID
                 bRecalcular = True
             Else
-                If lPersonaID = -2 Then
+                If lPersonaID = eApynom Then
                     MessageBox.Show("El nombre y apellido que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtApellido.Select()
                     Exit Sub
-                ElseIf lPersonaID = -3 Then
+                ElseIf lPersonaID = eTarjeta Then
                     MessageBox.Show("La tarjeta que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtTarjeta.Select()
                     Exit Sub
-                ElseIf lPersonaID = -4 Then
+                ElseIf lPersonaID = eIDEnroll Then
                     MessageBox.Show("El ID Fichadas que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtIDEnroll.Select()
                     Exit Sub
-                ElseIf lPersonaID = -5 Then
+                ElseIf lPersonaID = eNombreCorto Then
                     MessageBox.Show("El nombre corto que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtNombreCorto.Select()
                     Exit Sub
-                ElseIf lPersonaID = -10 Then
+                ElseIf lPersonaID = eLEGAJO Then
                     MessageBox.Show("El legajo que intenta dar de alta ya existe", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtLegajo.Select()
                     Exit Sub
-                ElseIf lPersonaID = -11 Then
+                ElseIf lPersonaID = eDESCONOCIDO Then
                     MessageBox.Show("No se puede hacer el alta debido a un error desconocido", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 Else
@@ -353,23 +353,23 @@ Partial Public Class formPersonas
                     bRecalcular = True
                 End If
             Else
-                If lPersonaID = -2 Then
+                If lPersonaID = eApynom Then
                     MessageBox.Show("El nombre y apellido existe para otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtApellido.Select()
                     Exit Sub
-                ElseIf lPersonaID = -3 Then
+                ElseIf lPersonaID = eTarjeta Then
                     MessageBox.Show("La tarjeta ingresada pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtTarjeta.Select()
                     Exit Sub
-                ElseIf lPersonaID = -4 Then
+                ElseIf lPersonaID = eIDEnroll Then
                     MessageBox.Show("El IDEnroll ingresado pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtIDEnroll.Select()
                     Exit Sub
-                ElseIf lPersonaID = -5 Then
+                ElseIf lPersonaID = eNombreCorto Then
                     MessageBox.Show("El nombre corto ingresado pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtNombreCorto.Select()
                     Exit Sub
-                ElseIf lPersonaID = -10 Then
+                ElseIf lPersonaID = eLEGAJO Then
                     MessageBox.Show("El legajo ingresado pertenece a otra persona", "Dato duplicado", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     txtLegajo.Select()
                     Exit Sub
