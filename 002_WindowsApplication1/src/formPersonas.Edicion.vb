@@ -283,7 +283,7 @@ Partial Public Class formPersonas
 
         ' A permission value of 0 grants access; any other value leaves the editing controls
         ' disabled.
-        If oUsuarioLogueado.PermisoPersonas = 0 Then
+        If oUsuarioLogueado.PermisoPersonas = pABM Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True
@@ -319,7 +319,7 @@ Partial Public Class formPersonas
     ''' </summary>
     Private Sub pHabilitarControles()
 
-        If oUsuarioLogueado.PermisoPersonas = 0 Then
+        If oUsuarioLogueado.PermisoPersonas = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
             btnImportar.Enabled = True
@@ -336,7 +336,7 @@ Partial Public Class formPersonas
         End If
 
         'y esto otro para que pueda subir huellas
-        If oUsuarioLogueado.PermisoUpload = 0 Then
+        If oUsuarioLogueado.PermisoUpload = pABM Then
             btnHuellas.Enabled = True
             btnSubirHuellas.Enabled = True  'subir huellas de la bd a lector 
             btnBorrarHuellas.Enabled = True 'borrar huella en el lector
@@ -345,7 +345,7 @@ Partial Public Class formPersonas
 
         ' The else branch is needed because listing buttons may have been left enabled by an
         ' earlier call.
-        If oUsuarioLogueado.PermisoPersonasListados = 0 Then
+        If oUsuarioLogueado.PermisoPersonasListados = pABM Then
             btnListado.Enabled = True
             btnListadoCSV.Enabled = True
         Else
@@ -463,7 +463,7 @@ Partial Public Class formPersonas
     End Sub
 
     Private Sub lvPersonas_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvPersonas.MouseDoubleClick
-        If oUsuarioLogueado.PermisoPersonas = 0 Then pEditarPersona()
+        If oUsuarioLogueado.PermisoPersonas = pABM Then pEditarPersona()
     End Sub
 
 

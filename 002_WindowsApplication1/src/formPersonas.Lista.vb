@@ -369,7 +369,7 @@ Partial Public Class formPersonas
         End If
     End Sub
     Private Sub lvPersonas_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvPersonas.DoubleClick
-        If oUsuarioLogueado.PermisoPersonas = 0 Then pEditarPersona()
+        If oUsuarioLogueado.PermisoPersonas = pABM Then pEditarPersona()
     End Sub
     Private Sub MarcarTodasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarcarTodasToolStripMenuItem.Click
         For i As Integer = 0 To lvPersonas.Items.Count - 1
