@@ -71,8 +71,8 @@ Partial Public Class formPersonas
         Dim valor(6917) As Integer
         ' Pinning keeps valor at a fixed address, so pinned_array stays valid for every
         ' SetEnrollData1 call in this method even if the garbage collector runs in between.
-        Dim foo_handle As GCHandle = GCHandle.Alloc(valor, GCHandleType.Pinned)
-        Dim pinned_array As IntPtr = foo_handle.AddrOfPinnedObject()
+        Dim pinned_handle As GCHandle = GCHandle.Alloc(valor, GCHandleType.Pinned)
+        Dim pinned_array As IntPtr = pinned_handle.AddrOfPinnedObject()
         ' values has 356 Integer slots (0 to 355). Finger templates fill slots 0 to 353. It is
         ' wrapped in a VariantWrapper for each upFPClock.SetEnrollData call, including the user
         ' and card calls.
@@ -112,7 +112,7 @@ Partial Public Class formPersonas
             MessageBox.Show(ex.Message)
             If sw IsNot Nothing Then sw.Close()
             If swinfo IsNot Nothing Then swinfo.Close()
-            foo_handle.Free()
+            pinned_handle.Free()
             Me.Cursor = Cursors.Default
             Exit Sub
         End Try
@@ -127,9 +127,9 @@ Partial Public Class formPersonas
         msg = ""
         bResult = True
 
-        If lvPersonas.CheckedItems.Count = 0 Then MessageBox.Show("No ha seleccionado ninguna persona para subir huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : foo_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
+        If lvPersonas.CheckedItems.Count = 0 Then MessageBox.Show("No ha seleccionado ninguna persona para subir huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : pinned_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
         ' Clocks are only required when the pen-drive option is off.
-        If lvRegistradores.CheckedItems.Count = 0 And chkPenDrive.Checked = False Then MessageBox.Show("No ha seleccionado ningun registrador a donde subir las huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : foo_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
+        If lvRegistradores.CheckedItems.Count = 0 And chkPenDrive.Checked = False Then MessageBox.Show("No ha seleccionado ningun registrador a donde subir las huellas.", "Subir huellas a los registradores", MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : sw.Close() : swinfo.Close() : pinned_handle.Free() : Me.Cursor = Cursors.Default : Exit Sub
 
         If chkPenDrive.Checked = False Then
             ' This is the progress share for each person on each clock, rounded to a whole number.
@@ -1101,7 +1101,7 @@ fin:
         ' Closing flushes both log files so they can be opened as soon as lblLog is shown.
         sw.Close()
         swinfo.Close()
-        foo_handle.Free()
+        pinned_handle.Free()
         lblLog.Visible = True
         pgProgreso.Value = 100
         Me.Cursor = Cursors.Default
