@@ -56,7 +56,7 @@ Partial Public Class formPersonas
         Dim lng As Long, i As Integer, incrementoProgreso As Integer, u As Integer
         Dim x As Integer, per As Integer, ili() As Byte, largo As Integer, borrar As Boolean
         Dim Legajo As String, Numero As Integer, log As StreamWriter
-        Dim puerto As Integer, mNum As Integer, babel As Integer, clave As Integer, TCP As Integer
+        Dim puerto As Integer, mNum As Integer, velocidad As Integer, clave As Integer, TCP As Integer
         Dim conexion As Boolean, idapp As Integer, registrador As String
         objZK.BASE64 = 1
         lblLog.Visible = False
@@ -93,7 +93,7 @@ Partial Public Class formPersonas
 
                 mNum = oRegistrador.Numero
                 puerto = fNumeroPuerto(oRegistrador.serie)
-                babel = oRegistrador.Velocidad
+                velocidad = oRegistrador.Velocidad
                 TCP = oRegistrador.TCP
                 clave = oRegistrador.Clave
                 conexion = False
@@ -107,7 +107,7 @@ Partial Public Class formPersonas
 
                     conexion = False
                     If oRegistrador.TipoComunicacion = tSERIE Then
-                        conexion = objZK.Connect_Com(puerto, mNum, babel)    'conecto por puerto serie
+                        conexion = objZK.Connect_Com(puerto, mNum, velocidad)    'conecto por puerto serie
                     ElseIf oRegistrador.TipoComunicacion = tETH Then
                         conexion = objZK.Connect_Net(oRegistrador.IP, TCP)   'conecto por red
                     Else
