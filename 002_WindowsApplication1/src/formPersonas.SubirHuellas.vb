@@ -293,10 +293,10 @@ Partial Public Class formPersonas
                     Next
 
                     ' This trims the buffer to the bytes actually used. When no record was added,
-                    ' iPosUser is 0, so Deso is empty and a zero-length user.dat is written.
-                    Dim Deso(iPosUser - 1) As Byte
-                    Array.Copy(aDataUser, Deso, iPosUser)
-                    File.WriteAllBytes(sfdUser.FileName, Deso)
+                    ' iPosUser is 0, so aUserDat is empty and a zero-length user.dat is written.
+                    Dim aUserDat(iPosUser - 1) As Byte
+                    Array.Copy(aDataUser, aUserDat, iPosUser)
+                    File.WriteAllBytes(sfdUser.FileName, aUserDat)
                     sw.WriteLine()
                     swinfo.WriteLine()
                     sw.WriteLine(" >> Archivo usuarios " & sfdUser.FileName & " = OK")
