@@ -31,7 +31,7 @@ Public Class FormAccesosAccesos
     End Sub
     Public Sub pCancelarAcceso()
         ' Operacion 0 means nothing is being edited; pNuevoAcceso sets 1 and pEditarAcceso sets 2.
-        oAcceso.Operacion = 0
+        oAcceso.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarAcceso(True)
@@ -134,7 +134,7 @@ Public Class FormAccesosAccesos
         btnNuevo.Enabled = False
         ' idAcceso here is a placeholder; the insert does not send it, and the real id is read
         ' back after the insert.
-        oAcceso.Operacion = 1
+        oAcceso.Operacion = tNEW
         oAcceso.idAcceso = 1
         oAcceso.ListaRegistradores.Clear()
         pLimpiarControles()
@@ -160,7 +160,7 @@ Public Class FormAccesosAccesos
         bGrabar = False
 
         ' Operacion 2 takes the update path; any other nonzero value takes the insert path.
-        If oAcceso.Operacion = 0 Then
+        If oAcceso.Operacion = tVIEW Then
             MessageBox.Show("No ha editado ningun acceso", "Inoformacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -203,7 +203,7 @@ Public Class FormAccesosAccesos
         For iRow = 0 To lvSeleccionados.Items.Count - 1
             oAuditoria.Despues += lvSeleccionados.Items(iRow).Text + ";"
         Next
-        If oAcceso.Operacion = 2 Then
+        If oAcceso.Operacion = tEDIT Then
             oAuditoria.Operacion = "Edicion"
             oCMD.CommandText = "update accesosaccesos set  acc_codigo = ?, acc_descripcion = ? where idacceso = " + CStr(oAcceso.idAcceso)
             ' OLE DB binds ? placeholders by position, not by name, so these must be added in the
@@ -289,7 +289,7 @@ Public Class FormAccesosAccesos
         End If
         pInhabilitarControles()
         pHabilitarControles()
-        oAcceso.Operacion = 0
+        oAcceso.Operacion = tVIEW
     End Sub
     Private Sub pBorrarAcceso()
         Dim iIndex As Integer
@@ -377,12 +377,12 @@ Public Class FormAccesosAccesos
         If lvAccesos.Items.Count > 0 Then
             pMostrarAcceso()
         End If
-        oAcceso.Operacion = 0
+        oAcceso.Operacion = tVIEW
     End Sub
     Private Sub pEditarAcceso()
         pInhabilitarControles()
         pHabilitarControlesEdicion()
-        oAcceso.Operacion = 2
+        oAcceso.Operacion = tEDIT
         ' Resetting here means only changes made after entering edit mode count toward the audit.
         oAcceso.Cambio = False
     End Sub
@@ -477,7 +477,7 @@ Public Class FormAccesosAccesos
 
     Private Sub lvAccesos_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvAccesos.SelectedIndexChanged
         ' Moving to another row abandons any pending new or edit without saving it.
-        oAcceso.Operacion = 0
+        oAcceso.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarAcceso(True)

@@ -188,7 +188,7 @@ Public Class FormAccesosHorarios
         pInicializarControles()
         ' pGrabarHorarioAccesos treats 1 as an insert and every other value as an update. 0 marks
         ' no pending operation.
-        oHorarioAccesos.Operacion = 1
+        oHorarioAccesos.Operacion = tNEW
         Me.txtCodigo.Select()
 
     End Sub
@@ -256,7 +256,7 @@ Public Class FormAccesosHorarios
         pHabilitarControles()
         pSeleccionarHorarioAccesos(True)
         pMostrarHorarioAccesos()
-        General.oHorarioAccesos.Operacion = 0
+        General.oHorarioAccesos.Operacion = tVIEW
 
     End Sub
 
@@ -270,7 +270,7 @@ Public Class FormAccesosHorarios
     ''' </summary>
     Private Sub pEditarHorarioAccesos()
 
-        General.oHorarioAccesos.Operacion = 2
+        General.oHorarioAccesos.Operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         General.oHorarioAccesos.Cambio = False
@@ -382,7 +382,7 @@ Public Class FormAccesosHorarios
                 MessageBox.Show("Se ha borrado correctamente el horario", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
-            General.oHorarioAccesos.Operacion = 0
+            General.oHorarioAccesos.Operacion = tVIEW
 
             General.pCargarListaHorariosAccesos("select * from accesoshorarios order by horacc_descripcion", Me.lvHorarios)
 
@@ -463,7 +463,7 @@ Public Class FormAccesosHorarios
         oAuditoria.Despues = "Des: " & oHorarioAccesos.Descripcion & ", Cod: " & oHorarioAccesos.Codigo & ", De: " & Funciones.fHoraIntStr(oHorarioAccesos.HoraDesde) & ", A: " & Funciones.fHoraIntStr(oHorarioAccesos.HoraHasta) & ", Lu: " & oHorarioAccesos.Lunes & ", Ma: " & oHorarioAccesos.Martes & ", Mi: " & oHorarioAccesos.Miercoles & ", Ju: " & oHorarioAccesos.Jueves & ", VI: " & oHorarioAccesos.Viernes & ", Sa: " & oHorarioAccesos.Sabado & ", Do: " & oHorarioAccesos.Domingo
         'Aqui vamos a dar de alta o actualizar el registro de acuerdo a la operacion que venimos haciendo con los datos.
 
-        If General.oHorarioAccesos.Operacion = 1 Then 'Alta
+        If General.oHorarioAccesos.Operacion = tNEW Then 'Alta
             oAuditoria.Operacion = "Alta"
             ' An insert has no previous state, so the "before" audit text is cleared.
             oAuditoria.Antes = ""
@@ -522,7 +522,7 @@ Public Class FormAccesosHorarios
         ' and focus no longer points at the saved row.
         pSeleccionarHorarioAccesos(False)
         pMostrarHorarioAccesos()
-        General.oHorarioAccesos.Operacion = 0
+        General.oHorarioAccesos.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
     End Sub
@@ -560,7 +560,7 @@ Public Class FormAccesosHorarios
     ''' in the fields are lost.
     ''' </summary>
     Private Sub lvHorarios_MouseClick(sender As Object, e As MouseEventArgs) Handles lvHorarios.MouseClick
-        General.oHorarioAccesos.Operacion = 0
+        General.oHorarioAccesos.Operacion = tVIEW
         pSeleccionarHorarioAccesos(True)
         pMostrarHorarioAccesos()
         pInhabilitarControles()

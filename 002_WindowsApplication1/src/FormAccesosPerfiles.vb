@@ -38,7 +38,7 @@ Public Class FormAccesosPerfiles
     End Sub
 
     Public Sub pCancelarPerfil()
-        oPerfilAcceso.Operacion = 0
+        oPerfilAcceso.Operacion = tVIEW
 
         pInhabilitarControles()
         pHabilitarControles()
@@ -132,7 +132,7 @@ Public Class FormAccesosPerfiles
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         btnNuevo.Enabled = False
-        oPerfilAcceso.Operacion = 1
+        oPerfilAcceso.Operacion = tNEW
         ' -1 marks a profile that is not stored yet. pGrabarPerfil replaces it with the id read
         ' back after the insert.
         oPerfilAcceso.idPerfil = -1
@@ -226,7 +226,7 @@ Public Class FormAccesosPerfiles
     Private Sub lvPerfiles_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvPerfiles.SelectedIndexChanged
         ' Any selection change leaves edit mode and reloads the selected profile from the
         ' database.
-        oPerfilAcceso.Operacion = 0
+        oPerfilAcceso.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
         pSeleccionarPerfil(True)
@@ -249,7 +249,7 @@ Public Class FormAccesosPerfiles
         Dim oD As cPerfilAccesoDetalle
 
 
-        If oPerfilAcceso.Operacion = 0 Then
+        If oPerfilAcceso.Operacion = tVIEW Then
             MessageBox.Show("No ha editado ningun Perfil de Acceso", "Inoformacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
@@ -306,7 +306,7 @@ Public Class FormAccesosPerfiles
         ' Operacion 0 means nothing is being edited and was rejected above. Operacion 2 means an
         ' existing profile is being edited. Any other value, such as the 1 set by pNuevoPerfil, is
         ' saved as a new profile.
-        If (oPerfilAcceso.Operacion = 2) Then ' EDITANDO
+        If (oPerfilAcceso.Operacion = tEDIT) Then ' EDITANDO
             auditoria.Operacion = "Edicion"
             ' Apostrophes are doubled so that a description containing one still forms a valid SQL
             ' string literal.
@@ -393,7 +393,7 @@ Public Class FormAccesosPerfiles
 
         pInhabilitarControles()
         pHabilitarControles()
-        oPerfilAcceso.Operacion = 0
+        oPerfilAcceso.Operacion = tVIEW
 
     End Sub
 
@@ -543,7 +543,7 @@ Public Class FormAccesosPerfiles
         pCargarListaPerfilesAccesos("select * from accesosperfiles order by per_descripcion", lvPerfiles)
         pSeleccionarPerfil(True)
         If lvPerfiles.Items.Count > 0 Then pMostrarPerfil()
-        oPerfilAcceso.Operacion = 0
+        oPerfilAcceso.Operacion = tVIEW
     End Sub
 
     Private Sub btnBorrar_Click(sender As Object, e As EventArgs) Handles btnBorrar.Click
@@ -604,7 +604,7 @@ Public Class FormAccesosPerfiles
         pInhabilitarControles()
         pHabilitarControlesEdicion()
 
-        oPerfilAcceso.Operacion = 2
+        oPerfilAcceso.Operacion = tEDIT
         ' Cambio is cleared after the profile was shown, so the text change from loading the
         ' description does not count as an edit.
         oPerfilAcceso.Cambio = False

@@ -150,7 +150,7 @@ Public Class FormEstaciones
     Public Sub pNuevaEstacion()
         ' Operacion 1 is a new station, 2 an edit, and 0 no pending change. pGrabarEstacion
         ' branches on these values.
-        General.oEstacion.Operacion = 1
+        General.oEstacion.Operacion = tNEW
         General.oEstacion.IDEstacion = -1
         pInhabilitarControles()
         pHabilitarControlesEdicion()
@@ -165,7 +165,7 @@ Public Class FormEstaciones
         pEditarEstacion()
     End Sub
     Private Sub pEditarEstacion()
-        General.oEstacion.Operacion = 2
+        General.oEstacion.Operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         ' An edit starts with no recorded change.
@@ -177,7 +177,7 @@ Public Class FormEstaciones
         pInhabilitarControles()
         pHabilitarControles()
         ' Choosing another station drops any pending new or edit operation.
-        General.oEstacion.Operacion = 0
+        General.oEstacion.Operacion = tVIEW
         pMostrarEstacion()
     End Sub
 
@@ -220,7 +220,7 @@ Public Class FormEstaciones
         oEstacion.Descripcion = txtDescripcion.Text
         oAudit.Despues = "id: " & oEstacion.IDEstacion & "; Desc: " & oEstacion.Descripcion
 
-        If oEstacion.Operacion = 1 Then    'alta
+        If oEstacion.Operacion = tNEW Then    'alta
             oAudit.Operacion = "Alta"
             oAudit.Antes = ""
             ID = General.fAltaEstacion(General.oCNX, oEstacion)
@@ -233,7 +233,7 @@ Public Class FormEstaciones
                     MessageBox.Show("error desconocido")
                 End If
             End If
-        ElseIf oEstacion.Operacion = 2 Then 'edicion
+        ElseIf oEstacion.Operacion = tEDIT Then 'edicion
             oAudit.Operacion = "Edicion"
             ID = General.fEditarEstacion(General.oCNX, oEstacion)
             If ID <> 0 Then
@@ -376,7 +376,7 @@ Public Class FormEstaciones
                 MessageBox.Show("Se ha borrado correctamente la estacion", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
-            oEstacion.Operacion = 0
+            oEstacion.Operacion = tVIEW
             Call General.pCargarEstaciones("select * from estaciones order by est_descripcion", lvEstaciones)
             ' The last deleted ID is no longer in the list, so this falls back to the first row.
             pSeleccionarEstacion(False)  'para que me posicione al principio
@@ -460,11 +460,11 @@ Public Class FormEstaciones
         pHabilitarControles()
         lvEstaciones.Select()
         ' Only a new entry cleared the fields, so only then is the focused station shown again.
-        If General.oEstacion.Operacion = 1 Then
+        If General.oEstacion.Operacion = tNEW Then
             pSeleccionarEstacion(True)
             pMostrarEstacion()
         End If
-        General.oEstacion.Operacion = 0
+        General.oEstacion.Operacion = tVIEW
     End Sub
 
     Private Sub tsmSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmSalir.Click

@@ -11,7 +11,7 @@ Public Class cAcceso
         Me.Descripcion = ""
         Me.Codigo = ""
         ' Operacion is a String, so this stores "0"; the registrador list is always new and empty.
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
         Me.Cambio = False
         Me.ListaRegistradores = New List(Of cRegistrador)
     End Sub

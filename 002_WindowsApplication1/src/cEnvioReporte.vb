@@ -27,7 +27,7 @@ Public Class cEnvioReporte
     ''' -1 and 9999 mark values not yet chosen; all weekday flags start False.
     ''' </summary>
     Sub inicializarEnvio()
-        Me.operacion = 0
+        Me.operacion = tVIEW
         Me.cambio = False
         Me.idEnvio = -1
         Me.mesAnterior = False

@@ -26,7 +26,7 @@ Public Class cFeriado
         Me.Descripcion = ""
         Me.PagaHsNormales = "N"
         Me.PagaHsFeriado = "S"
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
         Me.Cambio = False
         Me.CruzaDia = "S"
         Me.hFeriado = 0 'horas que paga el feriado

@@ -60,7 +60,7 @@ Public Class cJornada
         Me.PausaE = -9999
         Me.PausaS = -9999
         Me.PausaTiempo = 0
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
     End Sub
     ''' <summary>
     ''' Same resets as Inicializar, but ID, IDHorario and Operacion are kept, so the row stays tied

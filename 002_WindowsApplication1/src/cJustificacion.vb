@@ -19,7 +19,7 @@ Public Class cJustificacion
         Me.ExpoHoras = ""
         Me.ExpoVeces = ""
         Me.PagaHoras = ""
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
         Me.Premio = 0
     End Sub
 End Class

@@ -24,7 +24,7 @@ Public Class cNotificacion
         Registrador = -1
         ' Operacion is a String, so this stores "0". Activa is not set here and keeps its current
         ' value.
-        Operacion = 0
+        Operacion = tVIEW
         Cambio = False
         Rtte = ""
         Dtno = ""

@@ -36,7 +36,7 @@ Public Class cNovedad
         Me.FeriadoPagaNormales = "N"
         Me.FeriadoPagaExtras = "N"
         Me.FeriadoCruzaDia = "N"
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
         Me.Cambio = False
 
         Me.LegajosAnteriores = ""

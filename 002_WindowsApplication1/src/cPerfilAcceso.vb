@@ -28,6 +28,6 @@ Public Class cPerfilAcceso
         Me.Descripcion = ""
         Me.ListaDetalle = New List(Of cPerfilAccesoDetalle)
         Me.Cambio = False
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
     End Sub
 End Class

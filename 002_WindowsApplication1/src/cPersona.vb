@@ -83,7 +83,7 @@ Public Class persona
         Me.PrimeraUltima = "N"
         Me.SabadoIngles = "N"
         Me.idPerfil = -1
-        Me.Operacion = 0
+        Me.Operacion = tVIEW
         Me.Cambio = False
         Me.CambioFoto = False
         Me.Destino = -1

@@ -200,7 +200,7 @@ Public Class formCategoria
         pHabilitarControlesEdicion()
         ' Operacion 2 means edit, 1 means new, and 0 means browse. pGrabarCategoria treats
         ' anything other than 1 as an edit.
-        oCategoria.Operacion = 2
+        oCategoria.Operacion = tEDIT
     End Sub
     Public Sub pNuevaCategoria()
 
@@ -221,7 +221,7 @@ Public Class formCategoria
         ' Blanked after the display call, which would otherwise show the -1 placeholder.
         txtID.Text = ""
 
-        oCategoria.Operacion = 1
+        oCategoria.Operacion = tNEW
     End Sub
     Private Sub pBorrarCategoria()
 
@@ -286,7 +286,7 @@ Public Class formCategoria
             End Try
         End If
 
-        oCategoria.Operacion = 0
+        oCategoria.Operacion = tVIEW
         ' The list is only reloaded if it still holds rows. Operacion goes back to browse either
         ' way.
         If lvCategorias.Items.Count > 0 Then
@@ -335,7 +335,7 @@ Public Class formCategoria
         pSeleccionarCategoria(True)
         pMostrarCategoria()
 
-        oCategoria.Operacion = 0
+        oCategoria.Operacion = tVIEW
     End Sub
     Private Sub btnBuscar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuscar.Click
         Dim s As String
@@ -404,7 +404,7 @@ Public Class formCategoria
 
         pInhabilitarControles()
         pHabilitarControles()
-        oCategoria.Operacion = 0
+        oCategoria.Operacion = tVIEW
         pSeleccionarCategoria(True)
         pMostrarCategoria()
 
@@ -422,7 +422,7 @@ Public Class formCategoria
             oAuditoria.Usuario = oUsuarioLogueado.id
             oAuditoria.Fecha = Now
             oAuditoria.Funcion = "Categorias"
-            If oCategoria.Operacion = 2 Then
+            If oCategoria.Operacion = tEDIT Then
                 oAuditoria.Antes = "Des: " & oCategoria.Descripcion & _
                 ", SAnt " & oCategoria.ControlAnticipado & _
                 ", Aus: " & oCategoria.ControlAusencia & _
@@ -482,7 +482,7 @@ Public Class formCategoria
         ' Starts as "Alta" and is replaced with "Edicion" in the else branch. So every Operacion
         ' other than 1 is audited as an edit.
         oAuditoria.Operacion = "Alta"
-        If oCategoria.Operacion = 1 Then
+        If oCategoria.Operacion = tNEW Then
             Retorno = fAltaCategoria(oCNX, oCategoria)
             If Retorno = 0 Then
                 MessageBox.Show("Se realizo el alta con exito", "Alta de categoria", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -509,7 +509,7 @@ Public Class formCategoria
         ' Both 0 and -11 return to browse mode. Only 0 reloads the list and writes the audit, so
         ' failed saves leave no audit row.
         If Retorno = 0 Or Retorno = -11 Then
-            oCategoria.Operacion = 0 ' por default en modo consulta
+            oCategoria.Operacion = tVIEW ' por default en modo consulta
         End If
 
         If Retorno = 0 Then

@@ -92,7 +92,7 @@ Public Class formFeriados
     End Sub
     Private Sub lvFeriados_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvFeriados.SelectedIndexChanged
         pInhabilitarControles()
-        oFeriado.Operacion = 0
+        oFeriado.Operacion = tVIEW
         pSeleccionarFeriado(True)
         pHabilitarControles()
         pMostrarFeriado()
@@ -137,7 +137,7 @@ Public Class formFeriados
         Auditoria.Despues = "Des: " & oFeriado.Descripcion & ", Fec: " & oFeriado.Fecha & _
         ", PExt: " & oFeriado.PagaHsFeriado & ", PNor: " & oFeriado.PagaHsNormales & _
         ", CD: " & oFeriado.CruzaDia
-        If oFeriado.Operacion = 1 Then
+        If oFeriado.Operacion = tNEW Then
             Auditoria.Operacion = "Alta"
             Auditoria.Antes = ""
             iReturn = fAltaFeriado(oCNX, oFeriado)
@@ -156,7 +156,7 @@ Public Class formFeriados
                     MessageBox.Show("desconocido")
                 End If
             End If
-        ElseIf oFeriado.Operacion = 2 Then
+        ElseIf oFeriado.Operacion = tEDIT Then
             Auditoria.Operacion = "Edicion"
             iReturn = fEditarferiado(oCNX, oFeriado)
             If iReturn = 0 Then
@@ -181,7 +181,7 @@ Public Class formFeriados
             pHabilitarControles()
             pMostrarFeriado()
         End If
-        oFeriado.Operacion = 0
+        oFeriado.Operacion = tVIEW
     End Sub
     Public Sub pHabilitarControlesEdicion()
         If oUsuarioLogueado.PermisoFeriados = 0 Then
@@ -244,7 +244,7 @@ Public Class formFeriados
         pNuevoFeriado()
     End Sub
     Private Sub pNuevoFeriado()
-        oFeriado.Operacion = 1
+        oFeriado.Operacion = tNEW
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         pLimpiarControles()
@@ -334,7 +334,7 @@ Public Class formFeriados
             Else
                 MessageBox.Show("Se ha borrado correctamente el feriado", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            oFeriado.Operacion = 0
+            oFeriado.Operacion = tVIEW
             pCargarFeriados("select * from feriados order by fer_fechastr", lvFeriados)
             pSeleccionarFeriado(True)
             If lvFeriados.Items.Count > 0 Then
@@ -356,7 +356,7 @@ Public Class formFeriados
     Private Sub pEditarFeriado()
         pInhabilitarControles()
         pHabilitarControlesEdicion()
-        oFeriado.Operacion = 2
+        oFeriado.Operacion = tEDIT
     End Sub
     Private Sub BorrarFeriadoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles tsmBorrar.Click
         pBorrarFeriado()
@@ -377,11 +377,11 @@ Public Class formFeriados
         pInhabilitarControles()
         pHabilitarControles()
         Me.lvFeriados.Select()
-        If oFeriado.Operacion = 1 Then
+        If oFeriado.Operacion = tNEW Then
             pSeleccionarFeriado(True)
             pMostrarFeriado()
         End If
-        oFeriado.Operacion = 0
+        oFeriado.Operacion = tVIEW
     End Sub
     Private Sub btnSalir_Click_1(sender As Object, e As EventArgs) Handles btnSalir.Click
         Me.Close()

@@ -301,7 +301,7 @@ Public Class formGrupos
 
     Private Sub pNuevoGrupo()
         ' Operacion: 1 for a new group, 2 for an edit, 0 when idle.
-        oGrupo.Operacion = 1
+        oGrupo.Operacion = tNEW
         txtID.Text = ""
         txtCodigo.Text = ""
         txtDescripcion.Text = ""
@@ -393,7 +393,7 @@ Public Class formGrupos
     Private Sub pEditarGrupo()
         Call pInHabilitarControles()
         Call pHabilitarControlesEdicion()
-        oGrupo.Operacion = 2
+        oGrupo.Operacion = tEDIT
     End Sub
 
     Private Sub lvGrupos_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvGrupos.MouseDoubleClick
@@ -462,7 +462,7 @@ Public Class formGrupos
             oAuditoria.Usuario = oUsuarioLogueado.id
             oAuditoria.Fecha = Now
             oAuditoria.Funcion = "Grupos"
-            If oGrupo.Operacion = 2 Then
+            If oGrupo.Operacion = tEDIT Then
                 oAuditoria.Antes = "Agrupacion: " & cbAgrupaciones.Text & ". Grupo: " & oGrupo.Codigo & ", " & oGrupo.Descripcion
             End If
 
@@ -509,7 +509,7 @@ Public Class formGrupos
 
         ' Operacion 1 means a new group. Any other value, including 0, takes the edit branch
         ' below.
-        If oGrupo.Operacion = 1 Then 'Alta de grupo
+        If oGrupo.Operacion = tNEW Then 'Alta de grupo
             oAuditoria.Operacion = "Alta"
             If cbAgrupaciones.Text = General.oSistemaCFG.Agrupacion1 Then
                 dbCmd.CommandText = "select * from agrupacion1 where agrup1_codigo = ?"
@@ -635,7 +635,7 @@ Public Class formGrupos
                         dbReader.Close()
                     End If
                 End If
-                If bGraba Then oGrupo.Operacion = 0
+                If bGraba Then oGrupo.Operacion = tVIEW
             End If
         Else 'Edicion de grupo
             oAuditoria.Operacion = "Edicion"
@@ -732,7 +732,7 @@ Public Class formGrupos
                         MessageBox.Show("Se han actualizado los datos del grupo con exito", "Edicion de grupo", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     End If
                 End If
-                oGrupo.Operacion = 0
+                oGrupo.Operacion = tVIEW
             End If
         End If
         If oSistemaCFG.SincronizarAtt Then
@@ -784,7 +784,7 @@ Public Class formGrupos
     ''' Restores the text boxes from the focused row and returns to browse mode.
     ''' </summary>
     Sub pCancelarGrupo()
-        oGrupo.Operacion = 0
+        oGrupo.Operacion = tVIEW
         Call pSeleccionarGrupo(True)
         pMostrarGrupo()
         pInHabilitarControles()
@@ -926,7 +926,7 @@ Public Class formGrupos
             End Try
         End If
         cnxBaseATT.Close()
-        oGrupo.Operacion = 0
+        oGrupo.Operacion = tVIEW
         Call General.pCargarListaGrupos(Me.fComandoBusqueda(), lvGrupos)
         Call pInHabilitarControles()
         Call pHabilitarControles()

@@ -124,7 +124,7 @@ Public Class formJustificaciones
 
         ' Operacion is 0 when idle, 1 when adding and 2 when editing. pGrabarJustificacion treats
         ' any value other than 1 as an edit.
-        oJustificacion.Operacion = 2
+        oJustificacion.Operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         ' Cambio is reset after the controls change state, so only user edits made from here on
@@ -227,7 +227,7 @@ Public Class formJustificaciones
             Else
                 MessageBox.Show("Se ha borrado correctamente la justificacion", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
-            oJustificacion.Operacion = 0
+            oJustificacion.Operacion = tVIEW
             pCargarJustificaciones("select * from justificaciones  order by jus_descripcion", lvJustificaciones)
             Call pSeleccionarJustificacion(True)
             ' After deleting the last row there is nothing to show, so the fields keep their
@@ -245,7 +245,7 @@ Public Class formJustificaciones
         ' The fields are cleared after they are enabled. Clearing them raises the change events,
         ' which set Cambio.
         pInicializarControles()
-        oJustificacion.Operacion = 1
+        oJustificacion.Operacion = tNEW
         txtCodigo.Select()
 
     End Sub
@@ -392,7 +392,7 @@ Public Class formJustificaciones
         End If
         oAuditoria.Despues = "Des: " & oJustificacion.Descripcion & ", Cod: " & oJustificacion.Codigo & ", ExpH: " & oJustificacion.ExpoHoras & ", ExpV: " & oJustificacion.ExpoVeces & ", PHo: " & oJustificacion.PagaHoras & ", Pre: " & oJustificacion.Premio
 
-        If oJustificacion.Operacion = 1 Then
+        If oJustificacion.Operacion = tNEW Then
             oAuditoria.Operacion = "Alta"
             ' A new record has no prior state, so the before-image is cleared.
             oAuditoria.Antes = ""
@@ -446,7 +446,7 @@ Public Class formJustificaciones
         Call pSeleccionarJustificacion(False)
         Call pMostrarJustificacion()
 
-        oJustificacion.Operacion = 0
+        oJustificacion.Operacion = tVIEW
         pInhabilitarControles()
         pHabilitarControles()
 
@@ -461,7 +461,7 @@ Public Class formJustificaciones
         pHabilitarControles()
         Call pSeleccionarJustificacion(True)
         Call pMostrarJustificacion()
-        oJustificacion.Operacion = 0
+        oJustificacion.Operacion = tVIEW
     End Sub
     Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         pBorrarJustificacion()
@@ -497,7 +497,7 @@ Public Class formJustificaciones
     End Sub
 
     Private Sub lvJustificaciones_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvJustificaciones.MouseClick
-        oJustificacion.Operacion = 0
+        oJustificacion.Operacion = tVIEW
         Call pSeleccionarJustificacion(True)
         Call pMostrarJustificacion()
         pInhabilitarControles()
@@ -690,7 +690,7 @@ Public Class formJustificaciones
     ''' drops any unsaved edits.
     ''' </summary>
     Private Sub lvJustificaciones_ItemSelectionChanged(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles lvJustificaciones.ItemSelectionChanged
-        oJustificacion.Operacion = 0
+        oJustificacion.Operacion = tVIEW
         pSeleccionarJustificacion(True)
         pMostrarJustificacion()
         pInhabilitarControles()

@@ -319,7 +319,7 @@ Public Class formNovedades
                 MessageBox.Show("Se ha borrado correctamente la novedad", "Baja exitosa", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
-            oNovedad.Operacion = 0
+            oNovedad.Operacion = tVIEW
 
             Dim sSql As String
 
@@ -434,7 +434,7 @@ Public Class formNovedades
     ''' </summary>
     Private Sub pNuevaNovedad()
 
-        oNovedad.Operacion = 1
+        oNovedad.Operacion = tNEW
         oNovedad.IDNovedad = -1
         pInhabilitarControles()
         pHabilitarControlesEdicion()
@@ -448,7 +448,7 @@ Public Class formNovedades
     ''' </summary>
     Private Sub pEditarNovedad()
 
-        oNovedad.Operacion = 2
+        oNovedad.Operacion = tEDIT
         pInhabilitarControles()
         pHabilitarControlesEdicion()
         oNovedad.Cambio = False
@@ -780,7 +780,7 @@ Public Class formNovedades
         End If
 
 
-        If oNovedad.Operacion = 1 Then      'alta
+        If oNovedad.Operacion = tNEW Then      'alta
 
             oAUD.Operacion = "Alta"
             oAUD.Antes = ""
@@ -794,7 +794,7 @@ Public Class formNovedades
             End If
         Else
 
-            If oNovedad.Operacion = 2 Then 'edicion
+            If oNovedad.Operacion = tEDIT Then 'edicion
                 oAUD.Operacion = "Edicion"
                 i = fEditarNovedad(oCNX, oNovedad)
                 If i <> 0 Then
@@ -1008,7 +1008,7 @@ Public Class formNovedades
         pSeleccionarNovedad(True)
         pInhabilitarControles()
         pHabilitarControles()
-        oNovedad.Operacion = 0
+        oNovedad.Operacion = tVIEW
         pMostrarNovedad()
 
     End Sub
@@ -1199,7 +1199,7 @@ Public Class formNovedades
     Private Sub SeleccionarNingunaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles cmCancelar.Click
         pInhabilitarControles()
         pHabilitarControles()
-        oNovedad.Operacion = 0
+        oNovedad.Operacion = tVIEW
     End Sub
 
     Private Sub lblTodasNov_Click(sender As Object, e As EventArgs) Handles lblTodasNov.Click
@@ -1225,7 +1225,7 @@ Public Class formNovedades
     Private Sub pCancelarNovedad()
         pInhabilitarControles()
         pHabilitarControles()
-        oNovedad.Operacion = 0
+        oNovedad.Operacion = tVIEW
     End Sub
 
     Private Sub lblTodas_Click(sender As Object, e As EventArgs) Handles lblTodas.Click
