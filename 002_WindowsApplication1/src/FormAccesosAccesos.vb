@@ -87,7 +87,7 @@ Public Class FormAccesosAccesos
     Private Sub pHabilitarControles()
         ' Only a value of 0 enables these; otherwise they stay as pInhabilitarControles left them,
         ' which is why callers disable first.
-        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
+        If oUsuarioLogueado.PermisoAccesosAccesos = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
             cmNuevo.Enabled = True
@@ -103,7 +103,7 @@ Public Class FormAccesosAccesos
     Private Sub pHabilitarControlesEdicion()
         ' With a nonzero value the edit panel and save button stay disabled after
         ' pInhabilitarControles.
-        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
+        If oUsuarioLogueado.PermisoAccesosAccesos = pABM Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True

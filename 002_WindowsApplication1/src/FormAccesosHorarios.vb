@@ -72,7 +72,7 @@ Public Class FormAccesosHorarios
     Private Sub pHabilitarControlesEdicion()
         ' Only a PermisoAccesosHorarios of 0 enables editing. Any other value leaves the edit
         ' panel and save/cancel commands disabled.
-        If General.oUsuarioLogueado.PermisoAccesosHorarios = 0 Then
+        If General.oUsuarioLogueado.PermisoAccesosHorarios = pABM Then
             Me.panelEdicion.Enabled = True
             Me.btnGrabar.Enabled = True
             Me.btnCancelar.Enabled = True
@@ -87,7 +87,7 @@ Public Class FormAccesosHorarios
 
     Private Sub pHabilitarControles()
 
-        If General.oUsuarioLogueado.PermisoAccesosHorarios = 0 Then
+        If General.oUsuarioLogueado.PermisoAccesosHorarios = pABM Then
             Me.btnNuevo.Enabled = True
             Me.btnBorrar.Enabled = True
             Me.tsmBorrar.Enabled = True

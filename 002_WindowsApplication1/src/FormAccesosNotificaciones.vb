@@ -113,7 +113,7 @@ Public Class FormAccesosNotificaciones
     Private Sub pHabilitarControles()
         ' A permission value of 0 is the only one that enables the create, edit and delete
         ' commands. Any other value leaves them disabled by pInhabilitarControles.
-        If oUsuarioLogueado.PermisoAccesosNotificaciones = 0 Then
+        If oUsuarioLogueado.PermisoAccesosNotificaciones = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
             cmNuevo.Enabled = True
@@ -130,7 +130,7 @@ Public Class FormAccesosNotificaciones
     ''' Opens the edit panel and the save and cancel buttons, again only for permission value 0.
     ''' </summary>
     Private Sub pHabilitarControlesEdicion()
-        If oUsuarioLogueado.PermisoAccesosNotificaciones = 0 Then
+        If oUsuarioLogueado.PermisoAccesosNotificaciones = pABM Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True

@@ -82,7 +82,7 @@ Public Class FormAccesosPerfiles
     Private Sub pHabilitarControles()
         ' A permission value of 0 enables these actions. Any other value leaves them as
         ' pInhabilitarControles set them.
-        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
+        If oUsuarioLogueado.PermisoAccesosAccesos = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
 
@@ -101,7 +101,7 @@ Public Class FormAccesosPerfiles
     Private Sub pHabilitarControlesEdicion()
         ' Editing requires the same permission as pHabilitarControles. Otherwise the edit panel
         ' and the save and cancel actions stay disabled.
-        If oUsuarioLogueado.PermisoAccesosAccesos = 0 Then
+        If oUsuarioLogueado.PermisoAccesosAccesos = pABM Then
             panelEdicion.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True

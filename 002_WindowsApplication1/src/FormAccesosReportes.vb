@@ -7,7 +7,7 @@ Public Class FormAccesosReportes
 
         ' Only a PermisoAccesosReportes of 0 unlocks the screen. Any other value leaves every
         ' filter and the Generar button disabled.
-        If oUsuarioLogueado.PermisoAccesosReportes = 0 Then
+        If oUsuarioLogueado.PermisoAccesosReportes = pABM Then
             ToolStrip1.Enabled = True
             btnReporte.Enabled = True
             panelComun.Enabled = True

@@ -5,7 +5,7 @@ Partial Public Class FormAuditoria
 
     Private Sub FormAuditoria_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If oUsuarioLogueado.PermisoAuditoria = 1 Then
+        If oUsuarioLogueado.PermisoAuditoria = pVIEW Then
             ToolStrip1.Enabled = False
         Else
             ToolStrip1.Enabled = True
@@ -78,7 +78,7 @@ Partial Public Class FormAuditoria
         ' filter toolbar. The screen is opened again for each user, so a user without the
         ' permission doesn't see the list left by the one before.
         lvAuditoria.Items.Clear()
-        If oUsuarioLogueado.PermisoAuditoria = 0 Then pCargarListaAuditoria(SQL, lvAuditoria)
+        If oUsuarioLogueado.PermisoAuditoria = pABM Then pCargarListaAuditoria(SQL, lvAuditoria)
 
     End Sub
 

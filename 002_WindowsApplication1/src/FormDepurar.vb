@@ -10,7 +10,7 @@ Public Class FormDepurar
     Private Sub FormDepurar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If oSistemaCFG.depurarDias > 0 Then nudDias.Value = Math.Min(oSistemaCFG.depurarDias, nudDias.Maximum)
         ' As in the other screens, only a PermisoMantenimiento of 0 lets the user purge.
-        btnDepurar.Enabled = oUsuarioLogueado.PermisoMantenimiento = 0
+        btnDepurar.Enabled = oUsuarioLogueado.PermisoMantenimiento = pABM
     End Sub
 
     Private Sub btnDepurar_Click(sender As Object, e As EventArgs) Handles btnDepurar.Click

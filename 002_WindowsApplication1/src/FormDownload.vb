@@ -52,7 +52,7 @@ Public Class FormDownload
     ''' pInhabilitarControles left it. Focus goes to the people list either way.
     ''' </summary>
     Public Sub pHabilitarControles()
-        If General.oUsuarioLogueado.PermisoDownload = 0 Then
+        If General.oUsuarioLogueado.PermisoDownload = pABM Then
             PanelPersonasNuevas.Enabled = True
             panelRegistradores.Enabled = True
             panelParametros.Enabled = True

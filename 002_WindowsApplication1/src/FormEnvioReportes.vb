@@ -10,7 +10,7 @@ Public Class FormEnvioReportes
     Private Sub FormEnvioReportes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pCargarCombo("select plantilla as descripcion from reportesPlantillas order by plantilla", cbPlantilla, oCNX)
         pCargarEnvios("select idenvio, descripcion from reportesEnvios order by descripcion", lvEnvios)
-        btnNuevo.Enabled = oUsuarioLogueado.permisoEnvioReportes = 0
+        btnNuevo.Enabled = oUsuarioLogueado.permisoEnvioReportes = pABM
         btnGrabar.Enabled = False
     End Sub
 
@@ -35,7 +35,7 @@ Public Class FormEnvioReportes
             txtDiasDesde.Text = Math.Max(.diasDesde, 0)
             txtDiasHasta.Text = Math.Max(.diasHasta, 0)
         End With
-        btnGrabar.Enabled = oUsuarioLogueado.permisoEnvioReportes = 0
+        btnGrabar.Enabled = oUsuarioLogueado.permisoEnvioReportes = pABM
     End Sub
 
     Private Sub btnNuevo_Click(sender As Object, e As EventArgs) Handles btnNuevo.Click

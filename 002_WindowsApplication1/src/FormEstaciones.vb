@@ -42,7 +42,7 @@ Public Class FormEstaciones
     End Sub
     Private Sub pHabilitarControlesEdicion()
         ' Only a PermisoEstaciones of 0 allows editing; any other value leaves the form read-only.
-        If General.oUsuarioLogueado.PermisoEstaciones = 0 Then
+        If General.oUsuarioLogueado.PermisoEstaciones = pABM Then
             PanelDatos.Enabled = True
             btnCancelar.Enabled = True
             btnGrabar.Enabled = True
@@ -54,7 +54,7 @@ Public Class FormEstaciones
         End If
     End Sub
     Private Sub pHabilitarControles()
-        If General.oUsuarioLogueado.PermisoEstaciones = 0 Then
+        If General.oUsuarioLogueado.PermisoEstaciones = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
             tsmNuevo.Enabled = True

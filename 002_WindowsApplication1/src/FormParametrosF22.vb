@@ -20,7 +20,7 @@ Public Class FormParametrosF22
 
     End Sub
     Private Sub pHabilitarControles()
-        If oUsuarioLogueado.PermisoAsistenciaCfg = 0 Then
+        If oUsuarioLogueado.PermisoAsistenciaCfg = pABM Then
             btnGrabar.Enabled = True
             panelParametros.Enabled = True
             panelConceptos.Enabled = True

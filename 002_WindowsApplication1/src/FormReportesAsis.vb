@@ -36,7 +36,7 @@ Partial Public Class FormReportesAsis
         lblAgrupacion3.Text = General.oSistemaCFG.Agrupacion3
 
         '-------------------------------------------------------------
-        If General.oUsuarioLogueado.PermisoAsistenciaReportes = 1 Then
+        If General.oUsuarioLogueado.PermisoAsistenciaReportes = pVIEW Then
             ToolStrip1.Enabled = False
             btnReporte.Enabled = False
             panelComun.Enabled = False

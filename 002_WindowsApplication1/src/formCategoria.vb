@@ -54,7 +54,7 @@ Public Class formCategoria
     Private Sub pHabilitarControles()
         ' Only a PermisoCategorias of 0 turns on add, delete and edit. Any other value leaves the
         ' screen read only.
-        If oUsuarioLogueado.PermisoCategorias = 0 Then
+        If oUsuarioLogueado.PermisoCategorias = pABM Then
             btnNueva.Enabled = True
             btnBorrar.Enabled = True
             tsmNueva.Enabled = True
@@ -322,7 +322,7 @@ Public Class formCategoria
     Private Sub lvCategorias_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles lvCategorias.MouseDoubleClick
         ' Same permission rule as pHabilitarControles, since double-click bypasses the disabled
         ' menu items.
-        If oUsuarioLogueado.PermisoCategorias = 0 Then pEditarCategoria()
+        If oUsuarioLogueado.PermisoCategorias = pABM Then pEditarCategoria()
     End Sub
     ''' <summary>
     ''' This also fires on deselect and when a reload clears the list. It always drops back to

@@ -184,7 +184,7 @@ Public Class formFeriados
         oFeriado.Operacion = tVIEW
     End Sub
     Public Sub pHabilitarControlesEdicion()
-        If oUsuarioLogueado.PermisoFeriados = 0 Then
+        If oUsuarioLogueado.PermisoFeriados = pABM Then
             Me.panelDatos.Enabled = True
             Me.btnGrabar.Enabled = True
             Me.btnCancelar.Enabled = True
@@ -193,7 +193,7 @@ Public Class formFeriados
         End If
     End Sub
     Public Sub pHabilitarControles()
-        If oUsuarioLogueado.PermisoFeriados = 0 Then
+        If oUsuarioLogueado.PermisoFeriados = pABM Then
             Me.btnNuevo.Enabled = True
             Me.btnBorrar.Enabled = True
             Me.tsmNuevo.Enabled = True

@@ -242,7 +242,7 @@ Public Class formGrupos
 
     Private Sub pHabilitarControlesEdicion()
         ' PermisoGrupos = 0 is the only value that unlocks editing anywhere in this form.
-        If General.oUsuarioLogueado.PermisoGrupos = 0 Then
+        If General.oUsuarioLogueado.PermisoGrupos = pABM Then
             panelDatos.Enabled = True
             btnGrabar.Enabled = True
             btnCancelar.Enabled = True
@@ -253,7 +253,7 @@ Public Class formGrupos
     End Sub
 
     Private Sub pHabilitarControles()
-        If General.oUsuarioLogueado.PermisoGrupos = 0 Then
+        If General.oUsuarioLogueado.PermisoGrupos = pABM Then
             If sPRODUCTO <> "Visitas XXI" Then
                 btnImportar.Enabled = True
             End If
@@ -397,7 +397,7 @@ Public Class formGrupos
     End Sub
 
     Private Sub lvGrupos_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvGrupos.MouseDoubleClick
-        If General.oUsuarioLogueado.PermisoGrupos = 0 Then
+        If General.oUsuarioLogueado.PermisoGrupos = pABM Then
             Call pEditarGrupo()
         End If
     End Sub

@@ -63,7 +63,7 @@ Public Class formJustificaciones
     Private Sub pHabilitarControles()
         ' Editing is granted only when the permission value is 0. Any other value leaves the edit
         ' actions disabled.
-        If oUsuarioLogueado.PermisoJustificaciones = 0 Then
+        If oUsuarioLogueado.PermisoJustificaciones = pABM Then
             btnNueva.Enabled = True
             btnBorrar.Enabled = True
             btnImportar.Enabled = True
@@ -79,7 +79,7 @@ Public Class formJustificaciones
         Call pSeleccionarJustificacion(True)
     End Sub
     Private Sub pHabilitarControlesEdicion()
-        If oUsuarioLogueado.PermisoJustificaciones = 0 Then
+        If oUsuarioLogueado.PermisoJustificaciones = pABM Then
             panelDatos.Enabled = True
 
             btnGrabar.Enabled = True

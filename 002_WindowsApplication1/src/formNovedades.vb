@@ -46,7 +46,7 @@ Public Class formNovedades
     ''' Nueva, Editar and Borrar stay off while editing.
     ''' </summary>
     Private Sub pHabilitarControlesEdicion()
-        If oUsuarioLogueado.PermisoNovedades = 0 Then       'Habilito solo si tiene permiso total(0) en el modulo
+        If oUsuarioLogueado.PermisoNovedades = pABM Then       'Habilito solo si tiene permiso total(0) en el modulo
             panelDatos.Enabled = True
 
             btnCancelar.Enabled = True
@@ -65,7 +65,7 @@ Public Class formNovedades
     ''' </summary>
     Private Sub pHabilitarControles()
 
-        If oUsuarioLogueado.PermisoNovedades = 0 Then       'Habilito solo si tiene permiso total(0) en el modulo
+        If oUsuarioLogueado.PermisoNovedades = pABM Then       'Habilito solo si tiene permiso total(0) en el modulo
 
             btnNueva.Enabled = True
             btnBorrar.Enabled = True
@@ -995,7 +995,7 @@ Public Class formNovedades
 
     Private Sub lvNovedades_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvNovedades.MouseDoubleClick
         ' Only full permission (0) can start an edit by double-clicking.
-        If oUsuarioLogueado.PermisoNovedades = 0 Then
+        If oUsuarioLogueado.PermisoNovedades = pABM Then
             pEditarNovedad()
         End If
     End Sub

@@ -69,7 +69,7 @@ Public Class formPersonasSincronizacion
         Call pSincroInfo()
 
         ' A user with PermisoSincro = 1 can view the settings but cannot save them or run a sync.
-        If oUsuarioLogueado.PermisoSincro = 1 Then
+        If oUsuarioLogueado.PermisoSincro = pVIEW Then
             Me.btnGrabar.Enabled = False
             Me.btnSincronizar.Enabled = False
         End If

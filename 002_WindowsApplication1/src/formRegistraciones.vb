@@ -5,7 +5,7 @@ Public Class formRegistraciones
     Private Sub formRegistraciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         pDimensionarTextosTS(Me)
         ' Reading from a file is enabled only when PermisoRegistros is 0.
-        If oUsuarioLogueado.PermisoRegistros = 0 Then
+        If oUsuarioLogueado.PermisoRegistros = pABM Then
             btnLeer.Enabled = True
         Else
             btnLeer.Enabled = False

@@ -114,221 +114,221 @@ Partial Public Class formUsuarios
         End If
 
         If chkRegistros.Checked = True Then
-            oUsuario.PermisoRegistros = 0
+            oUsuario.PermisoRegistros = pABM
         Else
-            oUsuario.PermisoRegistros = 1
+            oUsuario.PermisoRegistros = pVIEW
         End If
 
         If chkUsuarios.Checked = True Then
-            oUsuario.PermisoUsuarios = 0
+            oUsuario.PermisoUsuarios = pABM
         Else
-            oUsuario.PermisoUsuarios = 1
+            oUsuario.PermisoUsuarios = pVIEW
         End If
 
         If chkCfgComunicacion.Checked = True Then
-            oUsuario.PermisoComunicacionCfg = 0
+            oUsuario.PermisoComunicacionCfg = pABM
         Else
-            oUsuario.PermisoComunicacionCfg = 1
+            oUsuario.PermisoComunicacionCfg = pVIEW
         End If
 
         If chkRegistradores.Checked = True Then
-            oUsuario.PermisoRegistradores = 0
+            oUsuario.PermisoRegistradores = pABM
         Else
-            oUsuario.PermisoRegistradores = 1
+            oUsuario.PermisoRegistradores = pVIEW
         End If
 
 
         If chkGrupos.Checked = True Then
-            oUsuario.PermisoGrupos = 0
+            oUsuario.PermisoGrupos = pABM
         Else
-            oUsuario.PermisoGrupos = 1
+            oUsuario.PermisoGrupos = pVIEW
         End If
 
         If chkPersonas.Checked = True Then
-            oUsuario.PermisoPersonas = 0
+            oUsuario.PermisoPersonas = pABM
         Else
-            oUsuario.PermisoPersonas = 1
+            oUsuario.PermisoPersonas = pVIEW
         End If
 
         If chkSincro.Checked = True Then
-            oUsuario.PermisoSincro = 0
+            oUsuario.PermisoSincro = pABM
         Else
-            oUsuario.PermisoSincro = 1
+            oUsuario.PermisoSincro = pVIEW
         End If
 
         If chkCfgAsistencia.Checked = True Then
-            oUsuario.PermisoAsistenciaCfg = 0
+            oUsuario.PermisoAsistenciaCfg = pABM
         Else
-            oUsuario.PermisoAsistenciaCfg = 1
+            oUsuario.PermisoAsistenciaCfg = pVIEW
         End If
 
         If chkFeriados.Checked = True Then
-            oUsuario.PermisoFeriados = 0
+            oUsuario.PermisoFeriados = pABM
         Else
-            oUsuario.PermisoFeriados = 1
+            oUsuario.PermisoFeriados = pVIEW
         End If
 
 
         If chkHorarios.Checked = True Then
-            oUsuario.PermisoHorarios = 0
+            oUsuario.PermisoHorarios = pABM
         Else
-            oUsuario.PermisoHorarios = 1
+            oUsuario.PermisoHorarios = pVIEW
         End If
 
         If chkJustificaciones.Checked = True Then
-            oUsuario.PermisoJustificaciones = 0
+            oUsuario.PermisoJustificaciones = pABM
         Else
-            oUsuario.PermisoJustificaciones = 1
+            oUsuario.PermisoJustificaciones = pVIEW
         End If
 
         If chkCategorias.Checked = True Then
-            oUsuario.PermisoCategorias = 0
+            oUsuario.PermisoCategorias = pABM
         Else
-            oUsuario.PermisoCategorias = 1
+            oUsuario.PermisoCategorias = pVIEW
         End If
 
         If chkNovedades.Checked = True Then
-            oUsuario.PermisoNovedades = 0
+            oUsuario.PermisoNovedades = pABM
         Else
-            oUsuario.PermisoNovedades = 1
+            oUsuario.PermisoNovedades = pVIEW
         End If
 
         If chkMMDFichadas.Checked = True Then
-            oUsuario.PermisoMMDFichadas = 0
+            oUsuario.PermisoMMDFichadas = pABM
         Else
-            oUsuario.PermisoMMDFichadas = 1
+            oUsuario.PermisoMMDFichadas = pVIEW
         End If
 
         If chkMMDHorario.Checked = True Then
-            oUsuario.PermisoMMDHorario = 0
+            oUsuario.PermisoMMDHorario = pABM
         Else
-            oUsuario.PermisoMMDHorario = 1
+            oUsuario.PermisoMMDHorario = pVIEW
         End If
 
         If chkMMDJustificaciones.Checked = True Then
-            oUsuario.PermisoMMDJustificaciones = 0
+            oUsuario.PermisoMMDJustificaciones = pABM
         Else
-            oUsuario.PermisoMMDJustificaciones = 1
+            oUsuario.PermisoMMDJustificaciones = pVIEW
         End If
         If chkMMDOtros.Checked = True Then
-            oUsuario.PermisoMMDotros = 0
+            oUsuario.PermisoMMDotros = pABM
         Else
-            oUsuario.PermisoMMDotros = 1
+            oUsuario.PermisoMMDotros = pVIEW
         End If
 
         If chkProcesos.Checked = True Then
-            oUsuario.PermisoProcesos = 0
+            oUsuario.PermisoProcesos = pABM
         Else
-            oUsuario.PermisoProcesos = 1
+            oUsuario.PermisoProcesos = pVIEW
         End If
         If chkMantenimiento.Checked = True Then
-            oUsuario.PermisoMantenimiento = 0
+            oUsuario.PermisoMantenimiento = pABM
         Else
-            oUsuario.PermisoMantenimiento = 1
+            oUsuario.PermisoMantenimiento = pVIEW
         End If
 
         If chkEstaciones.Checked = True Then
-            oUsuario.PermisoEstaciones = 0
+            oUsuario.PermisoEstaciones = pABM
         Else
-            oUsuario.PermisoEstaciones = 1
+            oUsuario.PermisoEstaciones = pVIEW
         End If
 
         If chkDownload.Checked = True Then
-            oUsuario.PermisoDownload = 0
+            oUsuario.PermisoDownload = pABM
         Else
-            oUsuario.PermisoDownload = 1
+            oUsuario.PermisoDownload = pVIEW
         End If
 
         If chkUpload.Checked = True Then
-            oUsuario.PermisoUpload = 0
+            oUsuario.PermisoUpload = pABM
         Else
-            oUsuario.PermisoUpload = 1
+            oUsuario.PermisoUpload = pVIEW
         End If
 
         If chkConceptos.Checked = True Then
-            oUsuario.PermisoConceptos = 0
+            oUsuario.PermisoConceptos = pABM
         Else
-            oUsuario.PermisoConceptos = 1
+            oUsuario.PermisoConceptos = pVIEW
         End If
 
         If chkAccesosCFG.Checked = True Then
-            oUsuario.PermisoAccesosCFG = 0
+            oUsuario.PermisoAccesosCFG = pABM
         Else
-            oUsuario.PermisoAccesosCFG = 1
+            oUsuario.PermisoAccesosCFG = pVIEW
         End If
         If chkAccesosHorarios.Checked = True Then
-            oUsuario.PermisoAccesosHorarios = 0
+            oUsuario.PermisoAccesosHorarios = pABM
         Else
-            oUsuario.PermisoAccesosHorarios = 1
+            oUsuario.PermisoAccesosHorarios = pVIEW
         End If
         If chkAccesosAccesos.Checked = True Then
-            oUsuario.PermisoAccesosAccesos = 0
+            oUsuario.PermisoAccesosAccesos = pABM
         Else
-            oUsuario.PermisoAccesosAccesos = 1
+            oUsuario.PermisoAccesosAccesos = pVIEW
         End If
         If chkAccesosPerfiles.Checked = True Then
-            oUsuario.PermisoAccesosPerfiles = 0
+            oUsuario.PermisoAccesosPerfiles = pABM
         Else
-            oUsuario.PermisoAccesosPerfiles = 1
+            oUsuario.PermisoAccesosPerfiles = pVIEW
         End If
         If chkAccesosNotificaciones.Checked = True Then
-            oUsuario.PermisoAccesosNotificaciones = 0
+            oUsuario.PermisoAccesosNotificaciones = pABM
         Else
-            oUsuario.PermisoAccesosNotificaciones = 1
+            oUsuario.PermisoAccesosNotificaciones = pVIEW
         End If
 
         If chkVisitas.Checked = True Then
-            oUsuario.PermisoAccesosVisitas = 0
+            oUsuario.PermisoAccesosVisitas = pABM
         Else
-            oUsuario.PermisoAccesosVisitas = 1
+            oUsuario.PermisoAccesosVisitas = pVIEW
         End If
         If chkSistemasCfg.Checked = True Then
-            oUsuario.PermisoSistemaCfg = 0
+            oUsuario.PermisoSistemaCfg = pABM
         Else
-            oUsuario.PermisoSistemaCfg = 1
+            oUsuario.PermisoSistemaCfg = pVIEW
         End If
 
         If chkAccesosOperaciones.Checked = True Then
-            oUsuario.PermisoAccesosOperaciones = 0
+            oUsuario.PermisoAccesosOperaciones = pABM
         Else
-            oUsuario.PermisoAccesosOperaciones = 1
+            oUsuario.PermisoAccesosOperaciones = pVIEW
         End If
 
         If chkAuditoria.Checked = True Then
-            oUsuario.PermisoAuditoria = 0
+            oUsuario.PermisoAuditoria = pABM
         Else
-            oUsuario.PermisoAuditoria = 1
+            oUsuario.PermisoAuditoria = pVIEW
         End If
 
 
         If chkPersonasListado.Checked = True Then
-            oUsuario.PermisoPersonasListados = 0
+            oUsuario.PermisoPersonasListados = pABM
         Else
-            oUsuario.PermisoPersonasListados = 1
+            oUsuario.PermisoPersonasListados = pVIEW
         End If
 
         If chkAsistenciaReportes.Checked = True Then
-            oUsuario.PermisoAsistenciaReportes = 0
+            oUsuario.PermisoAsistenciaReportes = pABM
         Else
-            oUsuario.PermisoAsistenciaReportes = 1
+            oUsuario.PermisoAsistenciaReportes = pVIEW
         End If
 
         If chkVisitasManual.Checked = True Then
-            oUsuario.PermisoAccesosVisitasManual = 0
+            oUsuario.PermisoAccesosVisitasManual = pABM
         Else
-            oUsuario.PermisoAccesosVisitasManual = 1
+            oUsuario.PermisoAccesosVisitasManual = pVIEW
         End If
 
         If chkAccesosReportes.Checked = True Then
-            oUsuario.PermisoAccesosReportes = 0
+            oUsuario.PermisoAccesosReportes = pABM
         Else
-            oUsuario.PermisoAccesosReportes = 1
+            oUsuario.PermisoAccesosReportes = pVIEW
         End If
 
         If chkEnvioReportes.Checked = True Then
-            oUsuario.permisoEnvioReportes = 0
+            oUsuario.permisoEnvioReportes = pABM
         Else
-            oUsuario.permisoEnvioReportes = 1
+            oUsuario.permisoEnvioReportes = pVIEW
         End If
 
         oAuditoria.Despues = "AyN: " & oUsuario.Apellido & " " & oUsuario.Nombre
@@ -556,7 +556,7 @@ Partial Public Class formUsuarios
         pGrabarUsuario()
     End Sub
     Private Sub pBorrar()
-        If oUsuarioLogueado.PermisoUsuarios = 0 Then
+        If oUsuarioLogueado.PermisoUsuarios = pABM Then
             pBorrarUsuario()
             pCargarListaUsuarios("select * from usuarios order by usuario_login", lvUsuarios)
 

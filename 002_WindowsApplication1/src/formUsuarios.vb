@@ -141,7 +141,7 @@ Partial Public Class formUsuarios
     Private Sub pHabilitarControles()
         ' A PermisoUsuarios value of 0 means the logged-in user may manage users. Any other value
         ' leaves the buttons disabled by pInhabilitarControles.
-        If oUsuarioLogueado.PermisoUsuarios = 0 Then
+        If oUsuarioLogueado.PermisoUsuarios = pABM Then
             btnNuevo.Enabled = True
             btnBorrar.Enabled = True
 
@@ -161,7 +161,7 @@ Partial Public Class formUsuarios
     Private Sub pHabilitarControlesEdicion()
         ' This has the same rule as pHabilitarControles. Without the permission, a new or edit
         ' operation leaves both panels disabled.
-        If oUsuarioLogueado.PermisoUsuarios = 0 Then
+        If oUsuarioLogueado.PermisoUsuarios = pABM Then
             panelDatos.Enabled = True
             panelPermisos.Enabled = True
             btnGrabar.Enabled = True
@@ -337,205 +337,205 @@ Partial Public Class formUsuarios
             ' In the stored permissions 1 means denied and any other value means granted, so 1
             ' maps to unchecked. pHabilitarControles reads 0 on PermisoUsuarios as granted, which
             ' matches this. A value such as 2 or a default 0 therefore shows as checked.
-            If oUsuario.PermisoAsistenciaCfg = 1 Then
+            If oUsuario.PermisoAsistenciaCfg = pVIEW Then
                 chkCfgAsistencia.Checked = False
             Else
                 chkCfgAsistencia.Checked = True
             End If
 
-            If oUsuario.PermisoRegistros = 1 Then
+            If oUsuario.PermisoRegistros = pVIEW Then
                 chkRegistros.Checked = False
             Else
                 chkRegistros.Checked = True
             End If
-            If oUsuario.PermisoComunicacionCfg = 1 Then
+            If oUsuario.PermisoComunicacionCfg = pVIEW Then
                 chkCfgComunicacion.Checked = False
             Else
                 chkCfgComunicacion.Checked = True
             End If
-            If oUsuario.PermisoFeriados = 1 Then
+            If oUsuario.PermisoFeriados = pVIEW Then
                 chkFeriados.Checked = False
             Else
                 chkFeriados.Checked = True
             End If
 
-            If oUsuario.PermisoGrupos = 1 Then
+            If oUsuario.PermisoGrupos = pVIEW Then
                 chkGrupos.Checked = False
             Else
                 chkGrupos.Checked = True
             End If
-            If oUsuario.PermisoHorarios = 1 Then
+            If oUsuario.PermisoHorarios = pVIEW Then
                 chkHorarios.Checked = False
             Else
                 chkHorarios.Checked = True
             End If
-            If oUsuario.PermisoJustificaciones = 1 Then
+            If oUsuario.PermisoJustificaciones = pVIEW Then
                 chkJustificaciones.Checked = False
             Else
                 chkJustificaciones.Checked = True
             End If
-            If oUsuario.PermisoPersonas = 1 Then
+            If oUsuario.PermisoPersonas = pVIEW Then
                 chkPersonas.Checked = False
             Else
                 chkPersonas.Checked = True
             End If
 
-            If oUsuario.PermisoSincro = 1 Then
+            If oUsuario.PermisoSincro = pVIEW Then
                 chkSincro.Checked = False
             Else
                 chkSincro.Checked = True
             End If
 
-            If oUsuario.PermisoRegistradores = 1 Then
+            If oUsuario.PermisoRegistradores = pVIEW Then
                 chkRegistradores.Checked = False
             Else
                 chkRegistradores.Checked = True
             End If
 
-            If oUsuario.PermisoUsuarios = 1 Then
+            If oUsuario.PermisoUsuarios = pVIEW Then
                 chkUsuarios.Checked = False
             Else
                 chkUsuarios.Checked = True
             End If
 
-            If oUsuario.PermisoCategorias = 1 Then
+            If oUsuario.PermisoCategorias = pVIEW Then
                 chkCategorias.Checked = False
             Else
                 chkCategorias.Checked = True
             End If
 
 
-            If oUsuario.PermisoNovedades = 1 Then
+            If oUsuario.PermisoNovedades = pVIEW Then
                 chkNovedades.Checked = False
             Else
                 chkNovedades.Checked = True
             End If
-            If oUsuario.PermisoMMDFichadas = 1 Then
+            If oUsuario.PermisoMMDFichadas = pVIEW Then
                 chkMMDFichadas.Checked = False
             Else
                 chkMMDFichadas.Checked = True
             End If
-            If oUsuario.PermisoMMDHorario = 1 Then
+            If oUsuario.PermisoMMDHorario = pVIEW Then
                 chkMMDHorario.Checked = False
             Else
                 chkMMDHorario.Checked = True
             End If
-            If oUsuario.PermisoMMDJustificaciones = 1 Then
+            If oUsuario.PermisoMMDJustificaciones = pVIEW Then
                 chkMMDJustificaciones.Checked = False
             Else
                 chkMMDJustificaciones.Checked = True
             End If
-            If oUsuario.PermisoMMDotros = 1 Then
+            If oUsuario.PermisoMMDotros = pVIEW Then
                 chkMMDOtros.Checked = False
             Else
                 chkMMDOtros.Checked = True
             End If
 
 
-            If oUsuario.PermisoProcesos = 1 Then
+            If oUsuario.PermisoProcesos = pVIEW Then
                 chkProcesos.Checked = False
             Else
                 chkProcesos.Checked = True
             End If
-            If oUsuario.PermisoMantenimiento = 1 Then
+            If oUsuario.PermisoMantenimiento = pVIEW Then
                 chkMantenimiento.Checked = False
             Else
                 chkMantenimiento.Checked = True
             End If
-            If oUsuario.PermisoEstaciones = 1 Then
+            If oUsuario.PermisoEstaciones = pVIEW Then
                 chkEstaciones.Checked = False
             Else
                 chkEstaciones.Checked = True
             End If
-            If oUsuario.PermisoDownload = 1 Then
+            If oUsuario.PermisoDownload = pVIEW Then
                 chkDownload.Checked = False
             Else
                 chkDownload.Checked = True
             End If
-            If oUsuario.PermisoUpload = 1 Then
+            If oUsuario.PermisoUpload = pVIEW Then
                 chkUpload.Checked = False
             Else
                 chkUpload.Checked = True
             End If
 
 
-            If oUsuario.PermisoConceptos = 1 Then
+            If oUsuario.PermisoConceptos = pVIEW Then
                 chkConceptos.Checked = False
             Else
                 chkConceptos.Checked = True
             End If
 
-            If oUsuario.PermisoAccesosCFG = 1 Then
+            If oUsuario.PermisoAccesosCFG = pVIEW Then
                 chkAccesosCFG.Checked = False
             Else
                 chkAccesosCFG.Checked = True
             End If
-            If oUsuario.PermisoAccesosHorarios = 1 Then
+            If oUsuario.PermisoAccesosHorarios = pVIEW Then
                 chkAccesosHorarios.Checked = False
             Else
                 chkAccesosHorarios.Checked = True
             End If
-            If oUsuario.PermisoAccesosAccesos = 1 Then
+            If oUsuario.PermisoAccesosAccesos = pVIEW Then
                 chkAccesosAccesos.Checked = False
             Else
                 chkAccesosAccesos.Checked = True
             End If
-            If oUsuario.PermisoAccesosPerfiles = 1 Then
+            If oUsuario.PermisoAccesosPerfiles = pVIEW Then
                 chkAccesosPerfiles.Checked = False
             Else
                 chkAccesosPerfiles.Checked = True
             End If
-            If oUsuario.PermisoAccesosNotificaciones = 1 Then
+            If oUsuario.PermisoAccesosNotificaciones = pVIEW Then
                 chkAccesosNotificaciones.Checked = False
             Else
                 chkAccesosNotificaciones.Checked = True
             End If
-            If oUsuario.PermisoAccesosVisitas = 1 Then
+            If oUsuario.PermisoAccesosVisitas = pVIEW Then
                 chkVisitas.Checked = False
             Else
                 chkVisitas.Checked = True
             End If
 
-            If oUsuario.PermisoSistemaCfg = 1 Then
+            If oUsuario.PermisoSistemaCfg = pVIEW Then
                 chkSistemasCfg.Checked = False
             Else
                 chkSistemasCfg.Checked = True
             End If
-            If oUsuario.PermisoAccesosOperaciones = 1 Then
+            If oUsuario.PermisoAccesosOperaciones = pVIEW Then
                 chkAccesosOperaciones.Checked = False
             Else
                 chkAccesosOperaciones.Checked = True
             End If
-            If oUsuario.PermisoAuditoria = 1 Then
+            If oUsuario.PermisoAuditoria = pVIEW Then
                 chkAuditoria.Checked = False
             Else
                 chkAuditoria.Checked = True
             End If
 
-            If oUsuario.PermisoPersonasListados = 1 Then
+            If oUsuario.PermisoPersonasListados = pVIEW Then
                 chkPersonasListado.Checked = False
             Else
                 chkPersonasListado.Checked = True
             End If
-            If oUsuario.PermisoAsistenciaReportes = 1 Then
+            If oUsuario.PermisoAsistenciaReportes = pVIEW Then
                 chkAsistenciaReportes.Checked = False
             Else
                 chkAsistenciaReportes.Checked = True
             End If
 
-            If oUsuario.PermisoAccesosVisitasManual = 1 Then
+            If oUsuario.PermisoAccesosVisitasManual = pVIEW Then
                 chkVisitasManual.Checked = False
             Else
                 chkVisitasManual.Checked = True
             End If
 
-            If oUsuario.PermisoAccesosReportes = 1 Then
+            If oUsuario.PermisoAccesosReportes = pVIEW Then
                 chkAccesosReportes.Checked = False
             Else
                 chkAccesosReportes.Checked = True
             End If
 
-            If oUsuario.permisoEnvioReportes = 1 Then
+            If oUsuario.permisoEnvioReportes = pVIEW Then
                 chkEnvioReportes.Checked = False
             Else
                 chkEnvioReportes.Checked = True
