@@ -297,7 +297,7 @@ Public Class FormAccesosHorarios
         oAuditoria.Operacion = "Baja"
         Try
             oCmd.Connection = oCNX
-            If oCNX.State = 0 Then
+            If oCNX.State = ConnectionState.Closed Then
                 oCNX.Open()
 
             End If

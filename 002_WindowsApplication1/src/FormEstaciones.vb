@@ -249,7 +249,7 @@ Public Class FormEstaciones
             oComm.Connection = oCNX
             Try
                 ' State 0 is ConnectionState.Closed.
-                If oCNX.State = 0 Then
+                If oCNX.State = ConnectionState.Closed Then
                     oCNX.Open()
                 End If
                 General.fGrabarAuditoria(oAudit, oCNX, "pGrabarEStacon (estacion)")
