@@ -567,13 +567,13 @@ L0:
     Public Function fMsgFrecuenciaTipo(ByVal iTipo As Integer) As String
         fMsgFrecuenciaTipo = ""
         Select Case iTipo
-            Case 0
+            Case tHORA
                 fMsgFrecuenciaTipo = "Horas"
-            Case 1
+            Case tMIN
                 fMsgFrecuenciaTipo = "Minutos"
-            Case 2
+            Case tSEG
                 fMsgFrecuenciaTipo = "Segundos"
-            Case 3
+            Case tDIA
                 fMsgFrecuenciaTipo = "Dias"
         End Select
     End Function
@@ -581,16 +581,16 @@ L0:
     ''' Unknown labels default to 1 (minutes).
     ''' </summary>
     Public Function fTipoFrecuenciaTipo(ByVal sTipo As String) As Integer
-        Dim retorno = 1
+        Dim retorno = tMIN
         Select Case sTipo
             Case "Horas"
-                retorno = 0
+                retorno = tHORA
             Case "Minutos"
-                retorno = 1
+                retorno = tMIN
             Case "Segundos"
-                retorno = 2
+                retorno = tSEG
             Case "Dias"
-                retorno = 3
+                retorno = tDIA
         End Select
         Return retorno
     End Function
@@ -617,13 +617,13 @@ L0:
         Else
             ' Types 0, 1 and 2 are hours, minutes and seconds, as in fMsgFrecuenciaTipo. Type 3
             ' (days) matches none of them and leaves 0, so the result is the current time.
-            If ocomunicacioncfg.FrecuenciaTipo = 0 Then
+            If ocomunicacioncfg.FrecuenciaTipo = tHORA Then
                 proximaEjecucionSegundos = 3600 * ocomunicacioncfg.FrecuenciaCantidad
             End If
-            If ocomunicacioncfg.FrecuenciaTipo = 1 Then
+            If ocomunicacioncfg.FrecuenciaTipo = tMIN Then
                 proximaEjecucionSegundos = 60 * ocomunicacioncfg.FrecuenciaCantidad
             End If
-            If ocomunicacioncfg.FrecuenciaTipo = 2 Then
+            If ocomunicacioncfg.FrecuenciaTipo = tSEG Then
                 proximaEjecucionSegundos = ocomunicacioncfg.FrecuenciaCantidad
             End If
             resultado = Mid(Format(Now.AddSeconds(proximaEjecucionSegundos), "dd/MM/yyyy HH:mm:ss"), 12, 8)

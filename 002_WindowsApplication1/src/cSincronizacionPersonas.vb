@@ -29,7 +29,7 @@ Public Class cSincronizacionPersonas
         sAutomaticoActivo = False
         idEstacion = 1
         frecuenciaCantidad = 3
-        frecuenciaTipo = 0
+        frecuenciaTipo = tHORA
         defaultAccesos = "S"
         defaultAsistencia = "S"
         huboDescartes = False
