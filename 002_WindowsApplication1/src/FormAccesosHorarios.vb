@@ -471,15 +471,15 @@ Public Class FormAccesosHorarios
             ' -9 is a duplicate code and -6 a duplicate description. Both leave the form in edit
             ' mode so the user can correct the field. -11 and 0 do not exit, so the list reload
             ' and profile send below still run.
-            If rta = -9 Then
+            If rta = eCODIGO Then
                 MessageBox.Show("El codigo que intenta grabar ya existe. Reingrese.", "Alta de Horario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.txtCodigo.Select()
                 Exit Sub
-            ElseIf rta = -6 Then
+            ElseIf rta = eDES Then
                 MessageBox.Show("La descripcion que intenta grabar ya existe. Reingrese.", "Alta de Horario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.txtDescripcion.Select()
                 Exit Sub
-            ElseIf rta = -11 Then
+            ElseIf rta = eDESCONOCIDO Then
                 MessageBox.Show("No se puede realizar el alta solicitado debido a una causa desconocida", "Alta de Horarios", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf rta = 0 Then
                 MessageBox.Show("Se ha realizado el alta exitosamente", "Alta de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -487,15 +487,15 @@ Public Class FormAccesosHorarios
         Else
             oAuditoria.Operacion = "Edicion"
             rta = General.fEditarHorarioAccesos(oCNX, oHorarioAccesos)
-            If rta = -9 Then
+            If rta = eCODIGO Then
                 MessageBox.Show("El codigo que intenta grabar ya existe. Reingrese.", "Edicion de Horario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.txtCodigo.Select()
                 Exit Sub
-            ElseIf rta = -6 Then
+            ElseIf rta = eDES Then
                 MessageBox.Show("La descripcion que intenta grabar ya existe. Reingrese.", "Edicion de Horario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Me.txtDescripcion.Select()
                 Exit Sub
-            ElseIf rta = -11 Then
+            ElseIf rta = eDESCONOCIDO Then
                 MessageBox.Show("No se puede realizar la actualizacion solicitada debido a una causa desconocida", "Edicion de Horario", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf rta = 0 Then
                 MessageBox.Show("Se ha realizado la modificacion exitosamente", "Edicion de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Information)

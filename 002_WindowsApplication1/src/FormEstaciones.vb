@@ -229,7 +229,7 @@ Public Class FormEstaciones
             If ID = 0 Then    'alta correcta
                 frmPrincipal.cbEstaciones.Items.Add(oEstacion.Descripcion)
             Else
-                If ID = -11 Then
+                If ID = eDESCONOCIDO Then
                     MessageBox.Show("error desconocido")
                 End If
             End If
@@ -237,7 +237,7 @@ Public Class FormEstaciones
             oAudit.Operacion = "Edicion"
             ID = General.fEditarEstacion(General.oCNX, oEstacion)
             If ID <> 0 Then
-                If ID = -11 Then  'no pudo actualizar
+                If ID = eDESCONOCIDO Then  'no pudo actualizar
                     MessageBox.Show("La estacion no se pudo actualizar debido a un problema desconocido.", "Edicion de novedad.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If
             End If
@@ -285,7 +285,7 @@ Public Class FormEstaciones
                 MessageBox.Show(ex.Message & " cmd: " & oComm.CommandText, "Rutina pGrabarEstacion", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Setting -11 here skips the reload below, so the form stays in edit mode after a
                 ' failure.
-                ID = -11
+                ID = eDESCONOCIDO
             End Try
 
         End If

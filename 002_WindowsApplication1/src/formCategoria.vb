@@ -486,7 +486,7 @@ Public Class formCategoria
             Retorno = fAltaCategoria(oCNX, oCategoria)
             If Retorno = 0 Then
                 MessageBox.Show("Se realizo el alta con exito", "Alta de categoria", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ElseIf Retorno = -6 Then
+            ElseIf Retorno = eDES Then
                 ' Per the messages, -6 from fAltaCategoria and fEditarCategoria means the
                 ' description already exists.
                 MessageBox.Show("No se puede realizar el alta por que la descripcion ingresada ya existe", "Alta de categoria", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -499,7 +499,7 @@ Public Class formCategoria
             If Retorno = 0 Then
                 MessageBox.Show("Se realizo la modficacion con exito", "Edicion de categoria", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-            ElseIf Retorno = -6 Then
+            ElseIf Retorno = eDES Then
                 MessageBox.Show("No se puede realizar la operacion  por que la descripcion ingresada ya existe", "Edicion de categoria", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 MessageBox.Show("No se puede realizar la operacion debido a un error desconocido", "Edicion de categoria", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -508,7 +508,7 @@ Public Class formCategoria
 
         ' Both 0 and -11 return to browse mode. Only 0 reloads the list and writes the audit, so
         ' failed saves leave no audit row.
-        If Retorno = 0 Or Retorno = -11 Then
+        If Retorno = 0 Or Retorno = eDESCONOCIDO Then
             oCategoria.Operacion = tVIEW ' por default en modo consulta
         End If
 

@@ -144,15 +144,15 @@ Public Class formFeriados
             If iReturn = 0 Then
                 MessageBox.Show("Alta exitosa")
             Else
-                If iReturn = -9 Then
+                If iReturn = eCODIGO Then
                     MessageBox.Show("La fecha que intenta ingresar ya existe.", "Reingrese", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     dtpFecha.Select()
                     Exit Sub
-                ElseIf iReturn = -6 Then
+                ElseIf iReturn = eDES Then
                     MessageBox.Show("La Descripcion que intenta ingresar ya existe.", "Reingrese", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtDescripcion.Select()
                     Exit Sub
-                ElseIf iReturn = -11 Then
+                ElseIf iReturn = eDESCONOCIDO Then
                     MessageBox.Show("desconocido")
                 End If
             End If
@@ -162,11 +162,11 @@ Public Class formFeriados
             If iReturn = 0 Then
                 MessageBox.Show("Se modificaron con exito los datos del feriado")
             Else
-                If iReturn = -6 Then
+                If iReturn = eDES Then
                     MessageBox.Show("La Descripcion que intenta ingresar ya existe.", "Reingrese", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     txtDescripcion.Select()
                     Exit Sub
-                ElseIf iReturn = -11 Then
+                ElseIf iReturn = eDESCONOCIDO Then
                     MessageBox.Show("desconocido")
                 End If
             End If

@@ -399,15 +399,15 @@ Public Class formJustificaciones
             j = fAltaJustificacion(oCNX, oJustificacion)
             ' -9 (duplicate code) and -6 (duplicate description) return early, which keeps the
             ' form in edit mode so the user can correct the field.
-            If j = -9 Then
+            If j = eCODIGO Then
                 MessageBox.Show("El codigo que intenta grabar ya existe. Reingrese.", "Alta de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtCodigo.Select()
                 Exit Sub
-            ElseIf j = -6 Then
+            ElseIf j = eDES Then
                 MessageBox.Show("La descripcion que intenta grabar ya existe. Reingrese.", "Alta de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtDescripcion.Select()
                 Exit Sub
-            ElseIf j = -11 Then
+            ElseIf j = eDESCONOCIDO Then
                 ' -11 does not return, so the list is reloaded and the form leaves edit mode as if
                 ' the save had finished.
                 MessageBox.Show("No se puede realizar el alta solicitado debido a una causa desconocida", "Alta de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -419,15 +419,15 @@ Public Class formJustificaciones
             oAuditoria.Operacion = "Edicion"
             j = fEditarJustificacion(oCNX, oJustificacion)
 
-            If j = -9 Then
+            If j = eCODIGO Then
                 MessageBox.Show("El codigo que intenta grabar ya existe. Reingrese.", "Edicion de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtCodigo.Select()
                 Exit Sub
-            ElseIf j = -6 Then
+            ElseIf j = eDES Then
                 MessageBox.Show("La descripcion que intenta grabar ya existe. Reingrese.", "Edicion de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtDescripcion.Select()
                 Exit Sub
-            ElseIf j = -11 Then
+            ElseIf j = eDESCONOCIDO Then
                 MessageBox.Show("No se puede realizar el alta solicitado debido a una causa desconocida", "Edicion de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ElseIf j = 0 Then
                 MessageBox.Show("Se ha realizado la modificacion exitosamente", "Edicion de justificacion", MessageBoxButtons.OK, MessageBoxIcon.Information)

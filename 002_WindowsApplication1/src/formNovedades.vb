@@ -788,7 +788,7 @@ Public Class formNovedades
             ' shows a message.
             i = fAltaNovedad(oCNX, oNovedad)
             If i <> 0 Then
-                If i = -11 Then 'Error de comunicacion con la base
+                If i = eDESCONOCIDO Then 'Error de comunicacion con la base
                     MessageBox.Show("error desconocido")
                 End If
             End If
@@ -798,7 +798,7 @@ Public Class formNovedades
                 oAUD.Operacion = "Edicion"
                 i = fEditarNovedad(oCNX, oNovedad)
                 If i <> 0 Then
-                    If i = -11 Then   'Error de comunicacion con la base
+                    If i = eDESCONOCIDO Then   'Error de comunicacion con la base
                         MessageBox.Show("La novedad no se pudo actualizar debido a un problema desconocido.", "Edicion de novedad.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                 End If
@@ -863,7 +863,7 @@ Public Class formNovedades
                 MessageBox.Show(exp.Message)
                 ' On any error, the reload and control reset below are skipped, so the form stays
                 ' in edit mode.
-                i = -11
+                i = eDESCONOCIDO
             End Try
         End If
 

@@ -206,19 +206,19 @@ Partial Public Class frmRegistradores
             Else
                 ' Negative results are codes: -6 is a duplicate description and -7 is a duplicate
                 ' IP. On these the method exits without auditing or queuing commands.
-                If lngFilasAfectadas = -6 Then
+                If lngFilasAfectadas = eDES Then
                     MessageBox.Show("No se puede realizar el alta por que la descripcion ya existe", "Descripcion duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txtDescripcion.Select()
                     txtDescripcion.SelectAll()
                     Exit Sub
                 Else
-                    If lngFilasAfectadas = -7 Then
+                    If lngFilasAfectadas = eIP Then
                         MessageBox.Show("No se puede realizar el alta por que la direccion IP ingresada ya existe", "Direccion IP duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         txtIP.Select()
                         txtIP.SelectAll()
                         Exit Sub
                     Else
-                        If lngFilasAfectadas = -11 Then
+                        If lngFilasAfectadas = eDESCONOCIDO Then
                             MessageBox.Show("Error desconocidio")
                         End If
                     End If
@@ -232,13 +232,13 @@ Partial Public Class frmRegistradores
             If lngFilasAfectadas = 0 Then
                 MessageBox.Show("Se han actualizado los datos del registrador", "Confirmacion", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                If lngFilasAfectadas = -6 Then
+                If lngFilasAfectadas = eDES Then
                     MessageBox.Show("No se pueden actualizar los datos por que la descripcion ya existe", "Descripcion duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     txtDescripcion.Select()
                     txtDescripcion.SelectAll()
                     Exit Sub
                 Else
-                    If lngFilasAfectadas = -7 Then
+                    If lngFilasAfectadas = eIP Then
                         MessageBox.Show("No se pueden actualizar los datos por que la direccion IP ingresada ya existe", "Direccion IP duplicada", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         txtIP.Select()
                         txtIP.SelectAll()
