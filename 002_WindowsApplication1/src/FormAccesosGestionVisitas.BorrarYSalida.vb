@@ -310,7 +310,7 @@ Partial Public Class FormAccesosGestionVisitas
         Me.Close()
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbCamara.Click
+    Private Sub pbCamara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbCamara.Click
         Dim openFileDialog1 As New System.Windows.Forms.OpenFileDialog()
         openFileDialog1.Filter = "Archivos de imagen bmp (*.bmp)|*.bmp| Archivos de imagen jpeg (*.jpg)|*.jpg| Todos los archivos (*.*)|*.*"
         ' FilterIndex is 1-based, so 2 preselects the jpeg filter.

@@ -355,7 +355,7 @@ Partial Public Class FormAccesosGestionVisitas
         pHabilitarControles()
     End Sub
 
-    Private Sub ButtonX1_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamActivar.Click
+    Private Sub btnWebCamActivar_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamActivar.Click
         ' Every webcam button does nothing unless the webcam is enabled in the system
         ' configuration.
         If oSistemaCFG.WebCam Then
@@ -375,7 +375,7 @@ Partial Public Class FormAccesosGestionVisitas
         End If
     End Sub
 
-    Private Sub ButtonX2_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamDesactivar.Click
+    Private Sub btnWebCamDesactivar_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamDesactivar.Click
         If oSistemaCFG.WebCam Then
             'Apagar cam
             Try
@@ -391,7 +391,7 @@ Partial Public Class FormAccesosGestionVisitas
         End If
     End Sub
 
-    Private Sub ButtonX3_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamCapturar.Click
+    Private Sub btnWebCamCapturar_Click(sender As System.Object, e As System.EventArgs) Handles btnWebCamCapturar.Click
         If oSistemaCFG.WebCam Then
             Try
 
@@ -436,12 +436,12 @@ Partial Public Class FormAccesosGestionVisitas
         lblInfoFoto.Text = ""
     End Sub
 
-    Private Sub PictureBox1_MouseEnter(sender As System.Object, e As System.EventArgs) Handles pbCamara.MouseEnter
+    Private Sub pbCamara_MouseEnter(sender As System.Object, e As System.EventArgs) Handles pbCamara.MouseEnter
         lblInfoFoto.Visible = True
         lblInfoFoto.Text = "Busca FOTO desde archivo"
     End Sub
 
-    Private Sub PictureBox1_MouseLeave(sender As System.Object, e As System.EventArgs) Handles pbCamara.MouseLeave
+    Private Sub pbCamara_MouseLeave(sender As System.Object, e As System.EventArgs) Handles pbCamara.MouseLeave
         lblInfoFoto.Visible = False
         lblInfoFoto.Text = ""
     End Sub

@@ -22,7 +22,7 @@ Public Class FormAccesosOperaciones
     ''' The operation buttons act only on checked rows, so this selects every listed controller for
     ''' the next operation.
     ''' </summary>
-    Private Sub ToolStripLabel3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTodos.Click
+    Private Sub lblTodos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTodos.Click
         Dim x As Integer
 
         For x = 0 To lvRegistradores.Items.Count - 1

@@ -1,7 +1,7 @@
 Partial Public Class FormReportesAsis
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnEstadisticaAusentismo.Click
+    Private Sub btnEstadisticaAusentismo_Click(sender As Object, e As EventArgs) Handles btnEstadisticaAusentismo.Click
         Dim oPto As New Point
         chkDetalladoPorPersona.Visible = True
 

@@ -328,7 +328,7 @@ Public Class formCategoria
     ''' This also fires on deselect and when a reload clears the list. It always drops back to
     ''' browse mode and overwrites any unsaved values in the panel.
     ''' </summary>
-    Private Sub ListViewEx1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvCategorias.SelectedIndexChanged
+    Private Sub lvCategorias_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lvCategorias.SelectedIndexChanged
         pInhabilitarControles()
         pHabilitarControles()
 
@@ -567,7 +567,7 @@ Public Class formCategoria
     ''' These only toggle the row check marks used by the bulk delete in pBorrarCategoria. They do
     ''' not change any category.
     ''' </summary>
-    Private Sub ToolStripLabel4_Click(sender As Object, e As EventArgs) Handles lblTodos.Click
+    Private Sub lblTodos_Click(sender As Object, e As EventArgs) Handles lblTodos.Click
         For I As Integer = 0 To lvCategorias.Items.Count - 1
             lvCategorias.Items(I).Checked = True
         Next

@@ -5,7 +5,7 @@ Partial Public Class formConceptos
     ''' The method name does not match the control; the Handles clause alone decides which event
     ''' this method serves.
     ''' </summary>
-    Private Sub TextBoxX3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtEtiquetaHsNocturnas.TextChanged
+    Private Sub txtEtiquetaHsNocturnas_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtEtiquetaHsNocturnas.TextChanged
         oConceptos(0).Cambio = True
     End Sub
 

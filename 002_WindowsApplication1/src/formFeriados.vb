@@ -410,7 +410,7 @@ Public Class formFeriados
     Private Sub tsmGrabar_Click(sender As Object, e As EventArgs) Handles tsmGrabar.Click
         pGrabarFeriado()
     End Sub
-    Private Sub ToolStripLabel4_Click(sender As Object, e As EventArgs) Handles lblTodos.Click
+    Private Sub lblTodos_Click(sender As Object, e As EventArgs) Handles lblTodos.Click
         For I As Integer = 0 To Me.lvFeriados.Items.Count - 1
             Me.lvFeriados.Items.Item(I).Checked = True
         Next

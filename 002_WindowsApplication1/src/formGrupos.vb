@@ -26,7 +26,7 @@ Public Class formGrupos
         Next
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabarAgrupacion.Click
+    Private Sub btnGrabarAgrupacion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabarAgrupacion.Click
         Dim dbCmd As OleDbCommand = New OleDbCommand
         Dim oAutoria = New cAuditoria
         Dim i As Integer
@@ -967,7 +967,7 @@ Public Class formGrupos
     ''' Imports lines of the form codigo;descripcion into agrupacion1, whatever level the combo
     ''' shows. Fields after the second are ignored. No duplicate check and no ATT copy is done here.
     ''' </summary>
-    Private Sub ToolStripButton1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportar.Click
+    Private Sub btnImportar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportar.Click
         Dim nombreArchivo As OpenFileDialog = New OpenFileDialog
         Dim lector As StreamReader
         Dim registro() As String
@@ -1031,7 +1031,7 @@ FinProc:
         Next
     End Sub
 
-    Private Sub LabelX2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blbNinguno.Click
+    Private Sub blbNinguno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blbNinguno.Click
         Dim i As Integer
 
         For i = 0 To lvGrupos.Items.Count - 1

@@ -11,7 +11,7 @@ Public Class formJustificaciones
 
     End Sub
 
-    Private Sub TextBoxX4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtExpoHoras.TextChanged
+    Private Sub txtExpoHoras_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtExpoHoras.TextChanged
         ' Every editable field sets Cambio, and pGrabarJustificacion writes the audit row only
         ' when Cambio is True.
         oJustificacion.Cambio = True

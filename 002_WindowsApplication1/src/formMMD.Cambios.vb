@@ -289,7 +289,7 @@ Partial Public Class formMMD
         oResultadoMMD.CambioHorario = True
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmPersona.Click
+    Private Sub cmPersona_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmPersona.Click
         ' Column 2 is widened to 120 for cmPersona and narrowed to 50 for cmLegajo. The two menu
         ' checks are kept mutually exclusive.
         lvResultados.Columns(2).Width = 120
@@ -297,7 +297,7 @@ Partial Public Class formMMD
         cmLegajo.Checked = False
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmLegajo.Click
+    Private Sub cmLegajo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmLegajo.Click
         lvResultados.Columns(2).Width = 50
         cmPersona.Checked = False
         cmLegajo.Checked = True

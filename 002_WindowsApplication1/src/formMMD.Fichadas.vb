@@ -162,7 +162,7 @@ Partial Public Class formMMD
         ' A click starts a move drag that carries the focused row's label.
         Me.lvFichadas.DoDragDrop(Me.lvFichadas.FocusedItem.Text, DragDropEffects.Move)
     End Sub
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
+    Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
         Me.Close()
     End Sub
     Private Sub BorrarFichadaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmBorrar.Click
@@ -189,7 +189,7 @@ Partial Public Class formMMD
             MessageBox.Show(ex.Message)
         End Try
     End Sub
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnCalcular.Click
+    Private Sub brnCalcular_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnCalcular.Click
         pCalcularResultados()
         lvResultados.Select()
     End Sub
@@ -355,10 +355,10 @@ Partial Public Class formMMD
         oResultado.Observacion = txtObservacion.Text
         Return oResultado
     End Function
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmEditar.Click
+    Private Sub cmEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmEditar.Click
         pEditarFichada()
     End Sub
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
+    Private Sub btnGrabar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabar.Click
         ' A punch error cancels the save before anything is written.
         General.oResultadoMMD = fCapturarDatosPantallaMMD()
         If General.oResultadoMMD.ErrorFichada Then

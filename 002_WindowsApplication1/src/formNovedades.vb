@@ -1060,7 +1060,7 @@ Public Class formNovedades
     ''' <summary>
     ''' Removes the checked persons from the list only. The links change when the entry is saved.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnBorrarPersona.Click
+    Private Sub btnBorrarPersona_Click(sender As Object, e As EventArgs) Handles btnBorrarPersona.Click
 
         Dim i As Integer
         Dim salir As Boolean
@@ -1165,11 +1165,11 @@ Public Class formNovedades
         pCancelarNovedad()
     End Sub
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles btnNueva.Click
+    Private Sub btnNueva_Click(sender As Object, e As EventArgs) Handles btnNueva.Click
         pNuevaNovedad()
     End Sub
 
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles btnGrabar.Click
+    Private Sub btnGrabar_Click(sender As Object, e As EventArgs) Handles btnGrabar.Click
         pGrabarNovedad()
     End Sub
 
@@ -1177,26 +1177,26 @@ Public Class formNovedades
         pBorrarNovedad()
     End Sub
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles brnSalir.Click
+    Private Sub brnSalir_Click(sender As Object, e As EventArgs) Handles brnSalir.Click
         Me.Close()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles tsmGrabar.Click
+    Private Sub tsmGrabar_Click(sender As Object, e As EventArgs) Handles tsmGrabar.Click
         pGrabarNovedad()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles tsmCancelar.Click
+    Private Sub tsmCancelar_Click(sender As Object, e As EventArgs) Handles tsmCancelar.Click
         pCancelarNovedad()
     End Sub
 
-    Private Sub SeleccionarTodasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles cmGrabar.Click
+    Private Sub cmGrabar_Click(sender As Object, e As EventArgs) Handles cmGrabar.Click
         pGrabarNovedad()
     End Sub
 
     ''' <summary>
     ''' Like pCancelarNovedad, this enables the browse controls again afterwards.
     ''' </summary>
-    Private Sub SeleccionarNingunaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles cmCancelar.Click
+    Private Sub cmCancelar_Click(sender As Object, e As EventArgs) Handles cmCancelar.Click
         pInhabilitarControles()
         pHabilitarControles()
         oNovedad.Operacion = tVIEW

@@ -51,7 +51,7 @@ Partial Public Class formPersonas
         Next
     End Sub
 
-    Private Sub ButtonX1_Click_1(sender As System.Object, e As System.EventArgs) Handles btnBorrarHuellas.Click
+    Private Sub btnBorrarHuellas_Click(sender As System.Object, e As System.EventArgs) Handles btnBorrarHuellas.Click
         Dim objZK As New zkemkeeper.CZKEM
         Dim lng As Long, i As Integer, incrementoProgreso As Integer, u As Integer
         Dim x As Integer, per As Integer, ili() As Byte, largo As Integer, borrar As Boolean
@@ -458,7 +458,7 @@ Partial Public Class formPersonas
     ''' <summary>
     ''' The hint label is moved to fixed coordinates next to each control it describes.
     ''' </summary>
-    Private Sub PictureBox1_MouseEnter(sender As Object, e As System.EventArgs) Handles pbCamara.MouseEnter
+    Private Sub pbCamara_MouseEnter(sender As Object, e As System.EventArgs) Handles pbCamara.MouseEnter
         Dim p As System.Drawing.Point
         p.Y = 40
         p.X = 260
@@ -467,7 +467,7 @@ Partial Public Class formPersonas
         lblInfoFoto.Text = "Haga clic para buscar una foto"
     End Sub
 
-    Private Sub PictureBox1_MouseLeave(sender As Object, e As System.EventArgs) Handles pbCamara.MouseLeave
+    Private Sub pbCamara_MouseLeave(sender As Object, e As System.EventArgs) Handles pbCamara.MouseLeave
         lblInfoFoto.Text = ""
         lblInfoFoto.Visible = False
     End Sub

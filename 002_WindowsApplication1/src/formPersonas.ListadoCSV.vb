@@ -278,7 +278,7 @@ Partial Public Class formPersonas
     ''' The other controls are disabled while the panel is open. pHabilitarControles below reverses
     ''' this, and lvPersonas is handled separately in both.
     ''' </summary>
-    Private Sub ToolStripButton4_Click_1(sender As Object, e As EventArgs) Handles btnMasOperaciones.Click
+    Private Sub btnMasOperaciones_Click(sender As Object, e As EventArgs) Handles btnMasOperaciones.Click
         panelMasOperaciones.Visible = True
         pInhabilitarControles()
         lvPersonas.Enabled = False

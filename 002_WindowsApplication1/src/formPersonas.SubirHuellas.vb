@@ -11,7 +11,7 @@ Partial Public Class formPersonas
     ''' template file for USB transfer. Every step is written to upload.log, which is overwritten on
     ''' each run, and to a monthly log that is appended to.
     ''' </summary>
-    Private Sub ButtonX1_Click(sender As System.Object, e As System.EventArgs) Handles btnSubirHuellas.Click
+    Private Sub btnSubirHuellas_Click(sender As System.Object, e As System.EventArgs) Handles btnSubirHuellas.Click
         Dim axCZKEM1 As New zkemkeeper.CZKEM
         Dim fHuella As New cHuella
         Dim idwErrorCode As New Integer

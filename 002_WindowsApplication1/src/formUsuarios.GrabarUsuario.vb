@@ -509,7 +509,7 @@ Partial Public Class formUsuarios
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmEditar.Click
+    Private Sub tsmEditar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmEditar.Click
         pEditarUsuario()
     End Sub
 
@@ -591,7 +591,7 @@ Partial Public Class formUsuarios
         pNuevoUsuario()
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmGrabar.Click
+    Private Sub tsmGrabar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmGrabar.Click
         pGrabarUsuario()
     End Sub
 

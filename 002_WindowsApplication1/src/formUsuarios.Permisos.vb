@@ -261,7 +261,7 @@ Partial Public Class formUsuarios
         General.oUsuario.Cambio = True
     End Sub
 
-    Private Sub CheckBoxItem1_Click(sender As System.Object, e As System.EventArgs) Handles chkSincro.Click
+    Private Sub chkSincro_Click(sender As System.Object, e As System.EventArgs) Handles chkSincro.Click
         General.oUsuario.Cambio = True
     End Sub
 

@@ -346,7 +346,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub ButtonItem1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMMD.Click
+    Private Sub btnMMD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMMD.Click
         formMMD.ShowDialog()
     End Sub
 

@@ -213,7 +213,7 @@ jmp_lee_archivo:
     ''' The duplicate-minutes value belongs to the communication settings, not to the attendance
     ''' settings.
     ''' </summary>
-    Private Sub IntegerInput1_ValueChanged(sender As Object, e As EventArgs) Handles iiMinutosDuplicado.ValueChanged
+    Private Sub iiMinutosDuplicado_ValueChanged(sender As Object, e As EventArgs) Handles iiMinutosDuplicado.ValueChanged
         oComunicacionCFG.Cambio = True
 
     End Sub
@@ -256,7 +256,7 @@ jmp_lee_archivo:
 
 #End Region
 
-    Private Sub ButtonItem1_Click_2(sender As Object, e As EventArgs) Handles btnConceptos.Click
+    Private Sub btnConceptos_Click(sender As Object, e As EventArgs) Handles btnConceptos.Click
         formConceptos.ShowDialog()
     End Sub
 

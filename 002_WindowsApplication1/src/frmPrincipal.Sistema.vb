@@ -57,7 +57,7 @@ Partial Public Class frmPrincipal
     ''' into the config objects, write info.cfg, reconnect, update the tables, then audit. Each
     ''' failing step after validation shows its own message and sets hayError.
     ''' </summary>
-    Private Sub ButtonX6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabarCFGSistema.Click
+    Private Sub btnGrabarCFGSistema_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrabarCFGSistema.Click
         Dim COMANDO As New OleDbCommand
         Dim mdgfot As String
         Dim oAuditoria As New cAuditoria

@@ -421,7 +421,7 @@ SALIR:
     ''' Unlike the button handlers, the menu handlers call the same routines without disabling
     ''' Panel1.
     ''' </summary>
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmFechaHora.Click
+    Private Sub cmFechaHora_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmFechaHora.Click
         FuncionesZK.pActualizarFechaHora(Me.lvRegistradores)
     End Sub
 

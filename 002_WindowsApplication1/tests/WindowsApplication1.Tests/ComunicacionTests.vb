@@ -237,7 +237,7 @@ Public Class ComunicacionTests
                      Next
                      f.chkHuella.Checked = True
                      f.chkTarjetas.Checked = True
-                     Clic(f, "ButtonX1_Click")
+                     Clic(f, "btnSubirHuellas_Click")
                  End Sub)
         f.Close()
 

@@ -75,7 +75,7 @@ Public Class PersonasTests
         Dim encontrados As String = ""
         Dim f As New formPersonas
         Dim alta = Sub(legajo As String, apellido As String, nombre As String, enroll As String, tarjeta As String, grupo As String)
-                       Clic(f, "ToolStripButton1_Click")
+                       Clic(f, "btnNuevo_Click")
                        f.txtLegajo.Text = legajo
                        f.txtApellido.Text = apellido
                        f.txtNombre.Text = nombre
@@ -88,7 +88,7 @@ Public Class PersonasTests
                        f.dtiFechaAlta.Value = Today
                        f.dtiVencimiento1.Value = vence
                        f.txtVencimiento1.Text = "18:30"
-                       Clic(f, "ToolStripButton2_Click")
+                       Clic(f, "btnGrabar_Click")
                    End Sub
         Dim vistos = Dialogos(Sub()
                                   f.Show()
@@ -111,7 +111,7 @@ Public Class PersonasTests
                                   Clic(f, "EditarPersonaToolStripMenuItem_Click")
                                   f.txtNombre.Text = "Juan Carlos"
                                   f.cbAgrupacion1.Text = "Administracion"
-                                  Clic(f, "ToolStripButton2_Click")
+                                  Clic(f, "btnGrabar_Click")
                                   Elegir(f.lvPersonas, 0)
                                   Clic(f, "ToolStripButton3_Click")
                               End Sub)
@@ -161,7 +161,7 @@ Public Class PersonasTests
                                   Elegir(f.lvGrupos, 1)
                                   Clic(f, "btnBorrar_Click_1")
                                   ElegirArchivo(archivo)
-                                  Clic(f, "ToolStripButton1_Click_1")
+                                  Clic(f, "btnImportar_Click")
                               End Sub, DialogResult.Yes)
         f.Close()
 
@@ -255,7 +255,7 @@ Public Class PersonasTests
                      Clic(f, "EditarPersonaToolStripMenuItem_Click")
                      ElegirArchivo(elegida)
                      cargar(f, Sub() Clic(f, "pbCamara_Click"))
-                     Clic(f, "ToolStripButton2_Click")
+                     Clic(f, "btnGrabar_Click")
                      f.Close()
                  End Sub)
         Assert.True(File.Exists(foto))
@@ -355,7 +355,7 @@ Public Class PersonasTests
         Dim foco As Boolean
         Dialogos(Sub()
                      f.Show()
-                     Clic(f, "ToolStripButton1_Click")
+                     Clic(f, "btnNuevo_Click")
                      f.txtLegajo.Text = "1"
                      f.txtApellido.Text = "Perez"
                      f.txtNombre.Text = "Juan"
@@ -368,7 +368,7 @@ Public Class PersonasTests
                          f.dtiFechaAlta.WindowTarget.OnMessage(Message.Create(f.dtiFechaAlta.Handle, &H102, New IntPtr(AscW(tecla)), IntPtr.Zero))
                      Next
                      foco = f.dtiFechaAlta.Focused
-                     Clic(f, "ToolStripButton2_Click")
+                     Clic(f, "btnGrabar_Click")
                  End Sub)
         f.Close()
         Assert.Equal(alta.ToString("yyyyMMdd"), Ejecutar(base, "select per_fecha_alta from personas"))
@@ -389,7 +389,7 @@ Public Class PersonasTests
                      Elegir(f.lvPersonas, 0)
                      Clic(f, "EditarPersonaToolStripMenuItem_Click")
                      f.txtTarjeta.Text = ""
-                     Clic(f, "ToolStripButton2_Click")
+                     Clic(f, "btnGrabar_Click")
                  End Sub)
         f.Close()
         Assert.Equal(0L, CLng(Ejecutar(base, "select per_tarjeta from personas")))
@@ -412,7 +412,7 @@ Public Class PersonasTests
                      f.Show()
                      Application.DoEvents()
                      Clic(f, "MarcarTodasToolStripMenuItem_Click")
-                     Clic(f, "ButtonX1_Click")
+                     Clic(f, "btnSubirHuellas_Click")
                  End Sub)
         Dim progreso As Integer = f.pgProgreso.Value
         f.Close()
