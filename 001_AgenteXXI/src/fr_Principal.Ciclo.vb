@@ -13,14 +13,14 @@ Partial Public Class fr_Principal
 
         Dim difMin As Integer
         Dim reiniciar As Boolean
-        Dim AccesoTCP As String
+        Dim FalsoBD As String
 
         ' rel_Activo is compared with a boolean literal on PostgreSQL and with 0 elsewhere. The
         ' tipoBD text must match "postreSQL" exactly, or the numeric form is used.
         If AgEstacion.tipoBD = "postreSQL" Then
-            AccesoTCP = "false"
+            FalsoBD = "false"
         Else
-            AccesoTCP = "0"
+            FalsoBD = "0"
         End If
 
         reiniciar = False
@@ -39,7 +39,7 @@ Partial Public Class fr_Principal
             ' This MaxId is not filtered by station, so ErrTec can hold every active clock. If
             ' there are no active rows it is NULL, which maps to 0. An id above 32767 fails the
             ' Short conversion and stops the cycle.
-            datRel = New OleDb.OleDbDataAdapter("SELECT MAX(idReloj) as MaxId FROM Registradores WHERE NOT (rel_Activo = " & AccesoTCP & ")", cnnGral)
+            datRel = New OleDb.OleDbDataAdapter("SELECT MAX(idReloj) as MaxId FROM Registradores WHERE NOT (rel_Activo = " & FalsoBD & ")", cnnGral)
             dstRel = New DataTable
             datRel.Fill(dstRel)
             If VarType(dstRel.Rows(0).Item(0)) = VariantType.Null Then
@@ -64,7 +64,7 @@ Partial Public Class fr_Principal
         Try
             ' The clock list is read once before the loop. Clocks added or deactivated later are
             ' picked up only when Ciclo starts again.
-            datRel = New OleDb.OleDbDataAdapter("SELECT * FROM Registradores WHERE NOT (rel_Activo = " & AccesoTCP & ")  AND rel_estacion = " & AgEstacion.Id & " AND rel_modelo IN('3', '4', '5', '6') " & "ORDER BY idReloj ASC", cnnGral)
+            datRel = New OleDb.OleDbDataAdapter("SELECT * FROM Registradores WHERE NOT (rel_Activo = " & FalsoBD & ")  AND rel_estacion = " & AgEstacion.Id & " AND rel_modelo IN('3', '4', '5', '6') " & "ORDER BY idReloj ASC", cnnGral)
             dstRel = New DataTable
             datRel.Fill(dstRel)
         Catch ex As Exception
