@@ -249,7 +249,7 @@ Partial Module General
                                      Registrador.Velocidad & ",'" &
                                      fTextoSQL(Registrador.Archivo) & "','" &
                                      fTextoSQL(Registrador.Clave) & "','" &
-                                     Registrador.Activo & "'," & oRegistrador.Estacion & ", '" & fTextoSQL(oRegistrador.Estado) & "','" & oRegistrador.EsLector & "','" & oRegistrador.ControlAsistencia & "','" & fTextoSQL(oRegistrador.tipoAcceso) & "'," & oRegistrador.tiempoApertura & ",'" & fTextoSQL(oRegistrador.modoTarjeta) & "','" & fTextoSQL(oRegistrador.numeroSerie) & "')"
+                                     Registrador.Activo & "'," & Registrador.Estacion & ", '" & fTextoSQL(Registrador.Estado) & "','" & Registrador.EsLector & "','" & Registrador.ControlAsistencia & "','" & fTextoSQL(Registrador.tipoAcceso) & "'," & Registrador.tiempoApertura & ",'" & fTextoSQL(Registrador.modoTarjeta) & "','" & fTextoSQL(Registrador.numeroSerie) & "')"
             Else
                 cm.CommandText = "insert into registradores " &
                                    "(rel_descripcion, " &
