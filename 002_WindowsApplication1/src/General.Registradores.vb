@@ -284,7 +284,7 @@ Partial Module General
             End If
 
             If iResultado >= 0 Then 'Todo OK. Tenemos que buscar el ID del registrador
-                cm.CommandText = "select * from registradores where rel_descripcion =  '" & fTextoSQL(oRegistrador.Descripcion) & "'"
+                cm.CommandText = "select * from registradores where rel_descripcion =  '" & fTextoSQL(Registrador.Descripcion) & "'"
                 dr = cm.ExecuteReader
 
                 Do While dr.Read()

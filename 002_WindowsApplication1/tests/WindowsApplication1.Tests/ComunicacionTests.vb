@@ -94,6 +94,23 @@ Public Class ComunicacionTests
                      Filas(base, "select cmd_idreloj || '|' || cmd_comando || '|' || cmd_descripcion as fila from comandos order by idcomando"))
     End Sub
 
+    ' A clock added from an object other than the global one: its columns and the returned id
+    ' are the added clock's.
+    <Fact>
+    Public Sub AltaDeRelojDesdeSuObjeto()
+        Dim base As String = NuevaBase("t46_alta_reloj")
+        Preparar(base)
+        Ejecutar(base, Relojes & "('1', 'Global', '1', '127.0.0.30', 4370, 1, '', 0, '', '', true, false, false, 'E', 1, '0', 0)")
+        General.oRegistrador = New cRegistrador With {.Descripcion = "Global", .Estado = "0", .tipoAcceso = "E", .tiempoApertura = 1, .modoTarjeta = "0", .numeroSerie = "G1"}
+        Dim r As New cRegistrador With {.Descripcion = "Puerta", .Numero = "2", .Modelo = "4", .IP = "127.0.0.31", .TCP = 4370, .TipoComunicacion = 1, .serie = "",
+            .Velocidad = "0", .Archivo = "", .Clave = "", .Activo = True, .Estacion = 1, .Estado = "1", .EsLector = True, .ControlAsistencia = True,
+            .tipoAcceso = "S", .tiempoApertura = 5, .modoTarjeta = "5", .numeroSerie = "P2"}
+        Dim id As Integer = General.fAltaRegistrador(General.oCNX, r)
+        Assert.Equal("Puerta|1|1|true|true|S|5|5|P2", Filas(base, "select rel_descripcion || '|' || rel_estacion || '|' || rel_estado || '|' || rel_eslector || '|' || rel_controlasistencia || '|' || " &
+                     "rel_tipoacceso || '|' || rel_tiempoapertura || '|' || rel_modotarjeta || '|' || rel_numeroserie as fila from registradores where rel_descripcion = 'Puerta'"))
+        Assert.Equal(CInt(Ejecutar(base, "select idreloj from registradores where rel_descripcion = 'Puerta'")), id)
+    End Sub
+
     ' Tests the connection of a clock, showing its information; sets the time of the checked one;
     ' a clock that doesn't answer is reported with its error.
     <Fact>
