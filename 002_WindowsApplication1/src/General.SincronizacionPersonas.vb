@@ -776,8 +776,8 @@ Partial Module General
                 ' open. Deleting the source after the copy keeps the next run from reprocessing
                 ' these lines.
                 srLECTURA.Close()
-                srLOG.Close()
-                srLOGERROR.Close()
+                srLOG.Flush()
+                srLOGERROR.Flush()
 
                 File.Copy(oCfgSincro.sArchivo, oCfgSincro.sArchivo + "-" & sFechaHora)
                 File.Delete(oCfgSincro.sArchivo)

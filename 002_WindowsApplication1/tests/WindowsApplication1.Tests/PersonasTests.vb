@@ -310,6 +310,25 @@ Public Class PersonasTests
         Assert.Equal(archivo & "|" & Today.ToString("yyyyMMdd"), Ejecutar(base, "select archivo || '|' || ultimasincrofecha from cfgsincropersonas"))
     End Sub
 
+    ' A run that finds a backup of its own minute already there: the failed copy is logged, the
+    ' source file is kept and the time of the sync is still saved.
+    <Fact>
+    Public Sub SincronizacionConRespaldoExistente()
+        Dim base As String = NuevaBase("t46_sincro_respaldo")
+        Preparar(base, General.pAsisXXI)
+        Dim archivo As String = Path.Combine(Path.GetTempPath(), "t46_sincro_" & Guid.NewGuid().ToString("N") & ".txt")
+        File.WriteAllLines(archivo, {"X;3;13;Mal;Operacion;Mensual;Ventas;N;Manana;N;;N;;;;"})
+        For Each minuto As Date In {Now, Now.AddMinutes(1)}
+            File.WriteAllText(archivo & "-" & minuto.ToString("yyyy-MM-dd_HH-mm"), "")
+        Next
+        General.oCfgSincro.sArchivo = archivo
+        General.pSincronizarPersonas()
+
+        Assert.True(File.Exists(archivo))
+        Assert.Contains("Error de sistema", File.ReadAllText(Directory.GetFiles(Carpeta, "sincro-ultima-error.log", SearchOption.AllDirectories).OrderBy(Function(a) File.GetLastWriteTime(a)).Last()))
+        Assert.Equal(Today.ToString("yyyyMMdd"), Ejecutar(base, "select ultimasincrofecha from cfgsincropersonas"))
+    End Sub
+
     ' The camera stand-in has no device, so the scanner says the configured camera is missing; the
     ' blank frames that a started device sends hold no code: the scanner reads nothing from them
     ' and keeps scanning.
