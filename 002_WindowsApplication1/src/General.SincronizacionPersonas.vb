@@ -785,8 +785,8 @@ Partial Module General
                 srLOG.WriteLine(" > > > > > Error de sistema : " & ex.Message & ". estado: " & Paso)
                 srLOGERROR.WriteLine(" > > > > > Error de sistema : " & ex.Message & ". estado: " & Paso)
                 srLECTURA.Close()
-                srLOG.Close()
-                srLOGERROR.Close()
+                srLOG.Flush()
+                srLOGERROR.Flush()
             End Try
 
         Else
@@ -816,8 +816,8 @@ Partial Module General
             srLOG.WriteLine(" > > > > > Error al actualizar datos de ultima sincronizacion")
         End Try
 
-' This is reached both after a normal run and from a connection failure. Logs already closed above
-' are closed again here.
+' This is reached both after a normal run and from a connection failure. The logs are only
+' flushed above, so they stay open for the last-sync handler and are closed here.
 cerrar:
         srLOG.Close()
         srLOGERROR.Close()
