@@ -118,12 +118,12 @@ Partial Module General
 
             ' The window start is on an earlier day, so it crosses midnight. Example: punch at
             ' 00:03 (3) with MinutosDuplicado 5 starts at 23:58 (1438) the day before. Rows then
-            ' match from date fechaDesde at minute 1438 or later, or on the punch date up to
+            ' match on date fechaDesde at minute 1438 or later, or on the punch date up to
             ' minute 3.
             If sFechaHora < sFecha Then
 
                 oComando.CommandText = "select * from fichadas " & _
-                                        "where ((fichada_fecha >= ? and fichada_hora >= ?" & _
+                                        "where ((fichada_fecha = ? and fichada_hora >= ?" & _
                                         " and  fichada_hora <= 1440 )" & _
                                         " or (fichada_fecha = ? and fichada_hora <= ? and  fichada_hora >= 0))" & _
                                         " and " & sFiltroNumero & "? and fichada_idreloj = ?"

@@ -314,6 +314,19 @@ Public Class ComunicacionTests
         Assert.False(File.Exists(archivo))
     End Sub
 
+    ' A record a few minutes after midnight is a duplicate of the same card and clock within the
+    ' duplicates minutes before it, late on the day before, but not of one late on its own day.
+    <Fact>
+    Public Sub DuplicadaTrasLaMedianoche()
+        Dim base As String = NuevaBase("t46_duplicada")
+        Ingresar(base)
+        General.oComunicacionCFG.MinutosDuplicado = 5
+        Ejecutar(base, "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_idreloj) values ('20250316', 1439, '42', 1), ('20250316', 1439, '43', 1), ('20250315', 1439, '43', 1)")
+
+        Assert.False(General.fControlFichadaDuplicada(New cFichada With {.Fecha = "20250316", .Hora = 3, .Numero = "42", .idReloj = 1}, General.oCNX))
+        Assert.True(General.fControlFichadaDuplicada(New cFichada With {.Fecha = "20250316", .Hora = 3, .Numero = "43", .idReloj = 1}, General.oCNX))
+    End Sub
+
     ' Lists today's records at the start and finds the stored ones by date, surname, clock and
     ' unassigned; a date in another form is refused.
     <Fact>
