@@ -53,8 +53,8 @@ Partial Module General
 
                 oLvItem.SubItems.Add(oDataReader("aud_funcion"))
                 oLvItem.SubItems.Add(oDataReader("aud_operacion"))
-                oLvItem.SubItems.Add(oDataReader("aud_Despues"))
-                oLvItem.SubItems.Add(oDataReader("aud_Antes"))
+                oLvItem.SubItems.Add(oDataReader("aud_Despues").ToString)
+                oLvItem.SubItems.Add(oDataReader("aud_Antes").ToString)
 
                 ' The row counter starts at zero and is passed to fEsImpar to decide which rows
                 ' get a gray background.

@@ -231,6 +231,22 @@ Public Class SistemaTests
                       "", "False"}, listas)
     End Sub
 
+    ' An audit record of an insert has no before value and one of a delete no after value; the
+    ' list shows them with that column empty.
+    <Fact>
+    Public Sub AuditoriaSinAntesNiDespues()
+        Dim base As String = NuevaBase("t46_auditoria")
+        Ingresar(base)
+        Ejecutar(base, "insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_operacion, aud_despues) values (now(), -1, 'Usuarios', 'Alta', 'Usu: Perez Juan');" &
+                 "insert into auditoria (aud_fecha, aud_idusuario, aud_funcion, aud_operacion, aud_antes) values (now(), -1, 'Usuarios', 'Baja', 'Usu: Perez Juan')")
+        Dim lista As New ListView
+
+        General.pCargarListaAuditoria("select * from auditoria order by idauditoria", lista)
+
+        Assert.Equal({"Usuarios|Alta|Usu: Perez Juan|", "Usuarios|Baja||Usu: Perez Juan"},
+                     lista.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(5).Text))
+    End Sub
+
     ' Adds stations with their clocks, refuses an empty description, renames one and deletes
     ' another; the clocks point at their station and each change is in the audit.
     <Fact>
