@@ -178,6 +178,7 @@ Partial Module General
 
                     lstHuellas.Add(oHuella)
                 End While
+                dr.Close()
 
             ElseIf tipoFP = "FC" Then
                 comando.CommandText = "select * from huellasfc where idpersona = " & ID
@@ -188,6 +189,7 @@ Partial Module General
                     oHuella.Tmp = dr.Item("hue_tmp")
                     lstHuellas.Add(oHuella)
                 End While
+                dr.Close()
             ElseIf tipoFP = "FPVL" Then
                 comando.CommandText = "select * from huellasfpvl where idpersona = " & ID
                 dr = comando.ExecuteReader
@@ -197,6 +199,7 @@ Partial Module General
                     oHuella.Tmp = dr.Item("hue_tmp")
                     lstHuellas.Add(oHuella)
                 End While
+                dr.Close()
             End If
 
         Catch ex As Exception
