@@ -246,6 +246,8 @@ Partial Module General
             ' Answering No leaves the routine before any change.
             If dr1.HasRows And bConfirmacion Then
                 If MessageBox.Show("Hay personas con vencimientos caducos, desea ejecutar la inhabilitacion de tarjetas?", "Control de vencimientos.", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                    dr1.Close()
+                    frmPrincipal.TimerVencimientos.Enabled = True
                     Exit Sub
                 End If
             End If

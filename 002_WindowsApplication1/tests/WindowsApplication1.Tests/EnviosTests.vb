@@ -233,4 +233,25 @@ Public Class EnviosTests
         Assert.Equal("1|01400101|Baja tarjeta;1|01400102|Baja tarjeta;2|02400101|Baja tarjeta;2|02400102|Baja tarjeta", Ejecutar(base, "select string_agg(cmd_idreloj || '|' || cmd_comando || '|' || cmd_descripcion, ';' order by cmd_idreloj, cmd_comando) from comandos"))
     End Sub
 
+    ' Answering No to the confirmation leaves the cards as they are and the timer running.
+    <Fact>
+    Public Sub ControlDeVencimientosNoConfirmadoSigueConElTimer()
+        Dim base As String = NuevaBase("t46_vencimientos")
+        Ejecutar(base, "insert into personas (per_legajo, per_apellido, per_numero, per_idperfil, per_vencimiento1) values ('1', 'Vencida', 101, 1, '" & Today.AddDays(-1).ToString("yyyyMMdd") & "')")
+        Ingresar(base)
+        Dim principal As frmPrincipal = WindowsApplication1.My.MyProject.Forms.frmPrincipal
+        Dim vistos As List(Of String)
+        Dim encendido As Boolean
+        Try
+            vistos = Dialogos(Sub() General.pControlVencimientos(General.oCNX, True, True), DialogResult.No)
+            encendido = principal.TimerVencimientos.Enabled
+        Finally
+            principal.TimerVencimientos.Enabled = False
+        End Try
+
+        Assert.Equal({"Control de vencimientos.: Hay personas con vencimientos caducos, desea ejecutar la inhabilitacion de tarjetas?"}, vistos)
+        Assert.True(encendido)
+        Assert.Equal(101L, CLng(Ejecutar(base, "select per_numero from personas")))
+    End Sub
+
 End Class
