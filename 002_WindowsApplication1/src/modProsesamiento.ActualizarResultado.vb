@@ -5,6 +5,7 @@ Partial Module modProsesamiento
     Public Sub pActualizarResultado(ByVal oresultadommd As cResultado, ByVal oCNX As OleDbConnection, ByVal bGrabarAuditoria As Boolean)
 
         Dim oCMD As New OleDbCommand
+        Dim trnResultado As OleDbTransaction = Nothing
         Dim i As Integer
         Dim oAuditoria As New cAuditoria
         Dim oResultAux As New cResultado
@@ -192,6 +193,10 @@ Partial Module modProsesamiento
             ' The connection is opened only if it is closed, and it is left open afterwards
             ' because the caller owns it.
             If oCNX.State = ConnectionState.Closed Then oCNX.Open()
+            ' The update, the delete and the inserts share one transaction, so a failing
+            ' statement leaves the stored result and its punches as they were.
+            trnResultado = oCNX.BeginTransaction()
+            oCMD.Transaction = trnResultado
             oCMD.ExecuteNonQuery()
             ' The same command is reused for the delete and the inserts, which have no
             ' placeholders, so the observation parameter is removed first.
@@ -207,11 +212,13 @@ Partial Module modProsesamiento
                                     "values (" & oresultadommd.ID & ",'" & oresultadommd.Fichadas(i).Fecha & "','" & oresultadommd.Fichadas(i).Hora & "')"
                 oCMD.ExecuteNonQuery()
             Next
+            trnResultado.Commit()
 
         Catch ex As Exception
             ' The error is shown with the failing SQL and is not rethrown. Statements already
-            ' executed stay applied, later ones are skipped, and the flags below are cleared
-            ' anyway.
+            ' executed are rolled back, later ones are skipped, and the flags below are cleared
+            ' anyway; audit rows written above stay.
+            If trnResultado IsNot Nothing Then trnResultado.Rollback()
             MessageBox.Show(ex.Message & " " & oCMD.CommandText,
                             "Rutina Actualizar resultado",
                             MessageBoxButtons.OK,

@@ -234,6 +234,22 @@ Public Class AsistenciaTests
         m.Close()
     End Sub
 
+    ' A save of a day (pActualizarResultado) whose second punch cannot be stored shows the error
+    ' and leaves the stored day and its punches as they were.
+    <Fact>
+    Public Sub GrabarResultadoFallidoNoPierdeFichadas()
+        Dim base As String = NuevaBase("t46_resultado")
+        Dim lunes As Date = Semana(base)
+        Dialogos(Sub() modProsesamiento.pProcesar())
+        Dim id As Long = CLng(Ejecutar(base, "select idresultado from resultados where res_idpersona = 1 and res_fecha = '" & Dia(lunes) & "'"))
+        Dim r = modProsesamiento.fBuscarResultado(id, General.oCNX)
+        r.S1 = 1000
+        r.Fichadas(0).Hora = 470
+        r.Fichadas(1).Fecha = Dia(lunes) & "00"
+        Assert.Single(Dialogos(Sub() modProsesamiento.pActualizarResultado(r, General.oCNX, False)))
+        Assert.Equal("1020 478 1020", Ejecutar(base, "select res_s1 || ' ' || (select string_agg(fichada_res_hora::text, ' ' order by fichada_res_hora) from fichadasresultado where idresultado = " & id & ") from resultados where idresultado = " & id))
+    End Sub
+
     ' Concepts: labels, codes, rounding and export codes saved from the screen; a unit of 0 is
     ' saved as 1.
     <Fact>
