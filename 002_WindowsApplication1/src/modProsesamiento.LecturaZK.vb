@@ -528,6 +528,7 @@ lFin:
 
         Catch ex As Exception
             wLOG.WriteLine(Now & " ** Error en rutina pLeerReloj. Error: " & ex.Message)
+            If swArchFichada IsNot Nothing Then swArchFichada.Close()
             frmPrincipal.pAgregarItmMonitoreo(Now, oRegistrador.Descripcion, "error", ex.Message, 1)
             oComunicacionCFG.ComunicacionEnEjecucion = False
 
