@@ -41,6 +41,7 @@ Module md_Declaraciones
     Public SMTP_Clave As String
     Public SMTP_Destinatario As String
     Public SMTP_Remitente As String
+    Public SMTP_SSL As Boolean
 
     'Variables para la conexión a la Base de Datos
     Public cnnGral As OleDb.OleDbConnection
@@ -176,6 +177,7 @@ Module md_Declaraciones
         SMTP_Clave = CStr(dstCfgAcc.Rows(0).Item("acc_SMTP_psw"))
         SMTP_Destinatario = CStr(dstCfgAcc.Rows(0).Item("acc_SMTP_des"))
         SMTP_Remitente = CStr(dstCfgAcc.Rows(0).Item("acc_SMTP_rte"))
+        SMTP_SSL = CBool(dstCfgAcc.Rows(0).Item("acc_SMTP_ssl"))
 
         Dim miComando As New OleDb.OleDbCommand
         Dim reader As OleDb.OleDbDataReader
@@ -421,7 +423,7 @@ Module md_Declaraciones
             Dim SmtpMail As New System.Net.Mail.SmtpClient
             SmtpMail.Host = SMTP_Url
             SmtpMail.Port = SMTP_Puerto
-            SmtpMail.EnableSsl = False
+            SmtpMail.EnableSsl = SMTP_SSL
             SmtpMail.Credentials = New System.Net.NetworkCredential(SMTP_Usuario, SMTP_Clave)
 
             SmtpMail.Send(Mail)

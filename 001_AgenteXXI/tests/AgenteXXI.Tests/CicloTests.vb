@@ -93,6 +93,45 @@ Public Class CicloTests
         Assert.Contains("Baja tarjeta 00077", log)
     End Sub
 
+    ' An alert mail through the configured SMTP server (aiosmtpd from Debian's packages, which
+    ' offers no TLS): sent while the main program's SSL setting is off; with it on, the client asks
+    ' for TLS before the user and password go out, and the send fails.
+    <Fact>
+    Public Sub ElMailDeAlertaUsaElSslConfigurado()
+        Dim base = NuevaBase("t46_agente_mail")
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim buzon = Path.Combine(Path.GetTempPath(), "t46_buzon_" & Guid.NewGuid().ToString("N"))
+        Dim smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:" & puerto & " -c aiosmtpd.handlers.Mailbox " & buzon) With {.UseShellExecute = False})
+        Try
+            Ejecutar(base, "update cfgaccesos set acc_smtp_url = '127.0.0.1', acc_smtp_pto = " & puerto & ", acc_smtp_usu = 'agente', acc_smtp_psw = 'clave', acc_smtp_rte = 'agente@example.com', acc_smtp_des = 'soporte@example.com', acc_smtp_ssl = false")
+            Assert.True(ConectarBD(New Estacion With {.tipoBD = bdPG, .servidorBD = "127.0.0.1", .nombreBD = base, .usuarioBD = "asistencia", .claveBD = "asistencia"}, errBD))
+            Dim espera = Now.AddSeconds(10)
+            Do
+                Try
+                    Using New Net.Sockets.TcpClient("127.0.0.1", puerto)
+                    End Using
+                    Exit Do
+                Catch ex As Net.Sockets.SocketException
+                    Threading.Thread.Sleep(100)
+                End Try
+            Loop While Now < espera
+            LeerCfg()
+            Assert.Equal("0", EnviarMail("Alerta", "Sin comunicacion"))
+            Ejecutar(base, "update cfgaccesos set acc_smtp_ssl = true")
+            LeerCfg()
+            Assert.NotEqual("0", EnviarMail("Alerta", "Sin comunicacion"))
+            Assert.Single(Directory.GetFiles(Path.Combine(buzon, "new")))
+        Finally
+            smtp.Kill()
+            cnnGral.Close()
+            File.Delete(Path.Combine(Application.StartupPath, "Tareas.log"))
+            If Directory.Exists(buzon) Then Directory.Delete(buzon, True)
+        End Try
+    End Sub
+
     Private Function NuevaBase(nombre As String) As String
         Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
             c.Open()
