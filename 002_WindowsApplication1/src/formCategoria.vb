@@ -166,7 +166,7 @@ Public Class formCategoria
             End If
 
             ' Relies on the list columns coming in this order: ID, description, then the flags at
-            ' 2 to 8. ControlFranco is not read from the list, so it keeps its previous value.
+            ' 2 to 8. ControlFranco has no list column, so it is read from the category's row.
             oCategoria.IDCategoria = lvCategorias.Items(I).Text
             oCategoria.Descripcion = lvCategorias.Items(I).SubItems(1).Text
             oCategoria.ControlAusencia = lvCategorias.Items(I).SubItems(2).Text
@@ -176,6 +176,7 @@ Public Class formCategoria
             oCategoria.ControlPausa = lvCategorias.Items(I).SubItems(6).Text
             oCategoria.ControlPausaHorario = lvCategorias.Items(I).SubItems(7).Text
             oCategoria.ControlFeriado = lvCategorias.Items(I).SubItems(8).Text
+            oCategoria.ControlFranco = fBuscarCategoria(oCategoria.IDCategoria, oCNX).ControlFranco
         Else
             ' An empty list leaves ID -1 and blank flags, which pMostrarCategoria shows as all
             ' unchecked.

@@ -466,6 +466,25 @@ Public Class AsistenciaTests
         c.Close()
     End Sub
 
+    ' A category chosen in the list after another one is saved with its own day-off (franco) flag.
+    <Fact>
+    Public Sub CategoriaConservaSuFranco()
+        Dim base As String = NuevaBase("t46_cat_franco")
+        Ejecutar(base, "insert into categorias (cat_descripcion, cat_ausencia, cat_tarde, cat_anticipada, cat_psp, cat_pausa, cat_feriado, cat_franco, cat_pausa_horario) values ('Operarios', 'S', 'S', 'S', 'N', 'N', 'S', 'N', 'N'), ('Serenos', 'S', 'S', 'S', 'N', 'N', 'S', 'S', 'N')")
+        Preparar(base)
+        Dim c As New formCategoria
+        c.Show()
+        Elegir(c.lvCategorias, 1)
+        Dialogos(Sub()
+                     c.tsmEditar.PerformClick()
+                     c.txtDescripcion.Text = "Vigilancia"
+                     c.btnGrabar.PerformClick()
+                 End Sub)
+        Assert.Equal("Operarios|N; Vigilancia|S",
+                     Ejecutar(base, "select string_agg(cat_descripcion || '|' || cat_franco, '; ' order by idcategoria) from categorias"))
+        c.Close()
+    End Sub
+
     ' Novelties: a justification for a chosen person, a schedule change and an overtime
     ' authorization for the whole company added, one edited and one deleted; a period that ends
     ' before it starts is refused.
