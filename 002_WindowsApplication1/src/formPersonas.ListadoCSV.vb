@@ -129,10 +129,12 @@ Partial Public Class formPersonas
         Dim cmd As New OleDbCommand
         Dim drw As OleDbDataReader
 
+        Dim Agrup1 As String = oSistemaCFG.Agrupacion1
+        If Agrup1.Length <= 0 Then Agrup1 = "Agrupacion1"
         Dim Agrup2 As String = oSistemaCFG.Agrupacion2
 
         ' These aliases serve as SQL column aliases, CSV headers and reader keys. An empty setting
-        ' falls back to a fixed name so the query still parses. Agrupacion1 has no fallback.
+        ' falls back to a fixed name so the query still parses.
         If Agrup2.Length <= 0 Then Agrup2 = "Agrupacion2"
         Dim Agrup3 As String = oSistemaCFG.Agrupacion3
 
@@ -145,7 +147,7 @@ Partial Public Class formPersonas
             ' The category and agrupacion1 joins are INNER, so people without a matching row in
             ' either are left out of the export. The schedule, agrupacion2, agrupacion3 and
             ' access-profile joins are outer and keep the person with empty values.
-            consulta = "SELECT idpersona as ID, per_apellido as APELLIDO, per_nombre as NOMBRE, per_legajo as LEGAJO, per_nombre_corto as NOMBRE_CORTO, per_numero as idFICHADA, per_tarjeta as TARJETA_ZK, agrup1_descripcion as " & oSistemaCFG.Agrupacion1 & ", agrup2_descripcion as " & Agrup2 & ", agrup3_descripcion as " & Agrup3 & ", hor_descripcion as HORARIO_LABORAL, cat_descripcion as CATEGORIA, per_extras as EXTRAS, per_inicio_rotacion as INICIO_ROTACION, per_sabado_ingles as SABADO_INGLES, per_privilegio_reloj as PRIVILEGIO_RELOJ, per_fecha_baja as FECHA_BAJA, per_descripcion as PERFIL_ACCESO, per_empresa_visita as EMPRESA_VISITA, per_vencimiento1 as VENCIMIENTO_TARJETA, per_vencimiento2 as OTRO_VENCIMIENTO, per_direccion as DIRECCION, per_telefono as TELEFONO, per_fechaNacimiento as FECHA_NACIMIENTO, per_mail as CORREO_ELECTRONICO, per_fecha_alta as FECHA_ALTA, per_cuil as CUIL FROM accesosperfiles pa RIGHT JOIN (agrupacion1 ag1 INNER JOIN (agrupacion2 ag2 RIGHT JOIN (agrupacion3 ag3 RIGHT JOIN (horarios h RIGHT JOIN (categorias c INNER JOIN personas p ON p.per_categoria = c.idcategoria) ON h.idhorario = p.per_horario)ON ag3.idagrupacion3 =  p.per_agrupacion3) ON ag2.idagrupacion2 = p.per_agrupacion2) ON ag1.idagrupacion1 = p.per_agrupacion1) ON pa.idperfil = p.per_idperfil"
+            consulta = "SELECT idpersona as ID, per_apellido as APELLIDO, per_nombre as NOMBRE, per_legajo as LEGAJO, per_nombre_corto as NOMBRE_CORTO, per_numero as idFICHADA, per_tarjeta as TARJETA_ZK, agrup1_descripcion as " & Agrup1 & ", agrup2_descripcion as " & Agrup2 & ", agrup3_descripcion as " & Agrup3 & ", hor_descripcion as HORARIO_LABORAL, cat_descripcion as CATEGORIA, per_extras as EXTRAS, per_inicio_rotacion as INICIO_ROTACION, per_sabado_ingles as SABADO_INGLES, per_privilegio_reloj as PRIVILEGIO_RELOJ, per_fecha_baja as FECHA_BAJA, per_descripcion as PERFIL_ACCESO, per_empresa_visita as EMPRESA_VISITA, per_vencimiento1 as VENCIMIENTO_TARJETA, per_vencimiento2 as OTRO_VENCIMIENTO, per_direccion as DIRECCION, per_telefono as TELEFONO, per_fechaNacimiento as FECHA_NACIMIENTO, per_mail as CORREO_ELECTRONICO, per_fecha_alta as FECHA_ALTA, per_cuil as CUIL FROM accesosperfiles pa RIGHT JOIN (agrupacion1 ag1 INNER JOIN (agrupacion2 ag2 RIGHT JOIN (agrupacion3 ag3 RIGHT JOIN (horarios h RIGHT JOIN (categorias c INNER JOIN personas p ON p.per_categoria = c.idcategoria) ON h.idhorario = p.per_horario)ON ag3.idagrupacion3 =  p.per_agrupacion3) ON ag2.idagrupacion2 = p.per_agrupacion2) ON ag1.idagrupacion1 = p.per_agrupacion1) ON pa.idperfil = p.per_idperfil"
 
             consultaWhere = ""
 
@@ -217,7 +219,7 @@ Partial Public Class formPersonas
 
                 ' The header order must match the field order written per row. FECHA ALTA sits
                 ' before FECHA BAJA here, unlike in the query.
-                textoSalida = "ID" & Delimitador & "APELLIDO" & Delimitador & "NOMBRE" & Delimitador & "LEGAJO" & Delimitador & "NOMBRE CORTO" & Delimitador & "ID FICHADA" & Delimitador & "TARJETA ZK" & Delimitador & oSistemaCFG.Agrupacion1 & Delimitador & Agrup2 & Delimitador & Agrup3 & Delimitador & "HORARIO LABORAL" & Delimitador & "CATEGORIA" & Delimitador & "EXTRAS" & Delimitador & "INICIO ROTACION" & Delimitador & "SABADO INGLES" & Delimitador & "PRIVILEGIO RELOJ" & Delimitador & "FECHA ALTA" & Delimitador & "FECHA BAJA" & Delimitador & "PERFIL DE ACCESO" & Delimitador & "EMPRESA VISITA" & Delimitador & "VENCIMIENTO TARJETA" & Delimitador & "OTRO VENCIMIENTO" & Delimitador & "DIRECCION" & Delimitador & "TELEFONO" & Delimitador & "FECHA NACIMIENTO" & Delimitador & "CORREO ELECTRONICO" & Delimitador & "CUIL"
+                textoSalida = "ID" & Delimitador & "APELLIDO" & Delimitador & "NOMBRE" & Delimitador & "LEGAJO" & Delimitador & "NOMBRE CORTO" & Delimitador & "ID FICHADA" & Delimitador & "TARJETA ZK" & Delimitador & Agrup1 & Delimitador & Agrup2 & Delimitador & Agrup3 & Delimitador & "HORARIO LABORAL" & Delimitador & "CATEGORIA" & Delimitador & "EXTRAS" & Delimitador & "INICIO ROTACION" & Delimitador & "SABADO INGLES" & Delimitador & "PRIVILEGIO RELOJ" & Delimitador & "FECHA ALTA" & Delimitador & "FECHA BAJA" & Delimitador & "PERFIL DE ACCESO" & Delimitador & "EMPRESA VISITA" & Delimitador & "VENCIMIENTO TARJETA" & Delimitador & "OTRO VENCIMIENTO" & Delimitador & "DIRECCION" & Delimitador & "TELEFONO" & Delimitador & "FECHA NACIMIENTO" & Delimitador & "CORREO ELECTRONICO" & Delimitador & "CUIL"
 
 
                 objWriter.WriteLine(textoSalida)
@@ -246,7 +248,7 @@ Partial Public Class formPersonas
                         ' than 4 characters is written as an empty field.
                         If fechaBaja.Length < 4 Then fechaBaja = ""
 
-                        textoSalida = drw("id") & Delimitador & drw("APELLIDO") & Delimitador & drw("NOMBRE") & Delimitador & drw("LEGAJO") & Delimitador & drw("NOMBRE_CORTO") & Delimitador & drw("idFICHADA") & Delimitador & drw("TARJETA_ZK") & Delimitador & drw(oSistemaCFG.Agrupacion1) & Delimitador & drw(Agrup2) & Delimitador & drw(Agrup3) & Delimitador & drw("HORARIO_LABORAL") & Delimitador & drw("CATEGORIA") & Delimitador & drw("EXTRAS") & Delimitador & drw("INICIO_ROTACION") & Delimitador & drw("SABADO_INGLES") & Delimitador & drw("PRIVILEGIO_RELOJ") & Delimitador & fechaAlta & Delimitador & fechaBaja & Delimitador & drw("PERFIL_ACCESO") & Delimitador & drw("EMPRESA_VISITA") & Delimitador & drw("VENCIMIENTO_TARJETA") & Delimitador & drw("OTRO_VENCIMIENTO") & Delimitador & drw("DIRECCION") & Delimitador & drw("TELEFONO") & Delimitador & drw("FECHA_NACIMIENTO") & Delimitador & drw("CORREO_ELECTRONICO") & Delimitador & drw("CUIL")
+                        textoSalida = drw("id") & Delimitador & drw("APELLIDO") & Delimitador & drw("NOMBRE") & Delimitador & drw("LEGAJO") & Delimitador & drw("NOMBRE_CORTO") & Delimitador & drw("idFICHADA") & Delimitador & drw("TARJETA_ZK") & Delimitador & drw(Agrup1) & Delimitador & drw(Agrup2) & Delimitador & drw(Agrup3) & Delimitador & drw("HORARIO_LABORAL") & Delimitador & drw("CATEGORIA") & Delimitador & drw("EXTRAS") & Delimitador & drw("INICIO_ROTACION") & Delimitador & drw("SABADO_INGLES") & Delimitador & drw("PRIVILEGIO_RELOJ") & Delimitador & fechaAlta & Delimitador & fechaBaja & Delimitador & drw("PERFIL_ACCESO") & Delimitador & drw("EMPRESA_VISITA") & Delimitador & drw("VENCIMIENTO_TARJETA") & Delimitador & drw("OTRO_VENCIMIENTO") & Delimitador & drw("DIRECCION") & Delimitador & drw("TELEFONO") & Delimitador & drw("FECHA_NACIMIENTO") & Delimitador & drw("CORREO_ELECTRONICO") & Delimitador & drw("CUIL")
 
 
                         objWriter.WriteLine(textoSalida)

@@ -196,6 +196,26 @@ Public Class PersonasTests
         Assert.Equal({"Ventas"}, f.lvGrupos.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
     End Sub
 
+    ' The people list exported to CSV while the first grouping has no name in the settings.
+    <Fact>
+    Public Sub ListadoCsvSinNombreDeLaAgrupacion1()
+        Dim base As String = BaseConUnGrupo("t46_per_csv")
+        Ejecutar(base, "update cfggeneral set agrupacion1 = '';" &
+                 "insert into personas (per_legajo, per_apellido, per_nombre, per_agrupacion1, per_horario, per_categoria, per_fecha_alta, per_fecha_baja) values ('1', 'Perez', 'Juan', 1, 1, 1, '20250301', '')")
+        Preparar(base, General.pAsisChekinXXI)
+        Dim f As New formPersonas
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  ' No program here opens .csv files, so opening the written file fails.
+                                  Assert.IsType(Of System.ComponentModel.Win32Exception)(Assert.Throws(Of TargetInvocationException)(Sub() Clic(f, "btnListadoCSV_Click")).InnerException)
+                              End Sub)
+        f.Close()
+        Assert.Empty(vistos)
+        Dim lineas = File.ReadAllLines(WindowsApplication1.My.MyProject.Application.Info.DirectoryPath & "\personas.csv")
+        Assert.Equal("1;Perez;Juan;1;;;;Ventas;;;Manana;Mensual;;;;;01/03/2025;;;;;;;;;;", lineas.Last())
+    End Sub
+
     ' People imported from a file are listed with the others: active and employees.
     <Fact>
     Public Sub ImportacionDePersonas()
