@@ -57,11 +57,8 @@ Public Class cFiltroReporte
 
 
         Me.plantilla = ""
-        ' Builds yyyyMMdd by slicing Now as text: characters 7-10 as the year, 4-5 as the month
-        ' and 1-2 as the day. This holds only when the current culture renders dates as
-        ' dd/MM/yyyy; other layouts give other text.
-        Me.Desde = Mid(Now, 7, 4) & Mid(Now, 4, 2) & Mid(Now, 1, 2)
-        Me.Hasta = Mid(Now, 7, 4) & Mid(Now, 4, 2) & Mid(Now, 1, 2)
+        Me.Desde = Format(Now, "yyyyMMdd")
+        Me.Hasta = Format(Now, "yyyyMMdd")
         Me.Agrupacion1 = ""
         Me.Agrupacion2 = ""
         Me.Agrupacion3 = ""
