@@ -169,8 +169,8 @@ Partial Public Class FormAccesosGestionVisitas
                 oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
                 With oPersona
                     .Huellas = fBuscarHuellas(.IDPersona, "ZK", oCNX)
-                    .Huellas = fBuscarHuellas(.IDPersona, "FC", oCNX)
-                    .Huellas = fBuscarHuellas(.IDPersona, "FPVL", oCNX)
+                    .huellasFC = fBuscarHuellas(.IDPersona, "FC", oCNX)
+                    .huellasFPVL = fBuscarHuellas(.IDPersona, "FPVL", oCNX)
                 End With
             End If
         Else

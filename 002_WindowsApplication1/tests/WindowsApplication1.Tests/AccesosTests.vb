@@ -331,7 +331,8 @@ Public Class AccesosTests
     End Sub
 
     ' Deleting checked visitors takes each one's card off the panels of its own profile, with the
-    ' panel command itself; deleting the one shown takes its fingerprints too.
+    ' panel command itself; deleting the one shown takes its fingerprints too. The one shown counts
+    ' its ZK fingerprints.
     <Fact>
     Public Sub BorrarVisitasQuitaSusTarjetasDeLosPaneles()
         Dim base As String = NuevaBase("acc_visitas_baja")
@@ -339,13 +340,14 @@ Public Class AccesosTests
                  "insert into accesosrelperfilregistradoreshorarios values (1, 1, -1, -1), (2, 2, -1, -1);" &
                  "insert into personas (per_apellido, per_nombre, per_numero, per_legajo, per_tipo_persona, per_agrupacion1, per_idperfil) values " &
                  "('Lopez', 'Maria', 501, '30111222', 2, -1, 1), ('Diaz', 'Pedro', 502, '30333444', 2, -1, 2), ('Sosa', 'Eva', 503, '30555666', 2, -1, 1), ('Ruiz', 'Luis', 504, '30777888', 2, -1, 3);" &
-                 "insert into huellas values (4, '1', 'plantilla', 9)")
+                 "insert into huellas values (4, '1', 'plantilla', 9); insert into huellasfc values (4, '2', 'plantilla')")
         Preparar(base)
         Using f As New FormAccesosGestionVisitas
             Dialogos(Sub()
                          f.Show()
                          Elegir(f.lvPersonas, "Ruiz", 2)
                          f.lvPersonas.FocusedItem.Selected = True
+                         Assert.Equal("Cantidad de huellas: 1", f.lblHuellas.Text)
                          Clic(f, "btnBorrar_Click")
                      End Sub)
             Assert.Equal(0L, Ejecutar(base, "select count(*) from huellas"))
