@@ -348,6 +348,8 @@ Partial Public Class FormAccesosGestionVisitas
                     oPersona.Legajo = lvPersonas.CheckedItems(i).SubItems(1).Text
                     oPersona.Apellido = lvPersonas.CheckedItems(i).SubItems(2).Text
                     oPersona.Nombre = lvPersonas.CheckedItems(i).SubItems(3).Text
+                    ' The card of the checked visitor, for its exit record.
+                    oPersona = fBuscarPersona(oPersona.IDPersona, oCNX)
                     Try
                         scomando = "INSERT into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_registrador, fichada_evento, fichada_estado, fichada_idpersona, fichada_idresultado,  fichada_idreloj) " &
                     "values ('" & Mid(Now, 7, 4) & Mid(Now, 4, 2) & Mid(Now, 1, 2) & "','" &

@@ -332,7 +332,7 @@ Public Class AccesosTests
 
     ' Deleting checked visitors takes each one's card off the panels of its own profile, with the
     ' panel command itself; deleting the one shown takes its fingerprints too. The one shown counts
-    ' its ZK fingerprints.
+    ' its ZK fingerprints; a manual exit of checked visitors records each one's own card.
     <Fact>
     Public Sub BorrarVisitasQuitaSusTarjetasDeLosPaneles()
         Dim base As String = NuevaBase("acc_visitas_baja")
@@ -358,11 +358,13 @@ Public Class AccesosTests
                                       For Each i As ListViewItem In f.lvPersonas.Items
                                           i.Checked = i.SubItems(2).Text <> "Sosa"
                                       Next
+                                      Clic(f, "btnSalidaM_Click")
                                       Clic(f, "btnBorrar_Click")
                                   End Sub, DialogResult.Yes)
             Assert.Equal("Baja de personas: Se han eliminado 2 personas.", vistos.Last())
         End Using
         Assert.Equal("3|Sosa", Filas(base, "idpersona, per_apellido", "personas"))
+        Assert.Equal("502|43|2;501|43|1", Filas(base, "fichada_numero, fichada_evento, fichada_idpersona", "fichadas"))
         Assert.Equal("2|2400502;1|1400501", Filas(base, "cmd_idreloj, cmd_comando", "comandos"))
     End Sub
 
