@@ -183,8 +183,8 @@ Public Class FormURU
                 If cmd.ExecuteNonQuery > 0 Then
                     MessageBox.Show("se ha grabado la huella correctamente.")
                     General.oPersona.Huellas = General.fBuscarHuellas(General.oPersona.IDPersona, "ZK", General.oCNX)
-                    General.oPersona.Huellas = General.fBuscarHuellas(General.oPersona.IDPersona, "FC", General.oCNX)
-                    General.oPersona.Huellas = General.fBuscarHuellas(General.oPersona.IDPersona, "FPVL", General.oCNX)
+                    General.oPersona.huellasFC = General.fBuscarHuellas(General.oPersona.IDPersona, "FC", General.oCNX)
+                    General.oPersona.huellasFPVL = General.fBuscarHuellas(General.oPersona.IDPersona, "FPVL", General.oCNX)
                 End If
                 Me.lblHuellas.Text = oPersona.Huellas.Count
                 Me.lblDedosEnrolados.Text = ""

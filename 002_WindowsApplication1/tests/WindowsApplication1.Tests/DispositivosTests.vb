@@ -59,6 +59,24 @@ Public Class DispositivosTests
         Assert.Contains(reloj, Function(l) l.StartsWith("hora|" & Now.ToString("yyyy-MM-dd")))
     End Sub
 
+    ' A fingerprint enrolled on the URU reader and saved joins the person's ZK fingerprints, which
+    ' the form then counts and lists; the person's FPVL fingerprints stay apart.
+    <Fact>
+    Public Sub HuellaEnroladaEnURUSeSumaALasDeZK()
+        Dim base As String = NuevaBase("t46_uru")
+        Ejecutar(base, "insert into personas (idpersona, per_apellido, per_numero, per_agrupacion1) values (7, 'Perez', 42, -1);" &
+            "insert into huellas values (7, '1', 'plantilla', 9); insert into huellasfpvl values (7, '2', 'plantilla')")
+        Conectar(base)
+        General.oPersona = General.fBuscarPersona(7, General.oCNX)
+        Using f As New FormURU
+            f.cbDedos.Text = "indice der"
+            Dim vistos = Dialogos(Sub() GetType(FormURU).GetMethod("uru_OnEnroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f,
+                                      {f, New AxZKFPEngXControl.IZKFPEngXEvents_OnEnrollEvent With {.actionResult = True, .aTemplate = New Byte() {1, 2}}}))
+            Assert.Equal(": se ha grabado la huella correctamente.", vistos.Last())
+            Assert.Equal({"2", "anular izq, indice der"}, {f.lblHuellas.Text, f.lblDedosEnrolados.Text})
+        End Using
+    End Sub
+
     ' Without the USB key no module is enabled: the program stays the communication edition.
     <Fact>
     Public Sub SinLlaveNingunModuloQuedaHabilitado()
