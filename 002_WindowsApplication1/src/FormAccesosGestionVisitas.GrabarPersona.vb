@@ -373,7 +373,7 @@ Partial Public Class FormAccesosGestionVisitas
                 Dim clienteMail As New System.Net.Mail.SmtpClient
                 clienteMail.Host = General.oAccesosCFG.SMTPServer
                 clienteMail.Port = General.oAccesosCFG.SMTPPuerto
-                clienteMail.EnableSsl = False
+                clienteMail.EnableSsl = General.oAccesosCFG.SMTPssl
                 clienteMail.Credentials = New System.Net.NetworkCredential(General.oAccesosCFG.SMTPUsuario, General.oAccesosCFG.SMTPClave)
 
                 clienteMail.Send(msgMail)
