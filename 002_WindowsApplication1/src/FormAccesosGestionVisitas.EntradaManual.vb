@@ -155,7 +155,7 @@ Partial Public Class FormAccesosGestionVisitas
                 Dim smtp As New SmtpClient
                 smtp.Host = oAccesosCFG.SMTPServer
                 smtp.Port = oAccesosCFG.SMTPPuerto
-                smtp.EnableSsl = False
+                smtp.EnableSsl = oAccesosCFG.SMTPssl
                 Dim user As New System.Net.NetworkCredential(oAccesosCFG.SMTPUsuario, oAccesosCFG.SMTPClave) 'datos de logueo en el servidor Stmp
                 smtp.Credentials = user
                 smtp.Send(correo)

@@ -330,6 +330,41 @@ Public Class AccesosTests
         Assert.Equal("501|42|2|-2;501|43|2|-2", Filas(base, "fichada_numero, fichada_evento, fichada_idpersona, fichada_idreloj", "fichadas"))
     End Sub
 
+    ' With mail to the visited person on, saving a visitor and its manual entry each mail the
+    ' visited employee, with SSL as the settings say: a server without TLS takes the mails with
+    ' SSL off, and with it on none goes out and the error is shown.
+    <Fact>
+    Public Sub MailAlVisitadoConElSSLDeLaConfiguracion()
+        Using s As New EnviosTests.Servidores
+            Dim base As String = NuevaBase("t46_visitas_mail")
+            Ejecutar(base, "insert into personas (per_apellido, per_nombre, per_numero, per_legajo, per_tipo_persona, per_agrupacion1, per_mail) values ('Perez', 'Juan', 15, '100', 0, -1, 'juan@empresa.example');" &
+                     "update cfgaccesos set acc_mail_visitado = true, acc_smtp_url = '127.0.0.1', acc_smtp_pto = " & s.Smtp & ", acc_smtp_rte = 'accesos@empresa.example', acc_smtp_ssl = false")
+            Preparar(base)
+            Using f As New FormAccesosGestionVisitas
+                Dim visita = Sub(apellido As String, documento As String)
+                                 Clic(f, "btnNuevo_Click")
+                                 f.txtLegajo.Text = documento
+                                 f.txtApellido.Text = apellido
+                                 f.txtNombre.Text = "Maria"
+                                 f.txtIDEnroll.Text = documento.Substring(5)
+                                 f.cbDestinoVisita.Text = "Perez, Juan"
+                                 Clic(f, "btnGrabar_Click")
+                                 Clic(f, "btnEntradaM_Click")
+                             End Sub
+                Dim vistos = Dialogos(Sub()
+                                          f.Show()
+                                          visita("Lopez", "30111222")
+                                          General.oAccesosCFG.SMTPssl = True
+                                          visita("Diaz", "30333444")
+                                      End Sub)
+                Assert.Equal(2, vistos.Where(Function(v) v = "Gestion de Visitas: Se ha enviado un cooreo al visitado con exito").Count)
+                Assert.Equal(2, vistos.Where(Function(v) v.StartsWith("Gestion de visitas: Error al enviar mail al visitado.")).Count)
+            End Using
+            Assert.Equal(2, s.Correos().Where(Function(c) c.Contains("To: juan@empresa.example") And c.Contains("Visitante = Lopez, Maria")).Count)
+            Assert.Equal(2, s.Correos().Length)
+        End Using
+    End Sub
+
     ' Deleting checked visitors takes each one's card off the panels of its own profile, with the
     ' panel command itself; deleting the one shown takes its fingerprints too. The one shown counts
     ' its ZK fingerprints; a manual exit of checked visitors records each one's own card.
