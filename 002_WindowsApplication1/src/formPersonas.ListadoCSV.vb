@@ -129,12 +129,11 @@ Partial Public Class formPersonas
         Dim cmd As New OleDbCommand
         Dim drw As OleDbDataReader
 
+        ' These aliases serve as SQL column aliases, CSV headers and reader keys. An empty setting
+        ' falls back to a fixed name so the query still parses.
         Dim Agrup1 As String = oSistemaCFG.Agrupacion1
         If Agrup1.Length <= 0 Then Agrup1 = "Agrupacion1"
         Dim Agrup2 As String = oSistemaCFG.Agrupacion2
-
-        ' These aliases serve as SQL column aliases, CSV headers and reader keys. An empty setting
-        ' falls back to a fixed name so the query still parses.
         If Agrup2.Length <= 0 Then Agrup2 = "Agrupacion2"
         Dim Agrup3 As String = oSistemaCFG.Agrupacion3
 
