@@ -149,16 +149,14 @@ Partial Module modProsesamiento
                 .cPremio = .cPremio + oJustificacion.Premio
             End If
             'aunque entro al trabajo y salio antes debe liquidar horas normales si tiene justificacion 
+            ' The third slot above already added this justification's export concepts and bonus,
+            ' so only the hours of a missed second shift are paid here.
             If Not .AnorE2 = "" Then
                 If Not .AnorS2 = "" Then
                     If Not .justificacion3 = -1 Then
                         If Not .justificacion4 = -1 Then
                             If .justificacion4 = .justificacion3 Then
                                 oJustificacion = fBuscarJustificacion(.justificacion3, "", CNX)
-                                If oJustificacion.IDJustificacion > 0 Then
-                                    If oJustificacion.ExpoHoras.Length > 0 Then .lConceptosExpo = fSumarConceptosExpo(.lConceptosExpo, oJustificacion.IDJustificacion, True, "H", False, .hAnormalidad3)
-                                    If oJustificacion.ExpoVeces.Length > 0 Then .lConceptosExpo = fSumarConceptosExpo(.lConceptosExpo, oJustificacion.IDJustificacion, True, "V", False, 1)
-                                End If
                                 If oJustificacion.PagaHoras = "S" Then
                                     Dim noct As Integer
                                     Select Case .AnorE2
@@ -171,7 +169,6 @@ Partial Module modProsesamiento
                                             .hAnormalidad3 = 0
                                     End Select
                                 End If
-                                .cPremio = .cPremio + oJustificacion.Premio
                             End If
                         End If
                     End If

@@ -384,6 +384,20 @@ Public Class AsistenciaTests
         j.Close()
     End Sub
 
+    ' A second shift missed whole (both its marks "R") with one paid justification in both slots:
+    ' the bonus and the export times count once a slot, the hours once, and the shift is paid.
+    <Fact>
+    Public Sub JustificacionRepetidaEnLaSegundaJornada()
+        Dim base As String = NuevaBase("asis_jus_repetida")
+        Preparar(base)
+        Ejecutar(base, "insert into justificaciones (idjustificacion, jus_codigo, jus_descripcion, jus_exportacion_horas, jus_exportacion_veces, jus_pagahoras, jus_premio) values (1, 'ENF', 'Enfermedad', 'EH', 'EV', 'S', 5)")
+        Dim r As New cResultado With {.lConceptosExpo = New List(Of cConceptoExpo) From {New cConceptoExpo With {.idJustificacion = 1, .Tipo = "H"}, New cConceptoExpo With {.idJustificacion = 1, .Tipo = "V"}}}
+        r.Inicializar()
+        r.AnorE2 = "R" : r.AnorS2 = "R" : r.justificacion3 = 1 : r.justificacion4 = 1 : r.E2 = 780 : r.S2 = 1020 : r.hAnormalidad3 = 240
+        r = modProsesamiento.fCalcularConceptosJustificaciones(r, General.oCNX)
+        Assert.Equal("10 240 2 240", r.cPremio & " " & r.lConceptosExpo(0).valor & " " & r.lConceptosExpo(1).valor & " " & r.hNormales)
+    End Sub
+
     ' Holidays: added, edited and deleted; a date that already is a holiday is refused. A new
     ' holiday is shown once saved, and doesn't take the day crossing of the one before.
     <Fact>
