@@ -131,8 +131,8 @@ Partial Public Class FormReportesAsis
                 resultado.justificacion3 = dr("res_justificacion3")
                 resultado.justificacion4 = dr("res_justificacion4")
 
-                ' When idcategoria is null, oCategoria keeps whatever the previous row set, and
-                ' the anomaly calculation uses those values.
+                ' When idcategoria is null, the anomaly calculation gets a category with no
+                ' controls, as in processing, not the previous row's.
                 If Not IsDBNull(dr("idcategoria")) Then
                     oCategoria.IDCategoria = dr("idCategoria")
                     oCategoria.ControlAnticipado = dr("cat_anticipada")
@@ -143,6 +143,8 @@ Partial Public Class FormReportesAsis
                     oCategoria.ControlPSP = dr("cat_psp")
                     oCategoria.ControlTarde = dr("cat_tarde")
                     oCategoria.ControlPausaHorario = dr("cat_pausa_horario")
+                Else
+                    oCategoria = New cCatergoria
                 End If
 
                 ' When per_legajo is null, oPersona and apeynom keep the previous row's values,

@@ -361,8 +361,8 @@ Partial Public Class FormReportesAsis
                     End If
                 End If
 
-                ' When idCategoria is NULL, oCategoria is not reassigned and keeps the values from
-                ' an earlier row.
+                ' When idCategoria is NULL, oCategoria is a category with no controls, as in
+                ' processing, not the values from an earlier row.
                 If Not IsDBNull(dtrReader("idCategoria")) Then
                     oCategoria.IDCategoria = dtrReader("idCategoria")
                     oCategoria.ControlAnticipado = dtrReader("cat_anticipada")
@@ -373,6 +373,8 @@ Partial Public Class FormReportesAsis
                     oCategoria.ControlPSP = dtrReader("cat_psp")
                     oCategoria.ControlTarde = dtrReader("cat_tarde")
                     oCategoria.ControlPausaHorario = dtrReader("cat_pausa_horario")
+                Else
+                    oCategoria = New cCatergoria
                 End If
 
                 oPersona.IDPersona = dtrReader("res_idpersona")

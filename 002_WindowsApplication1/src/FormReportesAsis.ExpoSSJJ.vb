@@ -187,8 +187,8 @@ Partial Public Class FormReportesAsis
                 End If
 
 
-                ' The category fields are set only when the row has a category. Otherwise
-                ' oCategoria keeps whatever an earlier row set.
+                ' The category fields come from the row's category. A person without one gets
+                ' a category with no controls, as in processing, not an earlier row's.
                 If Not IsDBNull(rs("idCategoria")) Then
                     oCategoria.IDCategoria = rs("idCategoria")
                     oCategoria.ControlAnticipado = rs("cat_anticipada")
@@ -199,6 +199,8 @@ Partial Public Class FormReportesAsis
                     oCategoria.ControlPSP = rs("cat_psp")
                     oCategoria.ControlTarde = rs("cat_tarde")
                     oCategoria.ControlPausaHorario = rs("cat_pausa_horario")
+                Else
+                    oCategoria = New cCatergoria
                 End If
 
                 oPersona.IDPersona = rs("res_idpersona")

@@ -164,6 +164,28 @@ Public Class ReportesAsisTests
         f.Close()
     End Sub
 
+    ' Juan without a category, whose rows come after Ana's of a category that controls absences:
+    ' the payroll export, the anomalies report and the detailed absenteeism take no controls of
+    ' Ana's for him, so none marks his absence.
+    <Fact>
+    Public Sub PersonaSinCategoria()
+        Dim f = Pantalla("sin_categoria")
+        Ejecutar("rpt_asis_sin_categoria", "update personas set per_categoria = 0 where idpersona = 2")
+        Elegir(f, f.btnSSJJ)
+        f.chkPantalla.Checked = True
+        Generar(f)
+        Elegir(f, f.btnAnormalidades)
+        Generar(f)
+        Elegir(f, f.btnEstadisticaAusentismo)
+        f.chkDetalladoPorPersona.Checked = True
+        Generar(f)
+        Assert.Equal({"20|NOR|540", "20|E01|0", "Perez, Juan|009:00|000:00|100|0|000:00"},
+                     Filas("select legajo, concepto_expo, concepto_valor from expossjj where idpersona = 2").Concat(
+                     Filas("select fecha, anormalidades from rptanorminf where apynom = 'Perez, Juan'")).Concat(
+                     Filas("select * from rptEstadisticaDetallada where persona = 'Perez, Juan'")))
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub HorasEntreFichadas()
         Dim f = Pantalla("hsef")
