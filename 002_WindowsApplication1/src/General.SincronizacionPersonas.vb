@@ -606,6 +606,8 @@ Partial Module General
                                                     srLOGERROR.WriteLine(" > > > > > Error desconocido,  no se hace el alta")
                                                     oCfgSincro.huboDescartes = True
                                             End Select
+                                            ' A failed add is discarded: no audit and no card command.
+                                            If ret <= 0 Then Continue While
 
                                         Case "M" ''modificacion
 
@@ -624,8 +626,8 @@ Partial Module General
                                             ret = fModificarPersona(oCNX, oPersonaNUEVA, True)
 
                                             ' For updates, 0 means success and negative codes
-                                            ' mirror the add codes. All update outcomes are
-                                            ' written only to the main log.
+                                            ' mirror the add codes. The reason is written only to
+                                            ' the main log; a failed update is discarded below.
                                             If ret <> eDESCONOCIDO Then
                                                 If ret <> eLEGAJO Then
                                                     Select Case ret
@@ -650,6 +652,11 @@ Partial Module General
                                                 End If
                                             Else
                                                 srLOG.WriteLine(" > > > > > Error desconocido, se descarta el registro")
+                                            End If
+                                            If ret <> 0 Then
+                                                srLOGERROR.WriteLine(" > > > Registro " & registro & " = " & lineaRegistro)
+                                                oCfgSincro.huboDescartes = True
+                                                Continue While
                                             End If
 
                                         Case "B" ''baja
