@@ -697,8 +697,8 @@ Partial Module General
 
                                     'paso 1 baja tarjeta a todos los regis de los que depende el perfil
                                     If sTipoOperacion = "M" Or sTipoOperacion = "B" Then
-                                        ''solo mandar comandos si el perfil cambio.
-                                        If (oPersonaOLD.IDEnroll > 0 And oPersonaOLD.idPerfil > 0) And ((oPersonaOLD.IDEnroll <> oPersonaNUEVA.IDEnroll) Or (oPersonaOLD.idPerfil <> oPersonaNUEVA.idPerfil)) Then
+                                        ''solo mandar comandos si el perfil cambio, o si es baja.
+                                        If (oPersonaOLD.IDEnroll > 0 And oPersonaOLD.idPerfil > 0) And (sTipoOperacion = "B" Or (oPersonaOLD.IDEnroll <> oPersonaNUEVA.IDEnroll) Or (oPersonaOLD.idPerfil <> oPersonaNUEVA.idPerfil)) Then
                                             oCmd.CommandText = "select * from accesosrelperfilregistradoreshorarios where idperfil = " & oPersonaOLD.idPerfil
                                             ' The inserts use oCmdCOM because oCmd is tied to this
                                             ' open reader until it is closed.
