@@ -30,7 +30,6 @@ Partial Module General
         Dim sComando As String = ""
 
         Paso = "inicio"
-        oPersonaOLD.Inicializar()
 
         ''otros
         sTipoOperacion = "" ' A=ALTA  M=MODIFICACION B=BAJA
@@ -105,6 +104,8 @@ Partial Module General
                     ' quoting.
                     registro += 1
                     oPersonaNUEVA.Inicializar()
+                    ' An add has no stored person, so none may remain from an earlier M or B line.
+                    oPersonaOLD.Inicializar()
                     ''en cada vuelta declarar esto en cero
                     iCantCampos = 0
                     ''toma registro por registro del archivo de texto
