@@ -671,6 +671,7 @@ Partial Module General
                                                 srLOG.WriteLine(" > > > > > Legajo inexistente, se descarta el registro")
                                                 srLOGERROR.WriteLine(" > > > Registro " & registro & " = " & lineaRegistro)
                                                 srLOGERROR.WriteLine(" > > > > > Legajo inexistente, se descarta el registro")
+                                                oCfgSincro.huboDescartes = True
                                                 Continue While
 
                                             Else
