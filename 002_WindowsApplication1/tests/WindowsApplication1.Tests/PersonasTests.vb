@@ -349,6 +349,37 @@ Public Class PersonasTests
         Assert.Equal(Today.ToString("yyyyMMdd"), Ejecutar(base, "select ultimasincrofecha from cfgsincropersonas"))
     End Sub
 
+    ' Syncs on a clock of the profile: a removal takes the card off even with the same id and
+    ' profile, and an add on the freed id puts it back; a failed add or update (a repeated legajo
+    ' or id) and a removal of an unknown legajo are discards, with no card and no audit.
+    <Fact>
+    Public Sub SincronizacionConTarjetasDelReloj()
+        Dim base As String = NuevaBase("per_sincro_tarjetas")
+        Ejecutar(base, "insert into agrupacion1 (agrup1_codigo, agrup1_descripcion) values ('V', 'Ventas');" &
+                 "insert into categorias (cat_descripcion) values ('Mensual');" &
+                 "insert into horarios (hor_codigo, hor_descripcion, hor_tipo) values ('M', 'Manana', '1');" &
+                 "insert into accesosperfiles (per_descripcion) values ('Planta');" &
+                 "insert into registradores (rel_descripcion, rel_numero, rel_modelo, rel_clave, rel_activo, rel_eslector, rel_controlasistencia, rel_tipoacceso, rel_tiempoapertura, rel_modotarjeta) values ('Puerta', '01', '5', '0', true, false, false, 'E', 5, '5');" &
+                 "insert into accesosrelperfilregistradoreshorarios (idperfil, idreloj, idhorario1, idhorario2) values (1, 1, -1, -1);" &
+                 "insert into personas (per_legajo, per_apellido, per_nombre, per_numero, per_tarjeta, per_agrupacion1, per_horario, per_categoria, per_idperfil, per_fecha_alta, per_fecha_baja, per_vencimiento1) values " &
+                 "('0008', 'Diaz', 'Eva', 8, 0, 1, 1, 1, 1, '20200101', '', ''), ('0009', 'Viejo', 'Borrar', 9, 0, 1, 1, 1, 1, '20200101', '', '');" &
+                 "update cfgasistencia set asis_digitos_legajo = 4")
+        Preparar(base, General.pAsisXXI)
+        For Each lineas As String() In {
+            New String() {"B;9;9;Viejo;Borrar;Mensual;Ventas;N;Manana;N;;N;;;Planta;",
+             "A;10;9;Nuevo;Borrar;Mensual;Ventas;N;Manana;N;01/03/2025;N;;;Planta;",
+             "A;8;22;Otro;Uno;Mensual;Ventas;N;Manana;N;01/03/2025;N;;;Planta;"},
+            New String() {"M;8;9;Diaz;Eva;Mensual;Ventas;N;Manana;N;01/01/2020;N;;;Planta;"},
+            New String() {"B;99;;;;;;;;;;;;;;"}}
+            General.oCfgSincro.sArchivo = Path.Combine(Path.GetTempPath(), "sincro_" & Guid.NewGuid().ToString("N") & ".txt")
+            File.WriteAllLines(General.oCfgSincro.sArchivo, lineas)
+            General.pSincronizarPersonas()
+            Assert.True(General.oCfgSincro.huboDescartes)
+        Next
+        Assert.Equal("01400009|Baja tarjeta;0150000900|Alta tarjeta", Ejecutar(base, "select string_agg(cmd_comando || '|' || cmd_descripcion, ';' order by idcomando) from comandos"))
+        Assert.Equal(2L, Ejecutar(base, "select count(*) from auditoria where aud_funcion = 'Sincro Personas'"))
+    End Sub
+
     ' The camera stand-in has no device, so the scanner says the configured camera is missing; the
     ' blank frames that a started device sends hold no code: the scanner reads nothing from them
     ' and keeps scanning.
