@@ -266,10 +266,11 @@ Partial Public Class frmRegistradores
         ' Cuando se graba un relok de acceso(tipo 5 o 6) debe especificarse si el acceso es por Puerta o por maquinas
         sCommand = ""
         If (oRegistrador.Modelo = "5" Or oRegistrador.Modelo = "6") And oRegistrador.cambioTipoAcceso Then
-            ' Runs only when the terminal number changed. It deletes every row with this
-            ' description in the table, not only the rows for this terminal.
+            ' Runs only when the terminal number changed. It deletes this terminal's pending
+            ' rows with this description, leaving other terminals' rows.
             If sCmdAnterior <> oRegistrador.Numero Then
-                oCommand.CommandText = "DELETE FROM comandos WHERE cmd_descripcion = 'SETEO TIPO ACCESO'"
+                oCommand.CommandText = "DELETE FROM comandos WHERE cmd_descripcion = 'SETEO TIPO ACCESO' AND cmd_idreloj = ?"
+                oCommand.Parameters.AddWithValue("@cmd_idreloj", oRegistrador.IDRegistrador)
                 oCommand.ExecuteNonQuery()
             End If
             ' This overwrites oRegistrador.Numero itself with its last character, so the state and

@@ -90,8 +90,30 @@ Public Class ComunicacionTests
         Assert.Equal("R1|1|1|127.0.0.21;Entrada|2|2|127.0.0.50;R3|3|4|127.0.0.23;R4|4|5|127.0.0.24;R5|5|6|127.0.0.25;R6|6|7|127.0.0.26;R7|7|8|127.0.0.27;R8|8|A|127.0.0.28;R9|9|9|127.0.0.29",
                      Filas(base, "select rel_descripcion || '|' || rel_numero || '|' || rel_modelo || '|' || rel_ip as fila from registradores where rel_activo order by idreloj"))
         Assert.Equal(9, ethernet)
-        Assert.Equal("4|33|Estado registrador;5|43|Estado registrador;6|4X5M020|SETEO TIPO ACCESO;6|53|Estado registrador;6|5T0|Modo Tarjeta",
+        Assert.Equal("4|33|Estado registrador;5|3X4M020|SETEO TIPO ACCESO;5|43|Estado registrador;6|4X5M020|SETEO TIPO ACCESO;6|53|Estado registrador;6|5T0|Modo Tarjeta",
                      Filas(base, "select cmd_idreloj || '|' || cmd_comando || '|' || cmd_descripcion as fila from comandos order by idcomando"))
+    End Sub
+
+    ' A new number on an access clock drops its own pending access-type command, not another's.
+    <Fact>
+    Public Sub NumeroNuevoBorraSoloSuSeteoDeAcceso()
+        Dim base As String = NuevaBase("com_seteo")
+        Preparar(base)
+        Ejecutar(base, Relojes & "('1', 'Puerta A', '5', '127.0.0.41', 4370, 1, 'COM1', 115200, '0', '', true, false, false, 'M', 2, '0', -1), " &
+                 "('2', 'Puerta B', '5', '127.0.0.42', 4370, 1, 'COM1', 115200, '0', '', true, false, false, 'M', 2, '0', -1);" &
+                 "update registradores set rel_estado = 'H'; insert into comandos (cmd_idreloj, cmd_comando, cmd_descripcion) values (1, '1X1M020', 'SETEO TIPO ACCESO'), (2, '2X2M020', 'SETEO TIPO ACCESO')")
+        Dim f As New frmRegistradores
+        Dim vistos = Dialogos(Sub()
+                                  f.Show()
+                                  Application.DoEvents()
+                                  Elegir(f.lvRegistradores, "Puerta A")
+                                  Clic(f, "EditarToolStripMenuItem_Click")
+                                  f.txtNumero.Text = "3"
+                                  Clic(f, "btnGrabar_Click")
+                              End Sub)
+        f.Close()
+        Assert.Equal({"Confirmacion: Se han actualizado los datos del registrador"}, vistos)
+        Assert.Equal("2|2X2M020;1|1X3M020", Filas(base, "select cmd_idreloj || '|' || cmd_comando as fila from comandos where cmd_descripcion = 'SETEO TIPO ACCESO' order by idcomando"))
     End Sub
 
     ' A clock added from an object other than the global one: its columns and the returned id
