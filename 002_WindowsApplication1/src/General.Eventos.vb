@@ -59,7 +59,7 @@ Partial Module General
                 End If
 
 
-                If Not IsDBNull(dr.Item("fichada_evento")) And Not dr.Item("fichada_evento") = "" Then
+                If Not IsDBNull(dr.Item("fichada_evento")) AndAlso Not dr.Item("fichada_evento") = "" Then
                     sTipoMSJ = fTipoMsgEvento(dr.Item("fichada_evento"))
                 Else
                     sTipoMSJ = "Desconocido"

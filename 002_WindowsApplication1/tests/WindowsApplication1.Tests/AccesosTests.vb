@@ -290,6 +290,20 @@ Public Class AccesosTests
         End Using
     End Sub
 
+    ' An event with no event code is listed as unknown, with no error box.
+    <Fact>
+    Public Sub MonitorMuestraEventoSinCodigo()
+        Dim base As String = NuevaBase("acc_monitor_nulo")
+        Ejecutar(base, Relojes & "insert into personas (per_apellido, per_nombre, per_numero, per_legajo, per_tipo_persona, per_agrupacion1) values ('Perez', 'Juan', 15, '100', 0, -1);" &
+                 "insert into fichadas (fichada_fecha, fichada_hora, fichada_numero, fichada_idpersona, fichada_idreloj) values ('20250315', 480, '15', 1, 1)")
+        Preparar(base)
+        Using f As New FormAccesosMonitorEventos
+            f.Show()
+            Assert.Empty(Dialogos(Sub() Clic(f, "Timer1_Tick")))
+            Assert.Equal("Desconocido,15/03/2025 08:00,100,Perez, Juan,Empleado,15,Puerta 1,Habiltado", Lista(f.lvEventos))
+        End Using
+    End Sub
+
     ' Visits: a visitor is registered with the person visited, the company, the card and the
     ' visitors' profile, which queues the card for the profile's panels; a second one with the same
     ' document is refused; the manual entry and exit are recorded for the visitor's card.
