@@ -145,6 +145,7 @@ Partial Module General
             End While
             dr.Close()
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             ' The SQL text is included so a failing query can be seen in the message.
             MessageBox.Show("Error: " & ex.Message & " cmd: " & sComando, "Rutina Cargar Lista Eventos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -203,6 +204,7 @@ Partial Module General
             End If
 
         Catch ex As Exception
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
             MessageBox.Show("Se ha producido el error: " & ex.Message & ". cmd: " & comando.CommandText, "Rutnia fBuscarHuella", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -281,6 +283,8 @@ Partial Module General
 
             dr1.Close()
         Catch ex As Exception
+            If dr2 IsNot Nothing AndAlso Not dr2.IsClosed Then dr2.Close()
+            If dr1 IsNot Nothing AndAlso Not dr1.IsClosed Then dr1.Close()
             MessageBox.Show("error:  " & ex.Message)
         End Try
         ' A timer run reports only when someone was disabled. A manual run always reports, even
