@@ -232,6 +232,7 @@ Partial Module modProsesamiento
                                     swArchFichada.WriteLine(Funciones.fFormatearFichadaSalida(fichada, oComunicacionCFG.FormatoSalida))
                                 Catch ex As Exception
                                     wLOG.WriteLine(Now & " >>> Error al escribir archivo de fichadas. error: " & ex.Message)
+                                    arCom = False
                                 End Try
 
                                 wLOG.WriteLine(Now & " >>> " & Format(CInt(fichada.Numero), "00000") & " " & Fecha_str & " " & Funciones.fHoraIntStr(fichada.Hora) & " " & Format(CInt(fichada.Registrador), "00") & " " & Format(fichada.Evento, "00"))
