@@ -271,7 +271,7 @@ Partial Module modProsesamiento
                                             "values ('" & fichada.FechaSTR & "'," & _
                                                         "'" & fichada.HoraSTR & "'," & _
                                                         "" & fichada.Numero & "," & _
-                                                        "" & fichada.Registrador & "," & _
+                                                        "" & fichada.idReloj & "," & _
                                                         "" & fichada.Evento & ")"
                                             cmdINSERT.ExecuteNonQuery()
 

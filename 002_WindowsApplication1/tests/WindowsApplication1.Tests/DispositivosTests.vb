@@ -59,6 +59,21 @@ Public Class DispositivosTests
         Assert.Contains(reloj, Function(l) l.StartsWith("hora|" & Now.ToString("yyyy-MM-dd")))
     End Sub
 
+    ' A model 1 ZK clock's records reach Transacciones with the clock's id, not its number.
+    <Fact>
+    Public Sub LaLecturaGuardaElIdDelReloj()
+        Dim base As String = NuevaBase("h1_borrar")
+        Dim salida As String = Path.Combine(Path.GetTempPath(), "fichadas_" & Guid.NewGuid().ToString("N") & ".txt")
+        EscribirReloj("127.0.0.81", "fichada|42|2025-03-15 08:30:00|1|0")
+        Ejecutar(base, "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
+            "values (5, '1', 'ZK', '1', '127.0.0.81', 4370, 1, 'COM1', '115200', '0', '" & salida & "', false, false, true, 1)")
+        General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .FormatoSalida = "C", .MinutosDuplicado = 1}
+        Conectar(base)
+        General.oSistemaCFG.serverCC = ""
+        modProsesamiento.pLeerRelojes(1)
+        Assert.Equal(5L, CLng(Ejecutar(base, "select idreloj from transacciones")))
+    End Sub
+
     ' A fingerprint enrolled on the URU reader and saved joins the person's ZK fingerprints, which
     ' the form then counts and lists; the person's FPVL fingerprints stay apart.
     <Fact>
