@@ -402,7 +402,7 @@ CREATE TABLE registradores (
     rel_archivo varchar,
     rel_clave varchar,
     rel_activo boolean,
-    rel_borrar boolean,
+    rel_borrar boolean default true,
     rel_estacion integer,
     rel_estado varchar(1),
     rel_eslector boolean,

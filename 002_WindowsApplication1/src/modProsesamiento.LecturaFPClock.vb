@@ -361,7 +361,7 @@ Partial Module modProsesamiento
                     End If
 
                     'Borrado de registros
-                    If General.oComunicacionCFG.Borrar = True And CantidadFichadasLeidasEnReloj > 0 Then
+                    If General.oComunicacionCFG.Borrar = True And registrador.Borrar And CantidadFichadasLeidasEnReloj > 0 Then
                         frmPrincipal.regFPClock.GetDeviceStatus(numero, 6, CantidadDeFichadas2)
                         ' A second count that differs from the first means punches arrived during
                         ' the download, so clearing now would lose records that were never read.

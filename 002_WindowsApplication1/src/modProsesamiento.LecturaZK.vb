@@ -442,7 +442,7 @@ Partial Module modProsesamiento
                     End If
 
                     'borro las fichadas leidas
-                    If oComunicacionCFG.Borrar And nroDownloPend > 0 Then
+                    If oComunicacionCFG.Borrar And oReg.Borrar And nroDownloPend > 0 Then
                         '---- Verifico que la cantidad de registraciones actuales sea la misma que cuando comenze el proceso
                         objeto.GetDeviceStatus(NumeroMaquina, 6, nDell)
                         If nDellIni <> nDell Then

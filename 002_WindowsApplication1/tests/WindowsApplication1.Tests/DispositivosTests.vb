@@ -59,19 +59,27 @@ Public Class DispositivosTests
         Assert.Contains(reloj, Function(l) l.StartsWith("hora|" & Now.ToString("yyyy-MM-dd")))
     End Sub
 
-    ' A model 1 ZK clock's records reach Transacciones with the clock's id, not its number.
+    ' Reading the clocks of every make keeps the records of those whose own delete flag is off,
+    ' though clearing is on in the settings; a model 1 ZK clock's records reach Transacciones with
+    ' the clock's id, not its number.
     <Fact>
-    Public Sub LaLecturaGuardaElIdDelReloj()
+    Public Sub LaLecturaNoVaciaLosRelojesQueNoSeBorranYGuardaSuId()
         Dim base As String = NuevaBase("h1_borrar")
         Dim salida As String = Path.Combine(Path.GetTempPath(), "fichadas_" & Guid.NewGuid().ToString("N") & ".txt")
-        EscribirReloj("127.0.0.81", "fichada|42|2025-03-15 08:30:00|1|0")
-        Ejecutar(base, "insert into registradores (idreloj, rel_numero, rel_descripcion, rel_modelo, rel_ip, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
-            "values (5, '1', 'ZK', '1', '127.0.0.81', 4370, 1, 'COM1', '115200', '0', '" & salida & "', false, false, true, 1)")
+        Dim modelos As String() = {"1", "8"}, relojes(1) As String
+        For i = 0 To 1
+            relojes(i) = EscribirReloj("127.0.0.8" & i, "fichada|42|2025-03-15 0" & i + 7 & ":30:00|1|0")
+            Ejecutar(base, "insert into registradores (idreloj, rel_modelo, rel_ip, rel_numero, rel_descripcion, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
+                "values (" & i + 5 & ", '" & modelos(i) & "', '127.0.0.8" & i & "', '1', 'Reloj', 4370, 1, 'COM1', '115200', '0', '" & salida & "', false, false, true, 1)")
+        Next
         General.oComunicacionCFG = New comunicacionCFG With {.Borrar = True, .FormatoSalida = "C", .MinutosDuplicado = 1}
         Conectar(base)
         General.oSistemaCFG.serverCC = ""
         modProsesamiento.pLeerRelojes(1)
-        Assert.Equal(5L, CLng(Ejecutar(base, "select idreloj from transacciones")))
+        modProsesamiento.pLeerRelojesFP_CLOCKC(1)
+        Assert.Equal(5L, CLng(Ejecutar(base, "select idreloj from transacciones where hora = '07:30'")))
+        Assert.Equal(2L, CLng(Ejecutar(base, "select count(*) from fichadas")))
+        Assert.All(relojes, Sub(r) Assert.Contains(File.ReadAllLines(r), Function(l) l.StartsWith("fichada|")))
     End Sub
 
     ' A fingerprint enrolled on the URU reader and saved joins the person's ZK fingerprints, which
