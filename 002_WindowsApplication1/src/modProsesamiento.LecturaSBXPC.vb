@@ -399,12 +399,12 @@ Partial Module modProsesamiento
                         oLogComunicacion.WriteLine(VB.Now & " >>> Envio del archivo " & sNomArSalida & " por FTP. No se envia, el archivo vacio o todas las fichadas son duplicadas")
                     End If
 
-                    ' The clock is cleared only when Borrar is on and at least one punch was
-                    ' counted. The record count is read again first. If it differs from iFichInic,
-                    ' punches were added while reading and memory is kept. For example, 120 at
-                    ' start, 120 read and 120 on recount clears; a recount of 121 keeps
-                    ' everything.
-                    If oComunicacionCFG.Borrar And iFichLeidas > 0 Then
+                    ' The clock is cleared only when Borrar is on, in the settings and for the
+                    ' clock, and at least one punch was counted. The record count is read again
+                    ' first. If it differs from iFichInic, punches were added while reading and
+                    ' memory is kept. For example, 120 at start, 120 read and 120 on recount
+                    ' clears; a recount of 121 keeps everything.
+                    If oComunicacionCFG.Borrar And rel.Borrar And iFichLeidas > 0 Then
                         'Borrar=Si
                         'Control de si se hicieron fichadas o no mientras se estaba descargando
                         'Volvemos a leer la cantidad de fichadas que hay en el reloj

@@ -64,10 +64,10 @@ Public Class DispositivosTests
     ' the clock's id, not its number.
     <Fact>
     Public Sub LaLecturaNoVaciaLosRelojesQueNoSeBorranYGuardaSuId()
-        Dim base As String = NuevaBase("h1_borrar")
+        Dim base As String = NuevaBase("disp_borrar")
         Dim salida As String = Path.Combine(Path.GetTempPath(), "fichadas_" & Guid.NewGuid().ToString("N") & ".txt")
-        Dim modelos As String() = {"1", "8"}, relojes(1) As String
-        For i = 0 To 1
+        Dim modelos As String() = {"1", "8", "7"}, relojes(2) As String
+        For i = 0 To 2
             relojes(i) = EscribirReloj("127.0.0.8" & i, "fichada|42|2025-03-15 0" & i + 7 & ":30:00|1|0")
             Ejecutar(base, "insert into registradores (idreloj, rel_modelo, rel_ip, rel_numero, rel_descripcion, rel_tcp, rel_tipo_comunicacion, rel_serie, rel_velocidad, rel_clave, rel_archivo, rel_borrar, rel_eslector, rel_activo, rel_estacion) " &
                 "values (" & i + 5 & ", '" & modelos(i) & "', '127.0.0.8" & i & "', '1', 'Reloj', 4370, 1, 'COM1', '115200', '0', '" & salida & "', false, false, true, 1)")
@@ -77,8 +77,9 @@ Public Class DispositivosTests
         General.oSistemaCFG.serverCC = ""
         modProsesamiento.pLeerRelojes(1)
         modProsesamiento.pLeerRelojesFP_CLOCKC(1)
+        modProsesamiento.pLeerRelojesSBXPC(1)
         Assert.Equal(5L, CLng(Ejecutar(base, "select idreloj from transacciones where hora = '07:30'")))
-        Assert.Equal(2L, CLng(Ejecutar(base, "select count(*) from fichadas")))
+        Assert.Equal(3L, CLng(Ejecutar(base, "select count(*) from fichadas")))
         Assert.All(relojes, Sub(r) Assert.Contains(File.ReadAllLines(r), Function(l) l.StartsWith("fichada|")))
     End Sub
 
