@@ -24,13 +24,13 @@ Public Class PersonasTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Answers the next file dialog that opens with the file, as a user picking it.</summary>
+    ''' <summary>Answers the next file dialog that opens with the file, as a user picking it, once it is shown.</summary>
     Private Shared Sub ElegirArchivo(ruta As String)
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick,
             Sub()
                 Dim dialogo As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(d) d.GetType().FullName.EndsWith("DialogForm"))
-                If dialogo Is Nothing Then Return
+                If dialogo Is Nothing OrElse Not CType(dialogo.AcceptButton, Control).CanSelect Then Return
                 reloj.Dispose()
                 dialogo.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = ruta
                 dialogo.AcceptButton.PerformClick()
