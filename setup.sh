@@ -20,6 +20,8 @@ pg() { $SUDO runuser -u postgres -- psql -v ON_ERROR_STOP=1 -qtA "$@"; }
 until pg -c "select 1" >/dev/null 2>&1; do sleep 1; done
 [ "$(pg -c "select 1 from pg_roles where rolname='asistencia'")" = "1" ] || \
     pg -c "create role asistencia login createdb password 'asistencia'"
+# The tests drop their databases WITH (FORCE), which also ends an autovacuum worker found there.
+pg -c "grant pg_signal_backend to asistencia" 2>/dev/null
 if [ "$(pg -c "select 1 from pg_database where datname='asistencia'")" != "1" ]; then
     pg -c "create database asistencia owner asistencia"
     if [ -f 002_WindowsApplication1/db/schema.sql ]; then
