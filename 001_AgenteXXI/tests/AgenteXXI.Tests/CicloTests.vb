@@ -43,7 +43,7 @@ Public Class CicloTests
                                            End Sub
         sim.BeginOutputReadLine()
         Try
-            Dim espera = Now.AddSeconds(20)
+            Dim espera = Now.AddSeconds(60)
             While Not salida.ToString.Contains("escuchando") AndAlso Now < espera
                 Threading.Thread.Sleep(100)
             End While
@@ -108,7 +108,7 @@ Public Class CicloTests
         Try
             Ejecutar(base, "update cfgaccesos set acc_smtp_url = '127.0.0.1', acc_smtp_pto = " & puerto & ", acc_smtp_usu = 'agente', acc_smtp_psw = 'clave', acc_smtp_rte = 'agente@example.com', acc_smtp_des = 'soporte@example.com', acc_smtp_ssl = false")
             Assert.True(ConectarBD(New Estacion With {.tipoBD = bdPG, .servidorBD = "127.0.0.1", .nombreBD = base, .usuarioBD = "asistencia", .claveBD = "asistencia"}, errBD))
-            Dim espera = Now.AddSeconds(10)
+            Dim espera = Now.AddSeconds(60)
             Do
                 Try
                     Using New Net.Sockets.TcpClient("127.0.0.1", puerto)

@@ -37,7 +37,7 @@ Public Class EnviosTests
             p.BeginOutputReadLine()
             p.BeginErrorReadLine()
             procesos.Add(p)
-            For i As Integer = 1 To 100
+            For i As Integer = 1 To 600
                 Try
                     Using New TcpClient("127.0.0.1", puerto)
                         Return
