@@ -14,7 +14,8 @@ Public Module Bases
     ''' <summary>
     ''' Drops and creates the database, then loads schema.sql into it. The earlier tests' windows
     ''' (with their timers, such as the main window's licence timer) and idle pooled connections
-    ''' are closed first, so each test starts alone and a whole run stays within the server's
+    ''' are closed first, and what they left behind is finalized then, not on the finalizer thread
+    ''' while this test draws, so each test starts alone and a whole run stays within the server's
     ''' connections.
     ''' </summary>
     Public Function NuevaBase(nombre As String) As String
@@ -22,6 +23,8 @@ Public Module Bases
             ventana.Dispose()
         Next
         WindowsApplication1.My.MyProject.Forms.frmPrincipal = Nothing
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Npgsql.NpgsqlConnection.ClearAllPools()
         Using c As New Npgsql.NpgsqlConnection("Host=127.0.0.1;Database=asistencia;Username=asistencia;Password=asistencia")
             c.Open()
