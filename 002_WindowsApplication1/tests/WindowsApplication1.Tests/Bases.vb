@@ -14,9 +14,8 @@ Public Module Bases
     ''' <summary>
     ''' Drops and creates the database, then loads schema.sql into it. The earlier tests' windows
     ''' (with their timers, such as the main window's licence timer) and idle pooled connections
-    ''' are closed first, and what they left behind is finalized then, not on the finalizer thread
-    ''' while this test draws, so each test starts alone and a whole run stays within the server's
-    ''' connections.
+    ''' are closed first, and what they left behind is finalized then rather than later, while this
+    ''' test draws, so each test starts alone and a whole run stays within the server's connections.
     ''' </summary>
     Public Function NuevaBase(nombre As String) As String
         For Each ventana As Form In Application.OpenForms.Cast(Of Form).ToList()

@@ -24,7 +24,7 @@ Public Class PersonasTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Answers the next file dialog that opens with the file, as a user picking it, once it is shown.</summary>
+    ''' <summary>Answers the next file dialog that opens with the file, as a user picking it, once its Open button can be clicked.</summary>
     Private Shared Sub ElegirArchivo(ruta As String)
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick,
